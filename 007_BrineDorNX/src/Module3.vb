@@ -1,0 +1,12 @@
+Module Module3
+
+    ''' <summary>
+    ''' Nothing as key or value deletes the section or key.
+    ''' </summary>
+    Declare Auto Function WritePrivateProfileString Lib "KERNEL32.DLL" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
+    ''' <summary>
+    ''' Caller preallocates the buffer; key=value pairs come back null-separated.
+    ''' </summary>
+    Declare Auto Function GetPrivateProfileSection Lib "KERNEL32.DLL" (ByVal lpAppName As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
+
+End Module

@@ -1,0 +1,72 @@
+Namespace TorbeRa.NX
+Partial Class frmConfiguration
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ErrorProvider1 As System.Windows.Forms.ErrorProvider
+    Public WithEvents CancelBtn As System.Windows.Forms.Button
+    Public WithEvents Text12_4 As System.Windows.Forms.TextBox
+    Public WithEvents Text12_3 As System.Windows.Forms.TextBox
+    Public WithEvents Text12_2 As System.Windows.Forms.TextBox
+    Public WithEvents Text12_1 As System.Windows.Forms.TextBox
+    Public WithEvents fontBtn4_0 As System.Windows.Forms.Button
+    Public WithEvents fontBtn4_1 As System.Windows.Forms.Button
+    Public WithEvents fontBtn4_2 As System.Windows.Forms.Button
+    Public WithEvents fontBtn4_3 As System.Windows.Forms.Button
+    Public WithEvents fontBtn4_4 As System.Windows.Forms.Button
+    Public WithEvents fontClearBtn_0 As System.Windows.Forms.Button
+    Public WithEvents fontClearBtn_1 As System.Windows.Forms.Button
+    Public WithEvents fontClearBtn_2 As System.Windows.Forms.Button
+    Public WithEvents fontClearBtn_3 As System.Windows.Forms.Button
+    Public WithEvents fontClearBtn_4 As System.Windows.Forms.Button
+    Public WithEvents Text12_0 As System.Windows.Forms.TextBox
+    Public WithEvents colorBtn3_4 As System.Windows.Forms.Button
+    Public WithEvents colorBtn3_3 As System.Windows.Forms.Button
+    Public WithEvents colorBtn3_2 As System.Windows.Forms.Button
+    Public WithEvents colorBtn3_1 As System.Windows.Forms.Button
+    Public WithEvents Text20_2 As System.Windows.Forms.TextBox
+    Public WithEvents Text20_1 As System.Windows.Forms.TextBox
+    Public WithEvents colorBtn3_0 As System.Windows.Forms.Button
+    Public WithEvents Text20_0 As System.Windows.Forms.TextBox
+    Public WithEvents Text20_3 As System.Windows.Forms.TextBox
+    Public WithEvents Text20_4 As System.Windows.Forms.TextBox
+    Public WithEvents colorClearBtn_0 As System.Windows.Forms.Button
+    Public WithEvents colorClearBtn_1 As System.Windows.Forms.Button
+    Public WithEvents colorClearBtn_2 As System.Windows.Forms.Button
+    Public WithEvents colorClearBtn_3 As System.Windows.Forms.Button
+    Public WithEvents colorClearBtn_4 As System.Windows.Forms.Button
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents ssLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Public WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Public WithEvents TabPage01 As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox12 As System.Windows.Forms.GroupBox
+    Public WithEvents CheckBox3 As System.Windows.Forms.CheckBox
+    Public WithEvents Check11 As System.Windows.Forms.CheckBox
+    Public WithEvents Check15 As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Public WithEvents CheckBox6 As System.Windows.Forms.CheckBox
+    Public WithEvents Check22 As System.Windows.Forms.CheckBox
+    Public WithEvents Check16 As System.Windows.Forms.CheckBox
+    Public WithEvents tekiBtn1 As System.Windows.Forms.Button
+    Public WithEvents Frame3 As System.Windows.Forms.GroupBox
+    Public WithEvents rootBtn As System.Windows.Forms.Button
+    Public WithEvents Text1 As System.Windows.Forms.TextBox
+    Public WithEvents Image4 As System.Windows.Forms.PictureBox
+    Public WithEvents Frame2 As System.Windows.Forms.GroupBox
+    Public WithEvents Text5 As System.Windows.Forms.TextBox
+    Public WithEvents Text4 As System.Windows.Forms.TextBox
+    Public WithEvents fontBtn1 As System.Windows.Forms.Button
+    Public WithEvents Label8 As System.Windows.Forms.Label
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Public WithEvents Frame42 As System.Windows.Forms.GroupBox
+    Public WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents NumericUpDown1 As System.Windows.Forms.NumericUpDown
+    Public WithEvents Check23 As System.Windows.Forms.CheckBox
+    Public WithEvents Label56 As System.Windows.Forms.Label
+    Public WithEvents Frame24 As System.Windows.Forms.GroupBox
+    Friend WithEvents NumericUpDown3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown2 As System.Windows.Forms.NumericUpDown
+    Public WithEvents Label36 As System.Windows.Forms.Label
+    Public WithEvents Label46 As System.Windows.Forms.Label
+End Class
+End Namespace

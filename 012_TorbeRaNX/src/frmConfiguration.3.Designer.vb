@@ -1,0 +1,71 @@
+Namespace TorbeRa.NX
+Partial Class frmConfiguration
+    Inherits System.Windows.Forms.Form
+#Region "Windows フォーム デザイナで生成されたコード "
+    Public WithEvents TabPage02 As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox15 As System.Windows.Forms.GroupBox
+    Public WithEvents fontBtn5 As System.Windows.Forms.Button
+    Public WithEvents CheckBox10 As System.Windows.Forms.CheckBox
+    Public WithEvents Frame31 As System.Windows.Forms.GroupBox
+    Public WithEvents CheckBox5 As System.Windows.Forms.CheckBox
+    Public WithEvents Check10 As System.Windows.Forms.CheckBox
+    Public WithEvents Frame13 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Public WithEvents Check8 As System.Windows.Forms.CheckBox
+    Public WithEvents fontBtn3 As System.Windows.Forms.Button
+    Public WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Public WithEvents Label28 As System.Windows.Forms.Label
+    Public WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Public WithEvents GridColorBtn As System.Windows.Forms.Button
+    Public WithEvents bgColorBtn1 As System.Windows.Forms.Button
+    Public WithEvents colorBtn1 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Public WithEvents tekiBtn2 As System.Windows.Forms.Button
+    Public WithEvents TabPage03 As System.Windows.Forms.TabPage
+    Public WithEvents tekiBtn3 As System.Windows.Forms.Button
+    Public WithEvents Text7 As System.Windows.Forms.TextBox
+    Public WithEvents Frame10 As System.Windows.Forms.GroupBox
+    Public WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Public WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Public WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Public WithEvents TextBox5 As System.Windows.Forms.TextBox
+    Public WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Public WithEvents Label4 As System.Windows.Forms.Label
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents Image1 As System.Windows.Forms.PictureBox
+    Public WithEvents Label7 As System.Windows.Forms.Label
+    Public WithEvents TabPage04 As System.Windows.Forms.TabPage
+    Public WithEvents Label32 As System.Windows.Forms.Label
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Public WithEvents Label9 As System.Windows.Forms.Label
+    Public WithEvents Label12 As System.Windows.Forms.Label
+    Public WithEvents Label13 As System.Windows.Forms.Label
+    Public WithEvents Label14_0 As System.Windows.Forms.Label
+    Public WithEvents Label14_1 As System.Windows.Forms.Label
+    Public WithEvents Label14_2 As System.Windows.Forms.Label
+    Public WithEvents Label14_3 As System.Windows.Forms.Label
+    Public WithEvents Label14_4 As System.Windows.Forms.Label
+    Public WithEvents Label57 As System.Windows.Forms.Label
+    Public WithEvents tekiBtn4 As System.Windows.Forms.Button
+    Public WithEvents Check2 As System.Windows.Forms.CheckBox
+    Public WithEvents Text9_0 As System.Windows.Forms.TextBox
+#End Region
+End Class
+End Namespace
