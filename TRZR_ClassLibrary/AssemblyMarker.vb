@@ -1,0 +1,1 @@
+' The shared class library of the parts; one file a class.
