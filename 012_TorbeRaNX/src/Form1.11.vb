@@ -5,7 +5,6 @@ Namespace TorbeRa.NX
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Public Property ImeCondition As Boolean
     '起動－終了　////////////////////////////////////////////////////////////////////////////////////////////////////////
     Private Sub Form1_Load(ByVal sender As System.Object, _
                            ByVal e As System.EventArgs) Handles MyBase.Load

@@ -377,7 +377,7 @@ Partial Public Class Form1
         selectedDay = selectedDay.AddDays(-1)
         If selectedDay.ToString("yyyy/MM/dd") = CurDate.ToString("yyyy/MM/dd") Then     '20171106
             If GetSetting("TorbeRa.NP", "StartUp", "CautionWindow", "0") = "0" Then
-                Dim NewForm As New FrmCaution1
+                Dim NewForm As New FrmCaution
                 NewForm.Width = CInt(Me.Width * 0.7)                'ダイアログの表示サイズ設定
                 NewForm.ShowDialog()
                 NewForm.Dispose()

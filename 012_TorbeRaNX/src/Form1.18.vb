@@ -290,7 +290,7 @@ Private Sub Timer3_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Han
 End Sub
 Public Sub Topics1_Body1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
     If LoadSw = True Then
-        If TextEventIgnore = False Then Call SaveFlagSetSub(saveflag:=True)
+        If TextEventIgnore = False Then Call SaveFlagSetSub(TrueFalse:=True)
     End If
 End Sub
 Public Sub Topics1_TextChanged_UndoRedo(ByVal sender As Object, ByVal e As System.EventArgs) Handles Topics1.TextChanged

@@ -41,7 +41,7 @@ Partial Public Class Form1
             ' Must stay after the dark-mode call. The handler is already re-attached, so
             ' recolouring can raise TextChanged and set the flag; clearing it here keeps an
             ' unedited page from being saved.
-            TALNORELBoardUpdateSw = False
+            TRZRBoardUpdateSw = False
 
             ' Dropping the undo history keeps Undo from going back into the previous page's text.
             TZBoardRTB.ClearUndo()
@@ -59,7 +59,7 @@ Partial Public Class Form1
     Private Sub TALNORELBoardUpdateSub()
 
         ' Saving happens only after an edit has been flagged in TZBoardRTB_TextChanged_UndoRedo.
-        If TALNORELBoardUpdateSw = False Then Exit Sub
+        If TRZRBoardUpdateSw = False Then Exit Sub
 
         If Not Directory.Exists(tBoardFolder) Then
             Directory.CreateDirectory(tBoardFolder)
@@ -90,7 +90,7 @@ Partial Public Class Form1
 
     Private Sub TZBoardRTB_TextChanged_UndoRedo(sender As System.Object, e As System.EventArgs)
         UndoRedoBtnSetSub()
-        TALNORELBoardUpdateSw = True
+        TRZRBoardUpdateSw = True
     End Sub
 
     Private Sub TZBoardRTB_TextChanged(sender As System.Object, e As System.EventArgs) Handles TZBoardRTB.TextChanged
@@ -409,11 +409,11 @@ Partial Public Class Form1
 
         If FileSystemWatcher3 IsNot Nothing Then Exit Sub
 
-        If Directory.Exists(TALNOREL_Path) = False Then Exit Sub
+        If Directory.Exists(TRZR_Path) = False Then Exit Sub
 
         FileSystemWatcher3 = New FileSystemWatcher()
 
-        FileSystemWatcher3.Path = TALNOREL_Path
+        FileSystemWatcher3.Path = TRZR_Path
         FileSystemWatcher3.IncludeSubdirectories = False
         FileSystemWatcher3.Filter = "kinenbiXmlFile.xml"
         FileSystemWatcher3.NotifyFilter = (NotifyFilters.LastWrite)

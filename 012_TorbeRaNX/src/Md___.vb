@@ -1,6 +1,5 @@
 Namespace TorbeRa.NX
 Module Md顔文字
-  Public FaceXmlFile As String
   '=== xmlのLoad(変数) ===
   Public xmlFaDoc As Xml.XmlDocument
   Public xmlFaRoot As Xml.XmlElement

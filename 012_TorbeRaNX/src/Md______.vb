@@ -1,7 +1,5 @@
 Namespace TorbeRa.NX
 Module Mdアイコン画像
-  Public IconImageFolder As String
-  Public IconImageXmlFile As String
   Public xmlIconImageDoc As Xml.XmlDocument
   Public xmlIconImageRoot As Xml.XmlElement
 

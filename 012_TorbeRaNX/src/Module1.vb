@@ -68,7 +68,7 @@ Module Module1
     Public DarkMode As Boolean
 
     Public fontName1 As String
-    Public fontSize1 As String
+    Public fontSize1 As Single
     Public SheetBgColor As System.Drawing.Color
     Public GridColor As System.Drawing.Color
     Public fontName4 As String
@@ -94,7 +94,7 @@ Module Module1
     Public intNensu3 As Integer
     Public ListCond3 As Integer
     Public fontName3 As String
-    Public fontSize3 As String
+    Public fontSize3 As Single
     Public fontStyle3 As System.Drawing.FontStyle
     Public posiFlag3 As Short
     Public intNisuS4 As Short

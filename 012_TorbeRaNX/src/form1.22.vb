@@ -317,9 +317,9 @@ Partial Public Class Form1
                 ' Group 1 lives directly under TALNOREL_Path and gets its mark only when more than
                 ' one entry exists. Groups 2 to 5 are under pfDataFolder\G<n> and get it when any
                 ' entry exists.
-                myItem.Image = IIf(Directory.EnumerateFileSystemEntries(TALNOREL_Path & "pfPhotoFolder").Count > 1, PictureBox5.Image, Nothing)
+                myItem.Image = IIf(Directory.EnumerateFileSystemEntries(TRZR_Path & "pfPhotoFolder").Count > 1, PictureBox5.Image, Nothing)
             Else
-                Dim FolPath As String = TALNOREL_Path & "pfDataFolder\G" & i.ToString & "\pfPhotoFolder"
+                Dim FolPath As String = TRZR_Path & "pfDataFolder\G" & i.ToString & "\pfPhotoFolder"
                 If Directory.Exists(FolPath) = True Then
                     myItem.Image = IIf(Directory.EnumerateFileSystemEntries(FolPath).Any, PictureBox5.Image, Nothing)
                 End If
@@ -606,7 +606,7 @@ Partial Public Class Form1
 
         ' TALNORELBoardTitle must have at least as many entries as TabControl4 has tabs.
         For i = 0 To TabControl4.TabPages.Count - 1
-            TabControl4.TabPages(i).Text = TALNORELBoardTitle(i)
+            TabControl4.TabPages(i).Text = TRZRBoardTitle(i)
         Next
     End Sub
 
@@ -650,14 +650,14 @@ Partial Public Class Form1
         Select Case e.ClickedItem.Name
             Case "csTabTitle13"
                 Dim Ret As String = InputBox("ページのタイトルを変更することができます。（,(ｺﾝﾏ) は利用できません）", _
-                                             "タイトルの変更", TALNORELBoardTitle(SelTabIndex))
+                                             "タイトルの変更", TRZRBoardTitle(SelTabIndex))
                 ' An empty result, which is what a cancelled InputBox returns, leaves the title
                 ' unchanged.
-                If Ret = TALNORELBoardTitle(SelTabIndex) OrElse Ret = "" Then Exit Select
+                If Ret = TRZRBoardTitle(SelTabIndex) OrElse Ret = "" Then Exit Select
                 ' Titles are saved joined by commas, so a comma inside a title would split it into
                 ' two entries when the setting is loaded.
-                TALNORELBoardTitle(SelTabIndex) = Ret.Replace(",", ".")
-                SaveSetting("TorbeRa.NP", "form1", "TALNORELBoardTitle", String.Join(",", TALNORELBoardTitle))
+                TRZRBoardTitle(SelTabIndex) = Ret.Replace(",", ".")
+                SaveSetting("TorbeRa.NP", "form1", "TRZRBoardTitle", String.Join(",", TRZRBoardTitle))
                 tBoardTitleSub()
             Case "csTabTop13"
                 TabControl4.Alignment = TabAlignment.Top
