@@ -1,0 +1,18 @@
+#!/usr/bin/env bash
+# Starts the POP3 stand-in for the e-mail import (002 frmPOP3): Debian's dovecot (package
+# dovecot-pop3d, .ci/run installs it) with stubs/pop3/dovecot.conf on 127.0.0.1:110, user "diary",
+# password "diary", mailbox /var/mail/trzr/diary (Maildir: put message files into new/). Run as root.
+set -eu
+cd "$(dirname "$0")"
+echo 'diary:{PLAIN}diary' > /etc/dovecot/trzr-users
+mkdir -p /var/mail/trzr/diary/new /var/mail/trzr/diary/cur /var/mail/trzr/diary/tmp /run/dovecot-trzr
+chown -R mail:mail /var/mail/trzr
+conf=$(pwd)/pop3/dovecot.conf
+if [ -f /run/dovecot-trzr/master.pid ] && kill -0 "$(cat /run/dovecot-trzr/master.pid)" 2>/dev/null; then
+  dovecot -c "$conf" reload
+else
+  dovecot -c "$conf"
+fi
+for i in $(seq 50); do (exec 3<>/dev/tcp/127.0.0.1/110) 2>/dev/null && exit 0; sleep 0.2; done
+echo "pop3: dovecot did not start (see /var/log/dovecot-trzr.log)" >&2
+exit 1
