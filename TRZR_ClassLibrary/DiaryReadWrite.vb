@@ -119,5 +119,11 @@ Public Class DiaryReadWrite
         RTB.Select(st, en - st)
         dest.Rtf = RTB.SelectedRtf
         RTB.Select(0, 0)
+        ' RTFの最後の段落記号が改行として付いた場合は取り除く
+        Do While dest.TextLength > en - st AndAlso dest.Text.EndsWith(vbLf)
+            dest.Select(dest.TextLength - 1, 1)
+            dest.SelectedText = ""
+        Loop
+        dest.Select(0, 0)
     End Sub
 End Class

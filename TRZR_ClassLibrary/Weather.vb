@@ -30,7 +30,7 @@ Public Class Weather
             End If
         Next
         If markIdx > 0 AndAlso imageFolder <> "" Then
-            Dim fileName As String = Path.Combine(imageFolder, "A" & (markIdx - 1).ToString("00") & ".png")
+            Dim fileName As String = imageFolder.TrimEnd("\"c, "/"c) & "\A" & (markIdx - 1).ToString("00") & ".png"
             If File.Exists(fileName) Then
                 Using fs As New FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                     markImage = New Bitmap(Image.FromStream(fs))
