@@ -9,7 +9,9 @@ Imports System.Text
 ''' </summary>
 Public Class PictureReadAndDisp2
 
-    Private Declare Auto Function GetPrivateProfileString Lib "KERNEL32.DLL" (ByVal lpAppName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As StringBuilder, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
+    <Runtime.InteropServices.DllImport("KERNEL32.DLL", CharSet:=Runtime.InteropServices.CharSet.Auto)>
+    Private Shared Function GetPrivateProfileString(ByVal lpAppName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As StringBuilder, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
+    End Function
 
     Private Shared ReadOnly PicExtensions() As String = {".jpg", ".jpeg", ".png", ".bmp", ".gif", ".tif", ".tiff"}
 
