@@ -6,11 +6,12 @@ Namespace TorbeRa.NX
 ''' MySchedule からの WM_COPYDATA、RichTextBox の段落書式）
 ''' </summary>
 Module MdWin32API
+    '文字列は LPTStr で渡す（Declare の ByVal String は Mono では書き戻しで日本語が壊れる）
     'BGM（winmm）
-    Declare Auto Function mciSendString Lib "winmm.dll" (ByVal lpszCommand As String, ByVal lpszReturnString As System.Text.StringBuilder, ByVal cchReturn As Integer, ByVal hwndCallback As Integer) As Integer
+    Declare Auto Function mciSendString Lib "winmm.dll" (<MarshalAs(UnmanagedType.LPTStr)> ByVal lpszCommand As String, ByVal lpszReturnString As System.Text.StringBuilder, ByVal cchReturn As Integer, ByVal hwndCallback As Integer) As Integer
 
     '音量ミキサーの位置（user32）
-    Declare Auto Function FindWindow Lib "user32.dll" (ByVal lpClassName As String, ByVal lpWindowName As String) As IntPtr
+    Declare Auto Function FindWindow Lib "user32.dll" (<MarshalAs(UnmanagedType.LPTStr)> ByVal lpClassName As String, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpWindowName As String) As IntPtr
     Declare Auto Function SetWindowPos Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal hWndInsertAfter As IntPtr, ByVal X As Integer, ByVal Y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal uFlags As Integer) As Boolean
     Public ReadOnly HWND_TOPMOST As New IntPtr(-1)
     Public Const SWP_NOSIZE As Integer = &H1
@@ -18,7 +19,7 @@ Module MdWin32API
     Public Const SWP_NOZORDER As Integer = &H4
 
     '写真コメントの INI ファイル（kernel32）
-    Declare Auto Function WritePrivateProfileString Lib "KERNEL32.DLL" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
+    Declare Auto Function WritePrivateProfileString Lib "KERNEL32.DLL" (<MarshalAs(UnmanagedType.LPTStr)> ByVal lpApplicationName As String, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpKeyName As String, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpString As String, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpFileName As String) As Integer
 
     'MySchedule からの通知
     Public Const WM_COPYDATA As Integer = &H4A
