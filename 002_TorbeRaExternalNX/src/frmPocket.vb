@@ -145,7 +145,6 @@ Public Class frmPocket
         g.DrawLine(myPen, sizex + 4 * perDPIX, Me.Height, width1, Me.Height)
         g.DrawLine(myPen, width1, Me.Height, width1, 4 * perDPIY)
         myPen.Dispose()
-        g.Dispose()
     End Sub
 
     Private Sub selBtn_Click(sender As Object, e As EventArgs) Handles selBtn.Click
