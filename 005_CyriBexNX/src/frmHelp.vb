@@ -114,7 +114,6 @@ Public Class frmHelp
 
         'リソースを解放
         p.Dispose()
-        g.Dispose()
     End Sub
 
     Private Sub Label2_Click(sender As Object, e As EventArgs) Handles Label2.Click
