@@ -79,7 +79,6 @@ Partial Public Class frmHelp
         myGraph.DrawLine(myPen, Me.Width - 2, Me.Height - XY - 1, Me.Width - 2, 0)
 
         myPen.Dispose()
-        myGraph.Dispose()
     End Sub
     ''' <summary>
     ''' The label covers most of the form, so it needs its own close handler.

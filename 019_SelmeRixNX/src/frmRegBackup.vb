@@ -43,8 +43,6 @@ Public Class frmRegBackup
 
     Private Sub frmRegBackup_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
 
-        fmRegBackup.Dispose()
-
         Dim frm As Form
         For Each frm In Application.OpenForms
             ' Closes the help window opened from HelpBtn so it does not stay open after this
@@ -148,7 +146,7 @@ Public Class frmRegBackup
 
     Private Sub HelpBtn_Click(sender As Object, e As EventArgs) Handles HelpBtn.Click
 
-        Dim DialogForm As Form = New frmHelp With {.cmdLinkAddress = "Benri.htm#0083"} 'ダイアログのインスタンスを生成
+        Dim DialogForm As Form = New TALNOREL_Help.NX.frmHelp With {.cmdLinkAddress = "Benri.htm#0083"} 'ダイアログのインスタンスを生成
 
         DialogForm.Show(Me)
 

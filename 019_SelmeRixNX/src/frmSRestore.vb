@@ -69,7 +69,6 @@ Public Class frmSRestore
     End Sub
     'このフォームが閉じられる直前
     Private Sub frmSRestore_Closing(sender As System.Object, e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-		fmSRestore.Dispose()
 		fmSRestore = Nothing
         ' Closing a form changes Application.OpenForms, so the loop must stop after the first
         ' Close.
