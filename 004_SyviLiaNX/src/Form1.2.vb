@@ -51,6 +51,7 @@ Partial Public Class Form1
         memoOpenKey = GetSetting("TorbeRa.NP", "Memo", "memoOpenKey")
 
         'レジストリから設定値を取得
+        memoRegistryGetSub()
         Dim cmd As String = "Get"
         Print_RegistrySub(cmd)
 
@@ -113,7 +114,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Public Sub Panel2_Paint(sender As Object, e As PaintEventArgs)
+    Public Sub Panel2_Paint(sender As Object, e As PaintEventArgs) Handles Panel2.Paint
         ControlCharacterDrawSub()
         GridDrawSub()
     End Sub

@@ -42,7 +42,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub NotifyIcon1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub NotifyIcon1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles NotifyIcon1.MouseUp
         If e.Button = Windows.Forms.MouseButtons.Left Then
             NotifyReturnSub(0)
         End If
@@ -76,7 +76,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub mnFile_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub mnFile_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles mnFile.DropDownItemClicked
         'メニュー・ファイル
         Select Case e.ClickedItem.Name
             Case "mnEnd"
@@ -104,7 +104,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub mnHensyu_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub mnHensyu_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles mnHensyu.DropDownItemClicked
         '編集
         Select Case e.ClickedItem.Name
             Case "mnUndo"
@@ -116,7 +116,7 @@ Partial Public Class Form1
         End Select
     End Sub
 
-    Private Sub mnHojo_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub mnHojo_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles mnHojo.DropDownItemClicked
         '補助
         Select Case e.ClickedItem.Name
             Case "mnSearch"
@@ -128,7 +128,7 @@ Partial Public Class Form1
         End Select
     End Sub
 
-    Public Sub mnSettei_Click(sender As Object, e As EventArgs)
+    Public Sub mnSettei_Click(sender As Object, e As EventArgs) Handles mnSettei.Click
         '設定
         tsSettei.Checked = True
         Form2.ShowDialog()
@@ -148,7 +148,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub ToolStrip1_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
+    Private Sub ToolStrip1_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles ToolStrip1.ItemClicked
         'メニュー・ボタン
         Select Case e.ClickedItem.Name
             Case "tsExit"
@@ -272,7 +272,7 @@ Partial Public Class Form1
     End Sub
 
     'TreeViewノードマウスクリック
-    Private Sub TreeView1_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs)
+    Private Sub TreeView1_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseClick
         ' Clicks are ignored until LoadSw is set.
         If LoadSw = False Then Exit Sub
         ' RichTextBox1 の変更を揮発させる
@@ -306,7 +306,7 @@ Partial Public Class Form1
     End Sub
 
     '折り畳みアイコン（開）
-    Private Sub TreeView1_BeforeExpand(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs)
+    Private Sub TreeView1_BeforeExpand(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles TreeView1.BeforeExpand
         e.Node.ImageIndex = FolderIcon_Open
         ' The selected icon mirrors the normal icon, so selecting a node does not change its
         ' folder icon.
@@ -314,7 +314,7 @@ Partial Public Class Form1
     End Sub
 
     '折り畳みアイコン（閉）
-    Private Sub TreeView1_BeforeCollapse(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs)
+    Private Sub TreeView1_BeforeCollapse(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles TreeView1.BeforeCollapse
         e.Node.ImageIndex = FolderIcon_Close
         e.Node.SelectedImageIndex = e.Node.ImageIndex
 
@@ -422,7 +422,7 @@ Partial Public Class Form1
     End Sub
 
     'ファイル名の変更（フォルダー、ファイル共通）
-    Private Sub treeView1_AfterLabelEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs)
+    Private Sub treeView1_AfterLabelEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs) Handles TreeView1.AfterLabelEdit
         ' キャンセルですか?
         If e.Label Is Nothing OrElse e.Label.Length = 0 Then
             ' 編集を取り消す
@@ -532,7 +532,7 @@ Partial Public Class Form1
     End Sub
 
     'ノードをドラッグ対象
-    Private Sub TreeView1_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs)
+    Private Sub TreeView1_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles TreeView1.ItemDrag
         nodeSave = e.Item
         e.Item.BackColor = Color.LightBlue      'ドラッグ元はブルーにして目立たせる
         SourceControl = sender
@@ -543,7 +543,7 @@ Partial Public Class Form1
     End Sub
 
     'メモノードをドロップターゲット（転送先）
-    Private Sub TreeView1_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub TreeView1_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles TreeView1.DragOver
 
         'メモのドラッグではない
         If SourceControl IsNot sender Then Exit Sub

@@ -12,7 +12,7 @@ Partial Public Class Form1
 #Region " ノードのドラッグドロップ "
 
     Private Sub TreeView1_DragDrop(ByVal sender As Object, _
-    ByVal e As System.Windows.Forms.DragEventArgs)
+    ByVal e As System.Windows.Forms.DragEventArgs) Handles TreeView1.DragDrop
 
         ' Only drags that started in this tree proceed, because SourceControl is set when the drag
         ' starts and is cleared on DragLeave.
@@ -106,7 +106,7 @@ Partial Public Class Form1
                 ' The file name on disk is rebuilt from the node text, so the node text must match
                 ' the file name without ".dat".
                 System.IO.File.Move(srcfullPath, destPath & "\" & srcNodeText & ".dat")
-                currentMemoPath = srcfullPath
+                If currentMemoPath = srcfullPath Then currentMemoPath = destPath & "\" & srcNodeText & ".dat"
                 RichTextBox1.Focus()
             End If
 
@@ -120,7 +120,7 @@ Partial Public Class Form1
     Private Sub TreeView1_DragLeave(
     ByVal sender As Object,
     ByVal e As System.EventArgs
-)
+) Handles TreeView1.DragLeave
         If SourceControl Is sender Then
             nodeSave.BackColor = Color.White
             SourceControl = Nothing
@@ -408,7 +408,7 @@ Partial Public Class Form1
     ' ++++++++++++
 
     ' 自動保存
-    Private Sub Timer1_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         ' ステータスの表示及び設定分数の自動保存
 
         If autoSaveInterval > 0 Then
@@ -651,7 +651,7 @@ Partial Public Class Form1
         Next
     End Sub
 
-    Private Sub allNodeRecursiveSub3(tn As TreeNode)
+    Public Sub allNodeRecursiveSub3(tn As TreeNode)
         For Each nd As TreeNode In tn.Nodes
             If nd.Tag = "Fold" Then
                 allNodeRecursiveSub3(nd)

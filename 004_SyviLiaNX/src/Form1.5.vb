@@ -60,6 +60,7 @@ Partial Public Class Form1
         ' The print handlers are attached with AddHandler here, so this must run once and only
         ' after PrintDocument1 is assigned; a second run would call each handler twice per page.
         AddHandler PrintDocument1.PrintPage, AddressOf PrintDocument1_PrintPage
+        AddHandler PrintDocument1.EndPrint, AddressOf PrintDocument1_EndPrint
 
         'タスクトレイ関連
         NotifyIcon1.Text = Me.Text
@@ -74,7 +75,7 @@ Partial Public Class Form1
     '---------------------------------------------------------------------------
     ' メモ読込サブ
     '---------------------------------------------------------------------------
-    Private Sub memoReadSub(ByVal nd As TreeNode)
+    Public Sub memoReadSub(ByVal nd As TreeNode)
 
         '全体スクロールバーの再描画に問題があるための付焼刃
         RemoveHandler RichTextBox1.TextChanged, AddressOf RichTextBox1_TextChanged
@@ -145,7 +146,7 @@ Partial Public Class Form1
     ' 各部品のON/OFF制御サブ
     '   TrueFalse    :true:表示 false:非表示
     '---------------------------------------------------------------------------
-    Private Sub EnableChangeSub(ByVal TrueFalse As Boolean)
+    Public Sub EnableChangeSub(ByVal TrueFalse As Boolean)
 
         RichTextBox1.Visible = TrueFalse
         Label1.Visible = TrueFalse
@@ -794,8 +795,9 @@ Partial Public Class Form1
                 ' ペースト対象のImageクラスを、クリップボードへ書き込む
                 Clipboard.SetImage(New Bitmap(insBmp))   ' クリップボードへ渡す
                 ' Clipboard.SetImage replaces whatever the user had on the clipboard; this loop
-                ' blocks until the clipboard reports an image.
-                Do Until Clipboard.ContainsImage()       ' クリップボード書き込み完了待機
+                ' waits (at most 2 seconds) until the clipboard reports an image.
+                Dim waitSw As Stopwatch = Stopwatch.StartNew()
+                Do Until Clipboard.ContainsImage() OrElse waitSw.ElapsedMilliseconds > 2000 ' クリップボード書き込み完了待機
                 Loop
 
                 ' ペースト対象データがクリップボードに書き込まれるか、書式判定

@@ -55,7 +55,7 @@ Partial Public Class Form1
     ''' Because the tip belongs to the whole strip, clearing it here removes it for every button,
     ''' not just the one under the mouse.
     ''' </summary>
-    Private Sub ToolStrip1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ToolStrip1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ToolStrip1.MouseMove
         'ToolTip消す
         Me.ToolTip1.SetToolTip(Me.ToolStrip1, "")
     End Sub
@@ -63,7 +63,7 @@ Partial Public Class Form1
     ''' Popup is raised before the tip is shown, so this size replaces the one computed from the
     ''' text, whatever the text's length.
     ''' </summary>
-    Private Sub ToolTip1_Popup(sender As Object, e As System.Windows.Forms.PopupEventArgs)
+    Private Sub ToolTip1_Popup(sender As Object, e As System.Windows.Forms.PopupEventArgs) Handles ToolTip1.Popup
         e.ToolTipSize = New System.Drawing.Size(500, 50) 'ツールチップのサイズを500×50ピクセルに
     End Sub
 End Class
