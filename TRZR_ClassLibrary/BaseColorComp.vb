@@ -3,6 +3,7 @@
 ''' BaseColor：メインの色そのもの、BaseMiddleColor：中間色（ツールバー等）、
 ''' BaseMiddleColor2：濃い中間色（見出し等）、BaseLightColor：淡い色（フォームの背景）
 ''' 暗いメインの色（ダークモード）では淡い色も暗い側に作る
+''' mode が "render" の場合は、メニュー・ツールバーの描画（ToolStripManager.Renderer）もこの配色にする
 ''' </summary>
 Public Class BaseColorComp
     Private _base As Color
@@ -20,6 +21,20 @@ Public Class BaseColorComp
             _middle = MixColor(_base, Color.White, 0.35)
             _middle2 = MixColor(_base, Color.Black, 0.25)
             _light = MixColor(_base, Color.White, 0.75)
+        End If
+        ' "render"：メニュー・ツールバーの描画もこの配色にする
+        If mode = "render" Then
+            Dim colorTable As New CustomProfessionalRenderer With {
+                .MenuStripGradientBeginColor = _middle2,
+                .MenuStripGradientEndColor = Color.White,
+                .tsGradientBeginColor = _middle,
+                .tsGradientMiddleColor = _light,
+                .tsGradientEndColor = _middle,
+                .ImagemarginGradientBeginColor = _light,
+                .ImagemarginGradientMiddleColor = _middle2,
+                .ImageMarginGradientEndColor = _middle}
+            ToolStripManager.RenderMode = ToolStripManagerRenderMode.Professional
+            ToolStripManager.Renderer = New ToolStripProfessionalRenderer(colorTable) With {.RoundedEdges = False}
         End If
     End Sub
 
