@@ -325,7 +325,7 @@ Partial Public Class Form1
         DataGridView1.Columns(1).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
 
         DataGridView1.Columns(0).Width = 70
-        DataGridView1.Columns(1).Width = 0
+        DataGridView1.Columns(1).Width = DataGridView1.Columns(1).MinimumWidth
         DataGridView1.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
         DataGridView1.Columns(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
         DataGridView1.RowsDefaultCellStyle.Font = New Font("メイリオ", 9)

@@ -230,7 +230,7 @@ Partial Public Class frmConfiguration
 
                 ' Requires the second character to be a colon. A UNC path such as \\server\share
                 ' fails this test and leaves folderName unchanged.
-                If Mid(fbd.SelectedPath, 2, 1) <> ":" Then
+                If Mid(fbd.SelectedPath, 2, 1) <> ":" AndAlso Not fbd.SelectedPath.StartsWith("/") Then
                     MsgBox("パスの先頭にドライブ文字が必要です。先頭2文字が「C:」といった形式でなければなりません", MsgBoxStyle.Exclamation, "徒然Diary.NX")
                     Exit Sub
                 End If
