@@ -191,7 +191,7 @@ Public Class frmSinglePrint
 		doPrintPreviewControlSub()
 	End Sub
 	
-	Private Sub RadioButton_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged, RadioButton2.CheckedChanged, RadioButton2.CheckedChanged
+	Private Sub RadioButton_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged, RadioButton2.CheckedChanged, RadioButton3.CheckedChanged
 		'写真の縦横比率
 		If LoadSw = False Then Exit Sub
 		doPrintPreviewControlSub()
@@ -205,7 +205,7 @@ Public Class frmSinglePrint
 
 	Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
 		'色の選択
-		Dim objColorDialog As New TALNOREL_ClassLibrary.ColorDialogClass(Button1.ForeColor)
+		Dim objColorDialog As New TALNOREL_ClassLibrary.ColorDialogClass(Panel1.BackColor)
 		If objColorDialog.ResultPro = 1 Then
 			Panel1.BackColor = objColorDialog.newColorPro
 			'文字色のレジストリ設定
@@ -323,7 +323,8 @@ Public Class frmSinglePrint
 				PrintDialog1.ShowHelp = False            ' Don't show help
 				If PrintDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
 					' Print runs the same PrintPage handler as the preview, so the output matches
-					' what is shown.
+					' what is shown. プレビューが文書に残した PrintController（Mono）ではなくプリンターへ出力する
+					PrintDocument1.PrintController = New StandardPrintController
 					PrintDocument1.Print()
 				End If
 			Catch ex As Exception
