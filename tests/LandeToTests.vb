@@ -29,6 +29,13 @@ Public Module PhotoKit
         m.Invoke(target, {args})
     End Sub
 
+    ' A tool strip button click as Windows Forms makes it: the item's Click and its strip's ItemClicked
+    ' (Mono's PerformClick raises only the first).
+    Public Sub ClickItem(item As ToolStripItem)
+        item.PerformClick()
+        Raise(item.Owner, "OnItemClicked", New ToolStripItemClickedEventArgs(item))
+    End Sub
+
     Public Function Mouse(x As Integer, y As Integer, Optional delta As Integer = 0) As MouseEventArgs
         Return New MouseEventArgs(MouseButtons.Left, 1, x, y, delta)
     End Function

@@ -587,6 +587,7 @@ Public Class Form1
 
     End Sub
     Private Sub PictureBox1SetSub()
+        If cmdKensu = 0 Then Exit Sub
 
         ReDim PictureBox1(cmdKensu - 1)
 

@@ -1,0 +1,88 @@
+Imports System.IO
+Imports Xunit
+Imports Viewer = BelraRa.NX.Form1
+
+' 023: the enlarged photo viewer (BelraRa.NX.PhotoEnlarge → Form1), its slideshow and settings.
+Public Class BelraRaTests
+    ' A day with two photos stored as the main window stores them: IMAGE\yyyyMMdd\ and the INI comment file.
+    Private Function DayWithTwoPhotos() As Date
+        Dim root = NewRoot().Replace("\", "/")
+        Picture(400, 300, Color.Red, root & "IMAGE/20240406/a.jpg")
+        Picture(300, 400, Color.Green, root & "IMAGE/20240406/b.jpg")
+        File.WriteAllText(root & "IMAGE/20240406/20240406.txt",
+                          "[記念写真コメント]" & vbCrLf & "a.jpg=桜" & vbCrLf & "[並び順]" & vbCrLf & "00=b.jpg" & vbCrLf & "01=a.jpg" & vbCrLf,
+                          Text.Encoding.GetEncoding(932))
+        SaveSetting("TorbeRa.NP", "PhotoViewer", "fadeFlag", "0")
+        SaveSetting("TorbeRa.NP", "PhotoViewer", "CmtSlide", "False")
+        Return #4/6/2024#
+    End Function
+
+    <Fact>
+    Public Sub EnlargesADaysPhotosAndStepsToTheNext()
+        Dim day = DayWithTwoPhotos()
+        Dim first As String = "", second As String = "", comment As String = ""
+        OnShown(Of Viewer)(Sub(f)
+                               Pump(300)
+                               first = f.ssLabel4.Text & " " & f.ssLabel5.Text
+                               Raise(f.PictureBox5, "OnMouseClick", Mouse(5, 5))
+                               Pump(300)
+                               second = f.ssLabel4.Text & " " & f.ssLabel5.Text
+                               comment = f.Label1.Text
+                           End Sub)
+        Call New BelraRa.NX.PhotoEnlarge().PhotoEnlarge(day, 0)
+
+        Assert.Null(Failure)
+        Assert.Equal("ファイル名:b.jpg 枚数:1/2", first)           'the order of the comment file
+        Assert.Equal("ファイル名:a.jpg 枚数:2/2", second)
+        Assert.Equal("桜", comment)
+        Assert.Matches("^\d+,\d+$", GetSetting("TorbeRa.NP", "PhotoViewer", "windowSize"))
+    End Sub
+
+    <Fact>
+    Public Sub SlideshowAdvancesEveryCycle()
+        Dim day = DayWithTwoPhotos()
+        SaveSetting("TorbeRa.NP", "PhotoViewer", "dispCycle", "1")
+        Dim shown As New List(Of String)
+        OnShown(Of Viewer)(Sub(f)
+                               Pump(300)
+                               ClickItem(f.tsSlide)
+                               For i = 1 To 2
+                                   Pump(1300)
+                                   shown.Add(f.ssLabel5.Text)
+                               Next
+                               ClickItem(f.tsSlide)
+                           End Sub)
+        Call New BelraRa.NX.PhotoEnlarge().PhotoEnlarge(day, 0)
+
+        Assert.Null(Failure)
+        Assert.Equal({"枚数:2/2", "枚数:1/2"}, shown.ToArray())     'after the last photo it starts again
+    End Sub
+
+    <Fact>
+    Public Sub ViewerSettingsAreSaved()
+        Dim day = DayWithTwoPhotos()
+        OnShown(Of BelraRa.NX.frmTool)(Sub(t)
+                                           t.Combo1.SelectedItem = "7"
+                                           t.CheckBox1.Checked = True
+                                           t.kosinBtn.PerformClick()
+                                       End Sub, keepOpen:=True)
+        OnShown(Of Viewer)(Sub(f)
+                               Pump(300)
+                               ClickItem(f.tsTool)
+                           End Sub)
+        Call New BelraRa.NX.PhotoEnlarge().PhotoEnlarge(day, 1)
+
+        Assert.Null(Failure)
+        Assert.Equal("7", GetSetting("TorbeRa.NP", "PhotoViewer", "dispCycle"))
+        Assert.Equal("True", GetSetting("TorbeRa.NP", "PhotoViewer", "CmtSlide"))
+        Assert.Equal("0", GetSetting("TorbeRa.NP", "PhotoViewer", "fadeFlag"))
+    End Sub
+
+    <Fact>
+    Public Sub ADayWithoutPhotosShowsItsMessage()
+        NewRoot()
+        Call New BelraRa.NX.PhotoEnlarge().PhotoEnlarge(#4/7/2024#, 0)
+        Assert.Null(Failure)
+        Assert.Contains("閲覧対象の写真が存在しません", Messages)
+    End Sub
+End Class
