@@ -264,7 +264,7 @@ Public Class frmPhotoAdd
             Try
                 ' The file is read again from disk here because dtImageArray only holds the folder
                 ' now shown, while SList keeps selections from every folder visited.
-                EditImage = Image.FromStream(File.OpenRead(picFullPathArray(Sctr)), True, False)
+                EditImage = Image.FromStream(New MemoryStream(File.ReadAllBytes(picFullPathArray(Sctr))), True, False)
                 Call New PhotoRotate().PhotoRotate(EditImage)
                 Dim SizeP As Point = doSizeComp(FSize, EditImage)
                 picImageArray(Sctr) = New Bitmap(EditImage, SizeP.X, SizeP.Y)
@@ -466,7 +466,7 @@ Public Class frmPhotoAdd
                     Try
                         ' A file that cannot be read gets the loadFail resource, so every index
                         ' still lines up with dtFullpathArray.
-                        dtImageArray(i) = Image.FromStream(File.OpenRead(dtFullpathArray(i)), True, False)
+                        dtImageArray(i) = Image.FromStream(New MemoryStream(File.ReadAllBytes(dtFullpathArray(i))), True, False)
                     Catch ex As Exception
                         dtImageArray(i) = My.Resources.loadFail
                     End Try
@@ -553,7 +553,6 @@ Public Class frmPhotoAdd
         rn.Tag = picFolder
         rn.ImageIndex = 0         'ノード(閉)
         rn.SelectedImageIndex = 1 'ノード(開)
-        rn.ForeColor = IIf(DarkMode, Color.White, Color.Black)
         'ノードの追加
         TreeView1.Nodes.Add(rn)
         'ノードの追加ここまで
@@ -582,7 +581,6 @@ Public Class frmPhotoAdd
                 st.Tag = sf
                 st.ImageIndex = 0         'ノード(閉)
                 st.SelectedImageIndex = 1 'ノード(開)
-                st.ForeColor = IIf(DarkMode, Color.White, Color.Black)
                 'ノードの追加
                 nd.Nodes.Add(st)
                 'ノードの追加ここまで
@@ -749,7 +747,7 @@ Public Class frmPhotoAdd
     ''' </summary>
     Private Sub NodeDrawSub(ByRef tn As TreeNode, ByVal folderPath As String)
         tn.Text = System.IO.Path.GetFileName(folderPath)
-        tn.ForeColor = Color.Black
+        tn.ForeColor = IIf(DarkMode, Color.White, Color.Black)
         Dim kosu As Integer = 0
         Dim DE As DictionaryEntry
         For Each DE In SList
