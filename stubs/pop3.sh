@@ -8,9 +8,11 @@ echo 'diary:{PLAIN}diary' > /etc/dovecot/trzr-users
 mkdir -p /var/mail/trzr/diary/new /var/mail/trzr/diary/cur /var/mail/trzr/diary/tmp /run/dovecot-trzr
 chown -R mail:mail /var/mail/trzr
 conf=$(pwd)/pop3/dovecot.conf
-if [ -f /run/dovecot-trzr/master.pid ] && kill -0 "$(cat /run/dovecot-trzr/master.pid)" 2>/dev/null; then
-  dovecot -c "$conf" reload
+pidf=/run/dovecot-trzr/master.pid
+if [ -f $pidf ] && [ "$(cat /proc/"$(cat $pidf)"/comm 2>/dev/null)" = dovecot ] && dovecot -c "$conf" reload 2>/dev/null; then
+  :
 else
+  rm -f $pidf
   dovecot -c "$conf"
 fi
 for i in $(seq 50); do (exec 3<>/dev/tcp/127.0.0.1/110) 2>/dev/null && exit 0; sleep 0.2; done
