@@ -3,7 +3,7 @@ Module Module3
     ''' <summary>
     ''' Nothing as key or value deletes the section or key.
     ''' </summary>
-    Declare Auto Function WritePrivateProfileString Lib "KERNEL32.DLL" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
+    Declare Auto Function WritePrivateProfileString Lib "KERNEL32.DLL" (<Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPTStr)> ByVal lpApplicationName As String, <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPTStr)> ByVal lpKeyName As String, <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPTStr)> ByVal lpString As String, <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPTStr)> ByVal lpFileName As String) As Integer
     ''' <summary>
     ''' Caller preallocates the buffer; key=value pairs come back null-separated.
     ''' </summary>

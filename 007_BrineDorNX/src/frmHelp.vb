@@ -137,7 +137,6 @@ Public Class frmHelp
         g.DrawArc(p, Me.Width - XY, Me.Height - XY - 2, XY, XY, 0, 90)
         g.DrawLine(p, Me.Width - 2, Me.Height, Me.Width - 2, 0)
         p.Dispose()
-        g.Dispose()
     End Sub
 
     ''' <summary>

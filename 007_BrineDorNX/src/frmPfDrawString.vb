@@ -394,7 +394,7 @@ Public Class frmPfDrawString
         ' since the window opened.
         TsSave.Enabled = CBool(IIf(OkCtr > 0, True, False))       ' 最初の文字を入れる前はオフ
         TsOriginal.Enabled = CBool(IIf(OkCtr > 0, True, False))
-        TsStringDelete.Enabled = CBool(IIf(SrcStringImage Is Nothing, False, True))
+        TsStringDelete.Enabled = CBool(IIf(CurStringImage Is Nothing, False, True))
         OkBtn.Enabled = False
         CancelBtn.Enabled = False
         SsLabel1.Text = "[Esc]閉じる"

@@ -75,13 +75,17 @@ Public Class frmPhotoFrame
     '-----------------------------------------------------------------
     '　写真状態設定配列:写真ファイルパス
     '-----------------------------------------------------------------
-    Public ReadOnly Property pathLink As String()
+    Public Property pathLink As String()
 
         Get
             ' An empty string or Nothing marks a free slot. Read this only when updateLink is
             ' True.
             Return PfPathArray
         End Get
+        Set(value As String())
+            Array.Clear(PfPathArray, 0, PfPathArray.Length)
+            Array.Copy(value, PfPathArray, Math.Min(value.Length, PfPathArray.Length))
+        End Set
 
     End Property
 
@@ -95,6 +99,48 @@ Public Class frmPhotoFrame
         End Get
 
     End Property
+
+    '=================================================================
+    'メンバー変数受け渡し用（フォトフレームのフォルダーに保存する版）
+    '=================================================================
+    Public Property DataFolderLink As String                                'pfDataFolder
+    Public Property PhotoFolderLink As String                               '写真を保存するフォルダー（n.jpg）
+    Public Property StringFolderLink As String                              '写真上の文字列のフォルダー（n.png）
+    Public Property PFrameXmlLink As String                                 '写真の位置とサイズのXMLファイル
+    Public Property CurGroupLink As Integer                                 '現在のグループ
+
+    Public WriteOnly Property TStrip3LocLink As Point
+        Set(value As Point)
+            pTStrip3Loc = value
+        End Set
+    End Property
+
+    Public WriteOnly Property heightLink As Integer
+        Set(value As Integer)
+            pHeight = value
+        End Set
+    End Property
+
+    Public ReadOnly Property UpdateArrayLink As Boolean()
+        Get
+            Return PfUpdateArray
+        End Get
+    End Property
+
+    Public ReadOnly Property PathArrayLink As String()
+        Get
+            Return PfPathArray
+        End Get
+    End Property
+
+    '=================================================================
+    'コンストラクタ（呼び出し側がプロパティを設定して ShowDialog する）
+    '=================================================================
+    Sub New()
+        InitializeComponent()
+        CommonRegistryGetSub()
+        Call CommonInitializeSub(Me)
+    End Sub
 
     '=================================================================
     'コンストラクタ
@@ -401,6 +447,7 @@ Public Class frmPhotoFrame
                 TsSave.Enabled = False                              '保存ボタンを禁止
                 ' Tells the caller to take over the path, comment and update arrays.
                 UpdateFlag = True                                   '更新スイッチON
+                If PhotoFolderLink <> "" Then PfFolderSaveSub()     'フォトフレームのフォルダーに保存
                 Me.Close()                                          '終了
 
         End Select
@@ -432,7 +479,7 @@ Public Class frmPhotoFrame
                 '-----------------------------------------------------------------
                 ' 写真ボックスに写真がある場合
                 '-----------------------------------------------------------------
-                If frmAdd.picFullPathArrayLink(ii) <> "" Then
+                If frmAdd.updateLink AndAlso frmAdd.picFullPathArrayLink(ii) <> "" Then
                     '-----------------------------------------------------------------
                     '  格納してある配列数を参照
                     '-----------------------------------------------------------------
@@ -465,6 +512,42 @@ Public Class frmPhotoFrame
             SelBtnEnabledSub()
 
         End If
+
+    End Sub
+
+    '=================================================================
+    ' 更新した枠の写真をフォトフレームのフォルダーに保存する
+    ' （写真は n.jpg / n.png、その枠の文字列 n.png と XML の位置・サイズは消す）
+    '=================================================================
+    Private Sub PfFolderSaveSub()
+
+        Directory.CreateDirectory(PhotoFolderLink)
+        Dim xmlDoc As New Xml.XmlDocument
+        If File.Exists(PFrameXmlLink) Then
+            Using sr As New StreamReader(PFrameXmlLink, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+                xmlDoc.Load(sr)
+            End Using
+        End If
+
+        For ii = 0 To PfPathArray.GetUpperBound(0)
+            If PfUpdateArray(ii) Then
+                For Each f As String In Directory.GetFiles(PhotoFolderLink, ii & ".*")
+                    File.Delete(f)
+                Next
+                If File.Exists(StringFolderLink & "\" & ii & ".png") Then File.Delete(StringFolderLink & "\" & ii & ".png")
+                Dim node As Xml.XmlNode = xmlDoc.SelectSingleNode("//PFrameData[@name='" & ii & "']")
+                If node IsNot Nothing Then node.ParentNode.RemoveChild(node)
+                If PfPathArray(ii) <> "" Then
+                    Dim isPng As Boolean = (Path.GetExtension(PfPathArray(ii)).ToLower = ".png")
+                    PfPathArray(ii) = PhotoFolderLink & "\" & ii & IIf(isPng, ".png", ".jpg")
+                    Using fs As New FileStream(PfPathArray(ii), FileMode.Create)
+                        PicBox(ii).Image.Save(fs, IIf(isPng, Imaging.ImageFormat.Png, Imaging.ImageFormat.Jpeg))
+                    End Using
+                End If
+            End If
+        Next
+
+        If xmlDoc.DocumentElement IsNot Nothing Then xmlDoc.Save(PFrameXmlLink)
 
     End Sub
 

@@ -31,6 +31,10 @@ Public Class frmPhotoFrame2
 
 
     End Sub
+    'フォトフレームの写真のパスと現在の番号から（コメントなし）
+    Public Sub New(ByVal pathLink() As String, ByVal CurIdx As Integer)
+        Me.New(pathLink, New String(9) {})
+    End Sub
     ''' <summary>
     ''' The value is -1 on cancel, otherwise the clicked slot from 0 to 9.
     ''' </summary>

@@ -182,7 +182,7 @@ Public Class frmSizeChange
     ''' </summary>
     Public Sub StatusStrip2_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) _
         Handles StatusStrip2.Paint
-        Call New TALNOREL_ClassLibrary.Gradation().ControlGradation(StatusStrip1, e.Graphics, BaseMiddleColor, BaseLightColor, SystemColors.Control, 1)
+        Call New TALNOREL_ClassLibrary.Gradation().ControlGradation(StatusStrip2, e.Graphics, BaseMiddleColor, BaseLightColor, SystemColors.Control, 1)
     End Sub
 
 

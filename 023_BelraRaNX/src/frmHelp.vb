@@ -39,7 +39,6 @@ Public Class frmHelp
         g = e.Graphics
         ' PictureBox1 stays hidden and only supplies this image, stretched over the whole form.
         g.DrawImage(PictureBox1.Image, 0, 0, Me.Width, Me.Height)
-        g.Dispose()
     End Sub
 
     Private Sub Label2_Click(sender As Object, e As System.EventArgs) Handles Label2.Click
