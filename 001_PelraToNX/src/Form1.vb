@@ -227,7 +227,7 @@ Public Class Form1
             Handles StatusStrip1.MouseDown, Panel1.MouseDown, PictureBox1.MouseDown, Panel2.MouseDown, PictureBox2.MouseDown, Panel3.MouseDown, PictureBox3.MouseDown
         ' A Hand cursor also marks that a drag is in progress. MouseMove moves the window only
         ' while it is set, and MouseUp clears it.
-        If Me.Cursor = Cursors.Default OrElse Me.Cursor = Cursors.IBeam Then
+        If (Me.Cursor = Cursors.Default OrElse Me.Cursor = Cursors.IBeam) AndAlso Not (TypeOf sender Is PictureBox AndAlso (sender.Width > sender.Parent.Width OrElse sender.Height > sender.Parent.Height)) Then
             If ((e.Button And MouseButtons.Left) = MouseButtons.Left) Then
                 'マウスポインタの位置を記憶する
                 mousePoint = New Point(e.X, e.Y)
@@ -238,7 +238,7 @@ Public Class Form1
     Private Sub Panel_MouseMove(sender As Object, e As MouseEventArgs) _
             Handles StatusStrip1.MouseMove, Panel1.MouseMove, PictureBox1.MouseMove, Panel2.MouseMove, PictureBox2.MouseMove, Panel3.MouseMove, PictureBox3.MouseMove
         ' The window moves by the pointer's offset from where the button was pressed.
-        If ((e.Button And MouseButtons.Left) = MouseButtons.Left) AndAlso Me.Cursor = Cursors.Hand Then
+        If ((e.Button And MouseButtons.Left) = MouseButtons.Left) AndAlso Me.Cursor = Cursors.Hand AndAlso mousePoint <> Point.Empty Then
             'マウスが動いた距離を計算し、ウィンドウを移動する
             Me.SetDesktopLocation( _
                 Me.Left + e.X - mousePoint.X, _
@@ -307,7 +307,7 @@ Public Class Form1
             Handles PictureBox1.MouseDown, PictureBox2.MouseDown, PictureBox3.MouseDown
         Dim PBox1 As PictureBox = CType(sender, PictureBox)
 
-        If Me.Cursor = Cursors.Default Then
+        If Me.Cursor = Cursors.Default OrElse Me.Cursor = Cursors.IBeam Then
             If ((e.Button And MouseButtons.Left) = MouseButtons.Left) Then
                 ' Scrolling inside the picture starts only when it is larger than its panel.
                 If PBox1.Width > PBox1.Parent.Width OrElse PBox1.Height > PBox1.Parent.Height Then
