@@ -110,6 +110,27 @@ Public Class BrineDorTests
     End Sub
 
     <Fact>
+    Public Sub OnePointHelpOfTheTrimmingWindow()
+        NewRoot()
+        Dim errs As New List(Of Exception), helpText As String = ""
+        Dim onError As Threading.ThreadExceptionEventHandler = Sub(s, e) errs.Add(e.Exception)
+        AddHandler Application.ThreadException, onError
+        OnShown(Of frmTrimming)(Sub(t)
+                                    Raise(t.TsOnePoint, "OnMouseEnter", EventArgs.Empty)
+                                    Pump(600)
+                                    helpText = Application.OpenForms.OfType(Of frmHelp)().First().Label2.Text
+                                    Raise(t.TsOnePoint, "OnMouseLeave", EventArgs.Empty)
+                                End Sub)
+        Dim w As New frmTrimming(Picture(100, 100, Color.Red))
+        RemoveHandler Application.ThreadException, onError
+        Assert.Null(Failure)
+        Assert.Empty(errs)                                   'the shaped popup paints
+        Assert.StartsWith("◆写真から気に入った部分だけを切り取りたい", helpText)
+        Assert.False(w.updateLink)
+        w.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub AdjustContrastOfAPhoto()
         NewRoot()
         OnShown(Of frmBrightDark)(Sub(b)

@@ -123,7 +123,6 @@ Public Class frmHelp
         gp.CloseFigure()
         Dim region As New Region(gp)
         Me.Region = region
-        region.Dispose()
         gp.Dispose()
     End Sub
 
