@@ -157,9 +157,12 @@ Public Class SyviLiaTests
     End Sub
 
     <Fact>
-    Public Sub WordFromTheWordStoreIsInsertedAtTheCaret()
+    Public Sub WordAndFaceMarkAreInsertedAtTheCaret()
         Dim root = NewMemoRoot()
         WriteMemo(root & "MemoFolder/m.dat", "")
+        IO.File.WriteAllText(root & "faceXmlFile.xml", "<?xml version=""1.0"" encoding=""shift_jis""?><顔文字Root>" &
+            "<faceData><顔文字>(^_^)</顔文字><読み>えがお</読み><表示>True</表示></faceData>" &
+            "<faceData><顔文字>(T_T)</顔文字><読み>なみだ</読み><表示>False</表示></faceData></顔文字Root>", Encoding.GetEncoding("Shift_JIS"))
         IO.File.WriteAllText(root & "wordXmlFile.xml", "<?xml version=""1.0"" encoding=""shift_jis""?><WordRoot><Word>Hello</Word></WordRoot>", Encoding.GetEncoding("Shift_JIS"))
         RunMemo(Sub(f)
                     ClickNode(f, FindNode(f.TreeView1.Nodes, "m"))
@@ -168,8 +171,41 @@ Public Class SyviLiaTests
                     f.tsWordInsert.ShowDropDown()
                     f.tsWordInsert.DropDownItems(0).PerformClick()
                     Assert.Contains("Hello", f.RichTextBox1.Text)
+                    f.tsFaceMark.ShowDropDown()
+                    Assert.Equal(1, f.tsFaceMark.DropDownItems.Count)       'the hidden face is left out
+                    f.tsFaceMark.DropDownItems(0).PerformClick()
+                    Assert.Contains("(^_^)", f.RichTextBox1.Text)
                 End Sub)
         Assert.Contains("Hello", ReadMemo(root & "MemoFolder/m.dat"))
+    End Sub
+
+    ' The picture items open only for one picture file on the clipboard, and a paste returns (Mono's
+    ' RichTextBox takes no bitmap paste and its clipboard does not hand the image back, so no picture
+    ' can be seen in the memo here).
+    <Fact>
+    Public Sub PicturePasteIsOfferedOnlyForOnePictureFile()
+        Dim root = NewMemoRoot()
+        WriteMemo(root & "MemoFolder/m.dat", "x")
+        Dim png = Path.Combine(root.TrimEnd("\"c), "p.png")
+        Dim txt = Path.Combine(root.TrimEnd("\"c), "t.txt")
+        Using b As New Bitmap(300, 200)
+            b.Save(png, Imaging.ImageFormat.Png)
+        End Using
+        IO.File.WriteAllText(txt, "x")
+        RunMemo(Sub(f)
+                    ClickNode(f, FindNode(f.TreeView1.Nodes, "m"))
+                    'a file copied in the file manager
+                    Clipboard.SetDataObject(New DataObject(DataFormats.FileDrop, New String() {txt}))
+                    Raise(f.ContextMenuStrip2, "OnOpening", New ComponentModel.CancelEventArgs)
+                    Assert.False(f.cmPhotoPaste1.Enabled)
+                    Clipboard.SetDataObject(New DataObject(DataFormats.FileDrop, New String() {png}))
+                    Raise(f.ContextMenuStrip2, "OnOpening", New ComponentModel.CancelEventArgs)
+                    Assert.True(f.cmPhotoPaste1.Enabled)
+                    Dim sw = Stopwatch.StartNew()
+                    f.cmPhotoPaste1.PerformClick()
+                    Assert.True(sw.ElapsedMilliseconds < 5000)                'the wait for the clipboard ends
+                    Assert.Empty(Messages)
+                End Sub)
     End Sub
 
     <Fact>
@@ -261,6 +297,19 @@ Public Class SyviLiaTests
                     saved = ReadMemo(root & "MemoFolder/日誌.dat")
                 End Sub)
         Assert.Equal("new", saved)
+    End Sub
+
+    <Fact>
+    Public Sub OnePointHelpOpensOverItsButton()
+        NewMemoRoot()
+        RunMemo(Sub(f)
+                    Raise(f.tsOnePoint, "OnMouseEnter", EventArgs.Empty)
+                    Pump(100)
+                    Dim help = Application.OpenForms.OfType(Of Memo.frmHelp)().FirstOrDefault()
+                    Assert.NotNull(help)
+                    Assert.StartsWith("★徒然メモ", help.Label1.Text)
+                    help.Close()
+                End Sub)
     End Sub
 
     ' Rules: a name of digits only or with a path character is refused and the file keeps its name.
