@@ -13,7 +13,7 @@ Imports WelroZo.NX
 ''' </summary>
 Public Class frmFaceMarkAdd
     Private LoadSw As Boolean = False
-    Private OyaForm As TorbeRa.NX.Form1
+    Private OyaForm As Object
     ''' <summary>
     ''' Read in Shown and written back only by FaceDataSaveSub, which rebuilds the whole file from
     ''' the panels.

@@ -63,8 +63,8 @@ Public Class frmOneTouchFont
         CommonInitializeSub(Me)
 
         'フォームの位置復元
-        Me.Left = CType(GetSetting(appname:="TorbeRa.NP", section:="OneTouchFont", key:="MeLeft", defaultValue:=CStr(Me.Left)), Integer)
-        Me.Top = CType(GetSetting(appname:="TorbeRa.NP", section:="OneTouchFont", key:="MeTop", defaultValue:=CStr(Me.Top)), Integer)
+        Me.Left = CType(GetSetting(appname:="TorbeRa.NP", section:="OneTouchFont", key:="MeLeft", Default:=CStr(Me.Left)), Integer)
+        Me.Top = CType(GetSetting(appname:="TorbeRa.NP", section:="OneTouchFont", key:="MeTop", Default:=CStr(Me.Top)), Integer)
 
         'コントロール配列の作成
         ControlArrayCreateSub()
@@ -91,19 +91,19 @@ Public Class frmOneTouchFont
 
         'フォントデータの取得
         FontData1 = GetSetting(appname:="TorbeRa.NP", section:="OneTouchFont", key:="Font1",
-            defaultValue:=fontName1 & "/" & CStr(fontSize1) & "/0/0/0/0/" & CStr(ColorTranslator.ToWin32(Color.Black))).Split("/"c)
+            Default:=fontName1 & "/" & CStr(fontSize1) & "/0/0/0/0/" & CStr(ColorTranslator.ToWin32(Color.Black))).Split("/"c)
         ' The saved string is split on "/" and copied field by field into row 0. It must have no
         ' more than seven fields, since an eighth would index past FontData's upper bound of 6.
         For n As Integer = 0 To FontData1.GetUpperBound(0)
             FontData(0, n) = FontData1(n)
         Next
         FontData2 = GetSetting(appname:="TorbeRa.NP", section:="OneTouchFont", key:="Font2",
-            defaultValue:=fontName1 & "/" & CStr(fontSize1) & "/0/0/0/0/" & CStr(ColorTranslator.ToWin32(Color.Black))).Split("/"c)
+            Default:=fontName1 & "/" & CStr(fontSize1) & "/0/0/0/0/" & CStr(ColorTranslator.ToWin32(Color.Black))).Split("/"c)
         For n As Integer = 0 To FontData2.GetUpperBound(0)
             FontData(1, n) = FontData2(n)
         Next
         FontData3 = GetSetting(appname:="TorbeRa.NP", section:="OneTouchFont", key:="Font3",
-            defaultValue:=fontName1 & "/" & CStr(fontSize1) & "/0/0/0/0/" & CStr(ColorTranslator.ToWin32(Color.Black))).Split("/"c)
+            Default:=fontName1 & "/" & CStr(fontSize1) & "/0/0/0/0/" & CStr(ColorTranslator.ToWin32(Color.Black))).Split("/"c)
         For n As Integer = 0 To FontData3.GetUpperBound(0)
             FontData(2, n) = FontData3(n)
         Next

@@ -723,6 +723,7 @@ Public Class frmPhotoKeyWordAdd
 
             '要素（Element）の作成
             Dim xItem As XmlElement = xmlDoc.CreateElement("Data")
+            xItem.SetAttribute("位置", (i + 1).ToString)
 
             '要素へのテキストの追加
             Dim xText As XmlText = xmlDoc.CreateTextNode(FlowLayoutPanel1.Controls(i).Text)

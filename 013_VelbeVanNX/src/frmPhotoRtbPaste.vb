@@ -12,10 +12,10 @@ Public Class frmPhotoRtbPaste
     Dim OyaFormSave As Form '親フォーム名称変数
     Dim OyaIdSave As String '親フォームID変数
     '該当するフォームのみオブジェクト化
-    Dim OyaForm1 As TorbeRa.NX.Form1
-    Dim OyaForm2 As frmStrTemplate
-    Dim OyaForm3 As SyviLia.NX.Form1
-    Dim OyaForm4 As WelroZo.NX.Form1
+    Dim OyaForm1 As Object
+    Dim OyaForm2 As Object
+    Dim OyaForm3 As Object
+    Dim OyaForm4 As Object
     Dim kakudo As Integer ' 角度設定
     Dim SizeFlag As Integer
     Dim orgImgData As Image '元の写真
@@ -197,7 +197,7 @@ Public Class frmPhotoRtbPaste
                 Dim w As Object
                 ' w is Object, so updateLink and imageLink are resolved only at run time. A
                 ' renamed member fails when clicked, not when compiled.
-                w = New frmTrimming(0, 0, photoImage, False)
+                w = Activator.CreateInstance(Reflection.Assembly.Load("BrineDor.NX").GetType("BrineDor.NX.frmTrimming"), 0, 0, photoImage, False)
                 If w.updateLink Then
                     photoImage = w.imageLink
                     Call PhotoDrawSub() '描画
@@ -205,7 +205,7 @@ Public Class frmPhotoRtbPaste
             Case "TsBrightDark"
                 '画質調整
                 Dim w As Object
-                w = New frmBrightDark(photoImage)
+                w = Activator.CreateInstance(Reflection.Assembly.Load("BrineDor.NX").GetType("BrineDor.NX.frmBrightDark"), photoImage)
                 If w.updateLink Then
                     photoImage = w.imageLink
                     Call PhotoDrawSub() '描画

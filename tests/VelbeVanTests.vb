@@ -1,0 +1,204 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Xml
+Imports Xunit
+Imports VelbeVan.NX
+
+' In the role of the main window (012 Form1) for 011/013/014: the members those forms reach late-bound (issue 5 §3e).
+Public Class MainWindowRole
+    Inherits Form
+    Public ActiveCtl As RichTextBox
+    Public Body1 As New RichTextBox With {.Name = "Body1"}
+    Public tsStrTemplate As New ToolStripButton, tsIconImageAdd As New ToolStripButton, tsFaceMarkAdd As New ToolStripButton
+    Public tsWordStoreAdd As New ToolStripButton, mnWordStoreAdd As New ToolStripMenuItem
+    Public tsPhotoPaste As New ToolStripDropDownButton
+    Public ModeLessCalls As New List(Of Boolean), WeatherEdits As Integer
+    Public Sub New()
+        Controls.Add(Body1)
+        ActiveCtl = Body1
+    End Sub
+    Public Sub ModeLessCtrSub(ByVal bool As Boolean)
+        ModeLessCalls.Add(bool)
+    End Sub
+    Public Sub WeatherMarkAndKionEditSub_Form1()
+        WeatherEdits += 1
+    End Sub
+End Class
+
+Public Module Drive
+    ' Raises a control's protected On<Event> (for handlers attached with AddHandler to Click/MouseClick).
+    Public Sub Raise(c As Object, evName As String, e As EventArgs)
+        c.GetType().GetMethod("On" & evName, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+    ' A click on a tool strip or menu item as the strip's ItemClicked handlers receive it.
+    Public Sub ClickItem(item As ToolStripItem)
+        Raise(item.Owner, "ItemClicked", New ToolStripItemClickedEventArgs(item))
+    End Sub
+    Public Function LeftClick() As MouseEventArgs
+        Return New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)
+    End Function
+    Public Function ReadXml(file As String) As XmlDocument
+        Dim d As New XmlDocument
+        Using sr As New StreamReader(file, Text.Encoding.GetEncoding("shift_jis"))
+            d.Load(sr)
+        End Using
+        Return d
+    End Function
+End Module
+
+' 013 VelbeVan.NX: face mark panel, word store, one-touch fonts, photo paste, photo keywords.
+Public Class VelbeVanTests
+    <Fact>
+    Public Sub FaceMarkPanelAddsSavesAndInsertsMarks()      'O4
+        Dim root = NewRoot()
+        Dim xml = root & "faceXmlFile.xml"
+        File.WriteAllText(xml, "<?xml version='1.0' encoding='shift_jis'?><顔文字Root><faceData><顔文字>(^^)</顔文字><読み>えがお</読み><表示>True</表示><Color>255</Color></faceData>" &
+                          "<faceData><顔文字>(;_;)</顔文字><読み>なき</読み><表示>False</表示><Color>0</Color></faceData></顔文字Root>", Text.Encoding.GetEncoding("shift_jis"))
+        Using main As New MainWindowRole
+            main.Show()
+            OnShown(Of frmFaceMarkInput)(Sub(i)
+                                             i.TextBox1.Text = "(*_*)"
+                                             i.TextBox2.Text = "びっくり"
+                                             i.OkBtn.PerformClick()
+                                         End Sub, True)
+            Dim f As New frmFaceMarkAdd(main, xml)
+            f.Show(main)
+            Pump(300)
+            Assert.True(main.tsFaceMarkAdd.Checked)
+            Assert.Equal(2, f.FlowLayoutPanel1.Controls.Count)
+            'a click on an enabled mark inserts it into the diary box in its colour
+            Raise(f.FlowLayoutPanel1.Controls(0).Controls(1), "Click", LeftClick())
+            Assert.Equal("(^^)", main.Body1.Text)
+            'the context menu's add item opens frmFaceMarkInput
+            ClickItem(f.ContextMenuStrip1.Items("FaceMarkAdd"))
+            Pump(300)
+            Assert.Equal(3, f.FlowLayoutPanel1.Controls.Count)
+            ClickItem(f.tsSave)
+            Pump(200)
+            Assert.Null(Failure)
+            Assert.False(main.tsFaceMarkAdd.Checked)
+        End Using
+        Assert.Equal(3, ReadXml(xml).DocumentElement.ChildNodes.Count)
+        Dim fc As New clsFaceMark          'the main window's menu shows the enabled marks only
+        fc.FaceXmlFileRead(xml)
+        Assert.Equal({"(^^)", "(*_*)"}, fc.FaceMarkString)
+        Assert.Equal({"えがお", "びっくり"}, fc.FaceMarkYomi)
+        Assert.Equal(Color.Red.ToArgb, fc.FaceMarkColor(0).ToArgb)
+    End Sub
+
+    <Fact>
+    Public Sub WordStoreReordersAndSavesWords()         'O5
+        Dim root = NewRoot()
+        Dim xml = root & "wordXmlFile.xml"
+        File.WriteAllText(xml, "<?xml version='1.0' encoding='shift_jis'?><単語ストアRoot><単語Data 位置=""1"">朝</単語Data><単語Data 位置=""2"">夜</単語Data></単語ストアRoot>", Text.Encoding.GetEncoding("shift_jis"))
+        Using main As New MainWindowRole
+            main.Show()
+            Dim f As New frmWordStore(main, xml)
+            f.Show(main)
+            Pump(300)
+            Assert.Equal(3, f.DataGridView1.RowCount)
+            Raise(f.DataGridView1, "CellContentClick", New DataGridViewCellEventArgs(0, 1))
+            ClickItem(f.tsUpBtn)
+            ClickItem(f.tsSave)
+            Pump(200)
+            Assert.Null(Failure)
+            Assert.False(f.Visible)
+        End Using
+        Dim ws As New clsWordStore
+        ws.WordXmlFileRead(xml)
+        Assert.Equal({"夜", "朝"}, ws.rWordString)
+    End Sub
+
+    <Fact>
+    Public Sub OneTouchFontSavesThePresets()            'O6
+        NewRoot()
+        SaveSetting("TorbeRa.NP", "StartUp", "fontName1", "Sans")
+        SaveSetting("TorbeRa.NP", "StartUp", "fontSize1", "10")
+        DeleteAll("OneTouchFont")
+        OnShown(Of frmOneTouchFont)(Sub(f)
+                                        f.BBtn_0.PerformClick()
+                                        f.SaveBtn.PerformClick()
+                                    End Sub)
+        Dim fc = New frmOneTouchFont
+        fc.Dispose()
+        Assert.Null(Failure)
+        Assert.Equal("Sans/10/1/0/0/0/0", GetSetting("TorbeRa.NP", "OneTouchFont", "Font1"))
+        Assert.Equal("Sans/10/0/0/0/0/0", GetSetting("TorbeRa.NP", "OneTouchFont", "Font2"))
+    End Sub
+
+    <Fact>
+    Public Sub PhotoPasteInsertsThePhotoAtTheChosenSize()   'O7
+        NewRoot()
+        Using main As New MainWindowRole, img As New Bitmap(400, 300)
+            main.Show()
+            Dim f As New frmPhotoRtbPaste(main, "Main", img)
+            f.Show(main)
+            Pump(300)
+            Assert.Equal(60, f.PictureBox1.Height)
+            Assert.Equal(80, f.PictureBox1.Width)
+            Assert.False(main.tsPhotoPaste.Enabled)
+            f.MiddleButton.PerformClick()
+            Pump(200)
+            Assert.Null(Failure)
+            Assert.True(f.IsDisposed)
+            Assert.Equal({False, True}, main.ModeLessCalls)
+            Assert.True(main.tsPhotoPaste.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TopicsRefuseAPhotoAndTheDialogStaysOpen()
+        NewRoot()
+        Using main As New MainWindowRole, img As New Bitmap(40, 80)
+            main.Show()
+            main.ActiveCtl = New RichTextBox With {.Name = "Topics1"}
+            Dim f As New frmPhotoRtbPaste(main, "Main", img)
+            f.Show(main)
+            Pump(300)
+            Assert.Equal(60, f.PictureBox1.Width)      'the shorter side gets the size
+            f.SmallButton.PerformClick()
+            Pump(200)
+            Assert.Contains("トピックスには貼り付けできません", Messages)
+            Assert.True(f.Visible)
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub KeywordsAddedInOneFormAreReadByTheOther()     'O8
+        Dim root = NewRoot()
+        Dim xml = root & "PhotoKeywordXmlFile.xml"
+        File.WriteAllText(xml, "<?xml version='1.0' encoding='shift_jis'?><写真キーワードRoot></写真キーワードRoot>", Text.Encoding.GetEncoding("shift_jis"))
+        SaveSetting("TorbeRa.NP", "PhotoKeyword", "xmlFilePath", xml)
+        OnShown(Of frmPhotoKeyWordInput)(Sub(i)
+                                             i.TextBox1.Text = "海"
+                                             i.OkBtn.PerformClick()
+                                         End Sub, True)
+        OnShown(Of frmPhotoKeyWordAdd)(Sub(f)
+                                           ClickItem(f.ContextMenuStrip1.Items("KeyWordAdd"))
+                                           Pump(300)
+                                           ClickItem(f.tsSave)
+                                       End Sub, True)
+        Dim p As New frmPhotoKeyWordAdd           'as 014 frmVideoList.KeywordBtn and 007 frmComment open it
+        p.ShowDialog()
+        p.Dispose()
+        Assert.Null(Failure)
+        Dim d = ReadXml(xml)
+        Assert.Equal("海", d.DocumentElement.FirstChild.InnerText)
+        Assert.Equal("1", CType(d.DocumentElement.FirstChild, XmlElement).GetAttribute("位置"))
+        Dim rows As Integer = 0
+        OnShown(Of frmPhotoKeyword)(Sub(k) rows = k.DataGridView1.RowCount)
+        Dim g As New frmPhotoKeyword
+        g.Dispose()
+        Assert.Null(Failure)
+        Assert.Equal(2, rows)                     'the keyword and the new-row line
+        Assert.Empty(Messages)
+    End Sub
+
+    Private Sub DeleteAll(section As String)
+        Try
+            DeleteSetting("TorbeRa.NP", section)
+        Catch ex As Exception
+        End Try
+    End Sub
+End Class
