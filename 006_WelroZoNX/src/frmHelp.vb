@@ -75,7 +75,6 @@ Public Class frmHelp
         g.DrawArc(p, Me.Width - XY, Me.Height - XY - 2, XY, XY, 0, 90)
         g.DrawLine(p, Me.Width - 2, Me.Height - 0, Me.Width - 2, 0)
         p.Dispose()
-        g.Dispose()
     End Sub
 
     Private Sub Label2_Click(sender As Object, e As EventArgs) Handles Label2.Click

@@ -54,6 +54,7 @@ Module mdメイン
         ' This path is read from the diary application's registry key, not this tool's own.
         TALNOREL_Path = GetSetting("TorbeRa.NP", "Startup", "PATH", "")
         phraseOpenKey = GetSetting("WelroZo.NP", "Startup", "phraseOpenKey", "")
+        AreaCtr = CInt(GetSetting("WelroZo.NP", "Startup", "AreaCtr", "5"))
         ' Caps AreaCtr at 20, the slot count of RichTextBox1 and mLabel1.
         If AreaCtr > 20 Then AreaCtr = 20
         fontName1 = GetSetting("WelroZo.NP", "Startup", "fontName1", "MS UI Gothic")
