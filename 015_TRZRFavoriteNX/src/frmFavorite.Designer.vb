@@ -1,3 +1,4 @@
+Namespace Global.TorbeRaPopup.NX
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmFavorite
     Inherits System.Windows.Forms.Form
@@ -430,3 +431,4 @@ Partial Class frmFavorite
     Friend WithEvents Label6 As Label
     Friend WithEvents Label7 As Label
 End Class
+End Namespace

@@ -7,6 +7,7 @@ Imports TorbeRaPopup.NX
 Imports System.Text
 Imports System.IO
 
+Namespace Global.TorbeRaPopup.NX
 ''' <summary>
 ''' Favorites window: files the diary date and page passed in through argDate and argTab into a
 ''' folder tree, which is loaded from and saved to favoriteXmlFile.xml.
@@ -66,6 +67,14 @@ Public Class frmFavorite
     Public WriteOnly Property argTab() As Integer
         Set(ByVal 値 As Integer)
             crTab = 値
+        End Set
+    End Property
+
+    'その日のトピックス（コメントをつけて登録する時の初期値）
+    Dim crTopics As String = ""
+    Public WriteOnly Property argTopics() As String
+        Set(ByVal 値 As String)
+            crTopics = 値
         End Set
     End Property
 
@@ -205,6 +214,7 @@ Public Class frmFavorite
             ("Software\VB And VBA Program Settings\TorbeRa.NP\Favorite", True)
         ' These values sit in the same key that SaveSetting uses for the
         ' "TorbeRa.NP"/"Favorite" settings. With False, a value that is absent is not an error.
+        If regkey1 IsNot Nothing Then
         regkey1.DeleteValue("Handle", False)
         regkey1.DeleteValue("Date_Page", False)
         regkey1.DeleteValue("Left", False)
@@ -212,6 +222,7 @@ Public Class frmFavorite
 
         'キーを閉じる
         regkey1.Close()
+        End If
 
         'お気に入りファイルの緊急用のバックアップファイルを削除する
         If File.Exists(favoriteXmlBackupFile) = True Then
@@ -408,7 +419,7 @@ Public Class frmFavorite
         Y = Cursor.Position.Y - 170
         If Y < 0 Then Y = 0
         ' InputBox returns "" on Cancel, which ends at the "not registered" message below.
-        memo = Trim(InputBox("お気に入りに登録する日記のコメントを入力して下さい", "コメントの入力", "", X, Y))
+        memo = Trim(InputBox("お気に入りに登録する日記のコメントを入力して下さい", "コメントの入力", crTopics, X, Y))
         memo = Replace(memo, "&", "&")
         memo = Replace(memo, "<", "<")
         memo = Replace(memo, ">", ">")
@@ -1050,3 +1061,4 @@ Public Class frmFavorite
     End Sub
 
 End Class
+End Namespace

@@ -12,7 +12,7 @@ Public Class Form1
 #Region "変数定義..."
     Public WriteOnly Property argKubun As Integer
         Set(ByVal value As Integer)
-            DataType = value
+            DataType = IIf(value = 7 OrElse value = 8, 3, value)   '7=メイン画面の日付一覧、8=全文検索：日付一覧(3)と同じ
         End Set
     End Property
     Private DataType As Integer
@@ -49,7 +49,7 @@ Public Class Form1
     End Property
     Private TabControlFlag As Integer  '1＝TabControl1、3=GroupBox2
     Private FirstDate As Date
-    Private popupDate As Date
+    Public popupDate As Date
     Private popupPage As Integer
     Private popupComment As String
     Private DateArray() As Date
@@ -62,18 +62,18 @@ Public Class Form1
             DateIdx = Array.IndexOf(DateArray, popupDate)
         End Set
     End Property
-    Public WriteOnly Property argTableView As frmTableView
-        Set(ByVal value As frmTableView)
+    Public WriteOnly Property argTableView As Object
+        Set(ByVal value As Object)
             FmTableView = value
         End Set
     End Property
-    Public WriteOnly Property argBatchView As frmBatchView
-        Set(ByVal value As frmBatchView)
+    Public WriteOnly Property argBatchView As Object
+        Set(ByVal value As Object)
             FmBatchView = value
         End Set
     End Property
-    Public WriteOnly Property argWeatherView As frmWeatherView
-        Set(ByVal value As frmWeatherView)
+    Public WriteOnly Property argWeatherView As Object
+        Set(ByVal value As Object)
             FmWeatherView = value
         End Set
     End Property
@@ -697,6 +697,7 @@ Public Class Form1
         RichTextBox1.Visible = False
         PageSetSub()
         TopicsAndHonbunEditSub1() '//状態の本文指定
+        SearchStringHighlightSub()
         RichTextBox1.Visible = True
         RichTextBox1.SelectionStart = 0
 
@@ -1104,7 +1105,7 @@ Public Class Form1
         End If
     End Sub
     Private Sub LinkDataHensyuSub(ByRef mee As Form, ByRef LinkUmuFlag As Boolean, ByVal Hizuke As DateTime, ByRef tTip As ToolTip)
-        Call New CyriBex.NX.clsFileLinkReadAndDisp().FileLinkReadAndDisp(mee, tTip, LinkLabel1, Hizuke.ToString("yyyyMMdd"), linkFolder)
+        Call New CyriBex.NX.clsFileLinkReadAndDisp().FileLinkReadAndDisp(Hizuke.ToString("yyyyMMdd"), LinkLabel1, LinkIcon1, tTip, linkFolder)
         LinkUmuFlag = False
 
         For ii As Integer = 0 To 2

@@ -59,7 +59,7 @@ namespace TorbeRaPopup.NX
         private void FrmFavTitle_Load(object sender, EventArgs e)
         {
             DarkMode objs = new DarkMode();
-            objs.ControlDarkMode(Module1.DarkMode, this, Module1.BaseMiddleColor, Module1.BaseMiddleColor2, ref Module1.BaseLightColor);
+            objs.ControlDarkMode(Module1.DarkMode, this, Module1.BaseMiddleColor, Module1.BaseMiddleColor2, Module1.BaseLightColor);
             // The form opens 20 DPI-scaled pixels up and to the left of the cursor. For example, a
             // perDPIX of 1.5 gives 30 pixels.
             Location = new Point(Conversions.ToInteger(Math.Round(Cursor.Position.X - Conversions.ToSingle("20") * Module1.perDPIX)), Conversions.ToInteger(Math.Round(Cursor.Position.Y - Conversions.ToSingle("20") * Module1.perDPIY)));
@@ -111,7 +111,7 @@ namespace TorbeRaPopup.NX
         {
             var Gradation = new Gradation();
             object argobj = this;
-            Gradation.ControlGradation(ref argobj, e.Graphics, Module1.BaseMiddleColor2, Module1.BaseLightColor, SystemColors.Control, 3);
+            Gradation.ControlGradation(argobj, e.Graphics, Module1.BaseMiddleColor2, Module1.BaseLightColor, SystemColors.Control, 3);
         }
 
         private void FrmFavTitle_Shown(object sender, EventArgs e)
