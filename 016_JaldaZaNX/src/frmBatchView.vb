@@ -495,6 +495,7 @@ Public Class frmBatchView
                     ' argPage is the page index, so column 1 maps to page 0.
                     FmPopup = New FrmPopup With {
                     .argKubun = 5,
+                    .argBatchView = Me,
                     .argDate = curYYMMDD,
                     .argPage = info.ColumnIndex - 1
                         }
@@ -538,6 +539,7 @@ Public Class frmBatchView
     '　Name：　FmPopup_FormClosed
     '-------------------------------------------------------------------------------
     Private Sub FmPopup_FormClosed(sender As Object, e As FormClosedEventArgs)
+        If FmPopup Is Nothing Then Exit Sub     'ポップアップ側（argTableView 等を受けた FrmPopup の FormClosing）で後始末済み
         ' ColIdx and RowIdx still point at the open cell here, so the cell can be whitened before
         ' they return to -1.
         DataGridViewEx1(ColIdx, RowIdx).Style.BackColor = Color.White

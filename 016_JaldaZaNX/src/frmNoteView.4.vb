@@ -488,7 +488,7 @@ Partial Public Class frmNoteView
         DataGridView1.Columns(0).Width = 60 * perDPIX
         DataGridView1.Columns(1).Width = 25 * perDPIX
 
-        DataGridView1.Columns(2).Width = 0 'このままだと全体が表示されないので幅を決めてしまう
+        DataGridView1.Columns(2).Width = DataGridView1.Columns(2).MinimumWidth 'このままだと全体が表示されないので幅を決めてしまう
         DataGridView1.Columns(2).FillWeight = 100 'このままだと全体が表示されないので幅を決めてしまう
 
         '行ヘッダの非表示

@@ -237,7 +237,7 @@ Partial Public Class frmNoteView
         wk01 = CType("" & togetu & "/1", Date)
         Dim dt2 As Date = DateAdd(DateInterval.Month, 1, CType(togetu & "/01", Date))
         ' The last day of the month is the first of the next month minus one day, giving 28 to 31.
-        Dim edz As Integer = Day(DateAdd(DateInterval.Day, CDbl(-1), dt2))
+        Dim edz As Integer = DateAndTime.Day(DateAdd(DateInterval.Day, CDbl(-1), dt2))
 
         DataGridView1.RowsDefaultCellStyle.Font = New System.Drawing.Font("メイリオ", 9)
 

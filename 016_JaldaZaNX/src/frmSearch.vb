@@ -27,7 +27,7 @@ Partial Public Class frmSearch
 
     ''' <summary>
     ''' The constructor shows the form modally, so New returns only after the window closes.
-    ''' strDateLink is read afterwards.
+    ''' DateLink and PageLink are read afterwards.
     ''' </summary>
     Public Sub New(ByRef argForm As Form, ByVal argString As String, ByRef argButton As ToolStripButton)
         InitializeComponent()
@@ -61,6 +61,12 @@ Partial Public Class frmSearch
     Private PgCtr As Integer
     Private curPage As Integer
     Private LinkDate As String
+    Private LinkPage As Integer                                'リンクページ（1から）
+    Public ReadOnly Property PageLink() As Integer
+        Get
+            Return LinkPage
+        End Get
+    End Property
     ''' <summary>
     ''' Sentinels that any real folder name replaces. A comparison on equal-width digit strings
     ''' orders them like numbers. dtFirstYYMM still at "999999" means no month folders were found.
@@ -86,7 +92,7 @@ Partial Public Class frmSearch
     Private ToolTipText2 As String = "印刷用のプレビュー画面を開く"
     Private ToolTipText3 As String = "検索結果をエディタで開く"
 
-    Public ReadOnly Property strDateLink() As String           'リンク日付
+    Public ReadOnly Property DateLink() As String           'リンク日付
         Get
             Return LinkDate
         End Get
@@ -944,7 +950,7 @@ NextDate:
                             ' "2016/02/29#3" gives 13.
                             cds.cbData = cds.lpData.Length + 1
                             ' メッセージを送る
-                            SendMessage(hWnd, &H9000, 0, cds)
+                            LinkDate = CDate(ClickDate).ToString("yyyy/MM/dd") : LinkPage = Combo2.SelectedIndex  '閉じた後に呼び出し元が DateLink/PageLink を読む
                         Case Else
                             CType(sender, ContextMenuStrip).Close()
                             MsgBox(Combo2.SelectedIndex & "ページ目が非表示のため入力画面を開くことができません", vbOKOnly + vbCritical, "徒然Diary.NX")
@@ -960,7 +966,7 @@ NextDate:
                     cds.lpData = CDate(ClickDate).ToString("yyyy/MM/dd") & "#1"
                     cds.cbData = cds.lpData.Length + 1
                     ' メッセージを送る
-                    SendMessage(hWnd, &H9000, 0, cds)
+                    LinkDate = CDate(ClickDate).ToString("yyyy/MM/dd") : LinkPage = 1
                 End If
                 ' The window closes after either branch, including after the message.
                 Me.Close()

@@ -1027,6 +1027,7 @@ Public Class frmTableView
                     RowIdx = yIdx
                     FmPopup = New TorbeRaPopup.NX.FrmPopup  '日記ポップアップウィンドウ
                     FmPopup.argKubun = 4
+                    FmPopup.argTableView = Me
                     FmPopup.argDate = Hizuke
                     FmPopup.argPage = TabControl1.SelectedIndex
 
@@ -1087,6 +1088,7 @@ Public Class frmTableView
 
     '（イベント処理）ポップアップウンドウがクローズしたときに発生するイベント
     Private Sub FmPopup_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+        If FmPopup Is Nothing Then Exit Sub     'ポップアップ側（argTableView 等を受けた FrmPopup の FormClosing）で後始末済み
 
         ' Read before ColIdx and RowIdx are reset below.
         Dim pt As Point = New Point(ColIdx, RowIdx)

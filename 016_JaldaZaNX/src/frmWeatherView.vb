@@ -51,7 +51,7 @@ Public Class frmWeatherView
         ' この呼び出しは、Windows フォーム デザイナで必要です。
         InitializeComponent()
         '-------------------------------------------
-        YYYYMM = argYYYYMM
+        YYYYMM = CDate(argYYYYMM).ToString("yyyy/MM")   '日付（メイン画面）も"yyyy/MM"（お天気入力）も受ける
         '-------------------------------------------
         CommonInitializeSub(Me)
         '-------------------------------------------
@@ -1062,6 +1062,7 @@ Public Class frmWeatherView
                 '----------------------------
                 FmPopup = New FrmPopup
                 FmPopup.argKubun = 6
+                FmPopup.argWeatherView = Me
                 FmPopup.argDate = CStr(CDate(objPictureBox.Tag))
                 FmPopup.argPage = 0
                 AddHandler FmPopup.FormClosed, AddressOf FmPopup_FormClosed
@@ -1102,6 +1103,7 @@ Public Class frmWeatherView
 
     End Sub
     Private Sub FmPopup_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+        If FmPopup Is Nothing Then Exit Sub     'ポップアップ側（argTableView 等を受けた FrmPopup の FormClosing）で後始末済み
         ' The popup was closed from its own window, so this removes the highlight of the selected
         ' day and re-enables the toolbar.
         Dim WData As Integer = WPosArray(WPicIdx)

@@ -1,0 +1,251 @@
+Imports System.IO
+Imports System.Reflection
+Imports Xunit
+Imports JaldaZa.NX
+
+' 016: ノート／マルチ／テーブル／バッチ／お天気ビューア、全文検索、エクスポート（V1-V7）。
+Public Class JaldaZaTests
+    ' 画面は Load の途中（DoEvents）から見えるので、表示が済んでから act を実行して閉じる
+    Friend Shared Sub AfterShown(Of T As Form)(act As Action(Of T))
+        OnShown(Of T)(Sub(f)
+                          Dim tm As New Timer With {.Interval = 300}
+                          AddHandler tm.Tick, Sub()
+                                                  tm.Stop()
+                                                  Try
+                                                      act(f)
+                                                  Catch ex As Exception
+                                                      Failure = ex
+                                                  End Try
+                                                  If Not f.IsDisposed Then f.Close()
+                                              End Sub
+                          tm.Start()
+                      End Sub, keepOpen:=True)
+    End Sub
+
+    Private Shared Function Fld(o As Object, name As String) As Object
+        Return o.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(o)
+    End Function
+    Private Shared Sub Handler(o As Object, name As String, ParamArray args() As Object)
+        o.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o, args)
+    End Sub
+
+    ' 保存／フォルダ選択ダイアログ（Mono の管理コードの画面）に path を入れて確定する
+    Private Shared Sub AnswerFileDialog(path As String)
+        Dim tm As New Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In New ArrayList(Application.OpenForms)
+                                    If f.GetType().FullName.Contains("DialogForm") AndAlso f.Visible Then
+                                        tm.Stop()
+                                        Dim tree = f.Controls.Cast(Of Control).FirstOrDefault(Function(c) c.GetType().Name = "FolderBrowserTreeView")
+                                        If tree IsNot Nothing Then
+                                            Dim fbd = tree.GetType().GetField("parentDialog", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(tree)
+                                            CType(fbd, FolderBrowserDialog).SelectedPath = path          'フォルダを選んだ状態
+                                        Else
+                                            f.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).Last().Text = path   'ファイル名の欄
+                                        End If
+                                        CType(f.AcceptButton, Button).PerformClick()
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+    End Sub
+
+    <Fact>
+    Public Sub NoteViewShowsTheWeekAndMonthAndItsSettingsAreReadBack()
+        Dim root = NewRoot()
+        SaveSetting("TorbeRa.NP", "NoteView", "noteViewYobi", "0")
+        PopupFavoriteTests.WriteDay(root, #2024/03/15#, "Hanami", "Cherry trees in full bloom.")
+        Dim dayText = "", gridText = "", firstDay = "", firstDayAfter = ""
+        AfterShown(Of frmNoteView)(Sub(f)
+                                    Dim rtb = CType(Fld(f, "RichTextBox2"), RichTextBox())
+                                    dayText = rtb(5).Text                    '日曜始まり：3/15(金)は6枚目
+                                    gridText = CStr(f.DataGridView1.Rows(14).Cells(2).Value)
+                                    firstDay = CType(Fld(f, "Label1"), Label())(0).Text
+                                    '設定：週の先頭を月曜日に
+                                    AfterShown(Of frmTool2)(Sub(t)
+                                                             t.Radio1_1.Checked = True
+                                                             t.tekiyoBtn.Enabled = True
+                                                             t.tekiyoBtn.PerformClick()
+                                                         End Sub)
+                                    PopupFavoriteTests.ClickItem(f.tsTool)
+                                End Sub)
+        Dim v As New frmNoteView("2024/03/15", 0)
+        Assert.Null(Failure)
+        Assert.Contains("Hanami", dayText)
+        Assert.Contains("full bloom", dayText)
+        Assert.Equal("Hanami", gridText)
+        Assert.StartsWith("3/10", firstDay)
+        AfterShown(Of frmNoteView)(Sub(f) firstDayAfter = CType(Fld(f, "Label1"), Label())(0).Text)
+        v = New frmNoteView("2024/03/15", 0)
+        Assert.StartsWith("3/11", firstDayAfter)            '保存した設定が次に開いた時に効く
+    End Sub
+
+    <Fact>
+    Public Sub MultiViewShowsTheSameDaysOfSeveralYears()
+        Dim root = NewRoot()
+        SaveSetting("TorbeRa.NP", "MultiView", "MultiViewRows", "1")
+        PopupFavoriteTests.WriteDay(root, #2024/03/15#, "", "Blossoms this year.")
+        PopupFavoriteTests.WriteDay(root, #2022/03/16#, "", "Blossoms two years ago.")
+        Dim rows = 0, thisYear = "", twoYearsAgo = "", nextStep = ""
+        AfterShown(Of frmMultiview)(Sub(f)
+                                     rows = f.CellRtb.GetLength(0)
+                                     thisYear = f.CellRtb(0, 0).Text
+                                     twoYearsAgo = f.CellRtb(2, 1).Text
+                                     PopupFavoriteTests.ClickItem(f.ToolStrip1.Items("TsNextY"))
+                                     nextStep = f.CellLabel(0, 0).Text
+                                 End Sub)
+        Dim v As New frmMultiview("2024/03/15", 0)
+        Assert.Null(Failure)
+        Assert.Equal(3, rows)
+        Assert.Contains("this year", thisYear)
+        Assert.Contains("two years ago", twoYearsAgo)
+        Assert.StartsWith("2025/3/15", nextStep)
+    End Sub
+
+    <Fact>
+    Public Sub TableViewListsTheDayAndItsPopupStepsThroughTheTable()
+        Dim root = NewRoot()
+        PopupFavoriteTests.WriteDay(root, #2024/03/15#, "", "Cherry trees in full bloom.")
+        PopupFavoriteTests.WriteDay(root, #2024/03/16#, "", "A rainy day.")
+        Dim cellText = "", popupDates As New List(Of String)
+        AfterShown(Of frmTableView)(Sub(f)
+                                     Dim col = Enumerable.Range(0, f.DataGridView1.ColumnCount \ 2).First(Function(c) f.DataGridView1.Columns(c * 2).HeaderText = "2024/3")
+                                     cellText = CStr(f.DataGridView1(col * 2 + 1, 14).Value)
+                                     Dim r = f.DataGridView1.GetCellDisplayRectangle(col * 2 + 1, 14, False)
+                                     Handler(f, "DataGridView1_MouseClick", f.DataGridView1, New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0))
+                                     Pump(800)
+                                     popupDates.Add(f.FmPopup.Label1.Text)
+                                     PopupFavoriteTests.ClickItem(f.FmPopup.tsNext)
+                                     popupDates.Add(f.FmPopup.Label1.Text & " " & f.FmPopup.RichTextBox1.Text)
+                                     f.FmPopup.Close()
+                                     Pump(200)
+                                     popupDates.Add(CStr(f.ToolStrip1.Enabled))
+                                 End Sub)
+        Dim v As New frmTableView("2024/03/15", 0)
+        Assert.Null(Failure)
+        Assert.Contains("full bloom", cellText)
+        Assert.Equal("2024/03/15", popupDates(0))
+        Assert.StartsWith("2024/03/16", popupDates(1))
+        Assert.Contains("rainy day", popupDates(1))
+        Assert.Equal("True", popupDates(2))
+    End Sub
+
+    <Fact>
+    Public Sub BatchViewListsDaysByPage()
+        Dim root = NewRoot()
+        PopupFavoriteTests.WriteDay(root, #2024/03/15#, "", "Cherry trees in full bloom.")
+        Dim row15 = "", row16 = "x"
+        AfterShown(Of frmBatchView)(Sub(f)
+                                     row15 = CStr(f.DataGridViewEx1(1, 14).Value)
+                                     row16 = CStr(f.DataGridViewEx1(1, 15).Value)
+                                 End Sub)
+        Dim v As New frmBatchView("2024/03")
+        Assert.Null(Failure)
+        Assert.Contains("full bloom", row15)
+        Assert.Equal("", If(row16, ""))
+    End Sub
+
+    <Fact>
+    Public Sub WeatherViewShowsTheMonthAndExportsItsDays()
+        Dim root = NewRoot()
+        SaveSetting("TorbeRa.NP", "WeatherView", "DataHani", "0")
+        Call New TRZR_ClassLibrary.Weather(root & "Weather.dat").weatherDataWrite("20240315", 3)
+        Call New TRZR_ClassLibrary.KionInfo(root & "Kion.dat").KionDataWrite(#2024/03/15#, "5", "15", "晴れて暖か")
+        Dim cur = "", prev = "", prevAfter = "", kion = ""
+        Dim csv = root.TrimEnd("\"c) & "/w.csv"             'ダイアログには / 区切りのパス
+        AfterShown(Of frmWeatherView)(Sub(f)
+                                       cur = f.Label8.Text
+                                       prev = f.Label9.Text
+                                       kion = String.Join("|", CType(Fld(f, "KionLabel"), Label()).Where(Function(l) l IsNot Nothing).Select(Function(l) l.Text))
+                                       PopupFavoriteTests.ClickItem(f.ToolStrip1.Items("TsDataHani"))
+                                       prevAfter = f.Label9.Text
+                                       AfterShown(Of FrmWeatherExport)(Sub(x)
+                                                                        x.DateTimePicker1.Value = #2024/03/01#
+                                                                        x.DateTimePicker2.Value = #2024/03/31#
+                                                                        AnswerFileDialog(csv)
+                                                                        x.StartBtn.PerformClick()
+                                                                    End Sub)
+                                       PopupFavoriteTests.ClickItem(f.ToolStrip1.Items("TsExport"))
+                                   End Sub)
+        Dim v As New frmWeatherView(#2024/03/15#)         'メイン画面は日付を渡す
+        v.Dispose()
+        Assert.Null(Failure)
+        Assert.Equal("2024/03（当月）", cur)
+        Assert.Equal("2024/02（前月）", prev)
+        Assert.Equal("2023/03（前年同月）", prevAfter)
+        Assert.Contains("5℃/15℃", kion)
+        Dim lines = File.ReadAllLines(csv, Text.Encoding.GetEncoding("shift_jis"))
+        Assert.Equal(2, lines.Length)
+        Assert.StartsWith("2024/03/15,", lines(1))
+        Assert.Contains(",5,15,""晴れて暖か""", lines(1))
+    End Sub
+
+    Private Shared Function Search(word As String, jump As Boolean, hits As List(Of String)) As frmSearch
+        Dim owner As New Form
+        owner.Show()
+        AfterShown(Of frmSearch)(Sub(f)
+                                  f.CheckBox2.Checked = True
+                                  f.Combo1.Text = word
+                                  f.SearchBtn.PerformClick()
+                                  hits.Add(f.RichTextBox1.Text)
+                                  If jump Then
+                                      Dim pos = f.RichTextBox1.Text.IndexOf(word)
+                                      Dim pt = f.RichTextBox1.GetPositionFromCharIndex(pos)
+                                      f.Combo2.SelectedIndex = 1
+                                      Handler(f, "RichTextBox1_MouseUp", f.RichTextBox1, New MouseEventArgs(MouseButtons.Right, 1, pt.X + 1, pt.Y + 1, 0))
+                                      f.ContextMenuStrip1.Close()
+                                      '結果の「□」は RTF を通るが Mono の RichTextBox は非ASCII文字の RTF を正しく書けないので、右クリックが拾う日付をここで与える
+                                      If CStr(Fld(f, "ClickDate")) = "" Then f.GetType().GetField("ClickDate", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, "2024/03/15")
+                                      PopupFavoriteTests.ClickItem(f.cmJumpToInput)
+                                  End If
+                              End Sub)
+        Dim s As New frmSearch(owner, "", New ToolStripButton)
+        owner.Close()
+        Return s
+    End Function
+
+    <Fact>
+    Public Sub FullTextSearchFindsAWordAndReturnsItsDateAndPage()
+        Dim root = NewRoot()
+        PopupFavoriteTests.WriteDay(root, #2024/03/15#, "", "Cherry trees in full bloom.")
+        PopupFavoriteTests.WriteDay(root, #2024/04/01#, "", "New fiscal year.")
+        Dim hits As New List(Of String)
+        Dim s = Search("bloom", True, hits)
+        Assert.Null(Failure)
+        Assert.Contains("2024/03/15", hits(0))
+        Assert.DoesNotContain("2024/04/01", hits(0))
+        Assert.Equal("2024/03/15", s.DateLink)                   'メイン画面はこの日付とページへ戻る
+        Assert.Equal(1, s.PageLink)
+        s = Search("autumn", False, hits)
+        Assert.Contains("該当する文字列は存在しませんでした", hits(1))
+        Assert.Equal("", s.DateLink)
+    End Sub
+
+    <Fact>
+    Public Sub ExportWritesOneFileOrAFilePerDay()
+        Dim root = NewRoot()
+        PopupFavoriteTests.WriteDay(root, #2024/03/15#, "", "Cherry trees in full bloom.")
+        PopupFavoriteTests.WriteDay(root, #2024/03/17#, "", "A rainy day.")
+        Dim one = root.TrimEnd("\"c) & "/all.txt", dir = root.TrimEnd("\"c) & "/days"
+        Directory.CreateDirectory(dir)
+        AfterShown(Of frmExport)(Sub(f)
+                                  f.DateTimePicker1.Value = #2024/03/01#
+                                  f.DateTimePicker2.Value = #2024/03/31#
+                                  f.Radio1.Checked = True
+                                  f.Radio3.Checked = True
+                                  AnswerFileDialog(one)
+                                  f.StartBtn.PerformClick()
+                                  f.Radio2.Checked = True
+                                  AnswerFileDialog(dir)
+                                  f.StartBtn.PerformClick()
+                              End Sub)
+        Dim v As New frmExport
+        Assert.Null(Failure)
+        Dim all = File.ReadAllText(one)
+        Assert.Contains("full bloom", all)
+        Assert.Contains("rainy day", all)
+        Assert.Contains(Messages, Function(m) m.Contains("2 日分のデータを出力しました"))
+        Assert.Equal({"20240315.txt", "20240317.txt"}, Directory.GetFiles(dir).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(n) n).ToArray())
+        Assert.Contains("rainy day", File.ReadAllText(dir & "\20240317.txt"))
+    End Sub
+End Class
