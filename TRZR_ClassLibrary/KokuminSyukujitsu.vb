@@ -9,6 +9,13 @@ Public Class KokuminSyukujitsu
         _name = SyukujitsuName(targetDate.Date)
     End Sub
 
+    ''' <summary>
+    ''' 日付文字列で指定（暦に無い日、例えば平年の "yyyy/02/29" は祝日無し）
+    ''' </summary>
+    Public Sub New(ByVal targetDate As String)
+        If IsDate(targetDate) Then _name = SyukujitsuName(CDate(targetDate).Date)
+    End Sub
+
     Public Property SyukujitsuPro As String
         Get
             Return _name

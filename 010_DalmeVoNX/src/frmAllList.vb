@@ -80,7 +80,7 @@ Public Class frmAllList
             ' The width is scaled by perDPIX, for example 1.5 gives 90 pixels.
             .Columns(0).Width = CInt(60 * perDPIX)
             ' The Fill column takes whatever width remains.
-            .Columns(1).Width = 0
+            .Columns(1).Width = .Columns(1).MinimumWidth
             .Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
             .Columns(1).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
             .RowsDefaultCellStyle.Font = New Font("メイリオ", 10)

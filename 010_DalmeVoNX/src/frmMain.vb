@@ -26,6 +26,18 @@ Public Class frmMain
         End Set
     End Property
 
+    ''' <summary>
+    ''' 記念日XMLのドキュメント。メイン画面が渡し、閉じた後に更新後のものを読み戻す
+    ''' </summary>
+    Public Property xmlDocLink As System.Xml.XmlDocument
+        Get
+            Return xmlDoc
+        End Get
+        Set(ByVal value As System.Xml.XmlDocument)
+            xmlDoc = value
+        End Set
+    End Property
+
     Public WriteOnly Property BgColor As Color
         Set(ByVal value As Color)
             MainBgColor = value
@@ -322,6 +334,7 @@ Public Class frmMain
                     ' month.
                     DataGridView1(iBase).Rows(ii).Cells(jj).Value =
                                         IIf(ii * 7 + jj <= tuki, ii * 7 + jj + 1, "")
+                    DataGridView1(iBase).Rows(ii).Cells(jj).Style.BackColor = Color.Empty
                 Next
             Next
 
