@@ -107,7 +107,7 @@ Public Class JaldaZaTests
         Dim root = NewRoot()
         PopupFavoriteTests.WriteDay(root, #2024/03/15#, "", "Cherry trees in full bloom.")
         PopupFavoriteTests.WriteDay(root, #2024/03/16#, "", "A rainy day.")
-        Dim cellText = "", popupDates As New List(Of String)
+        Dim cellText = "", popupDates As New List(Of String), printed As Image = Nothing, viewSize As Size
         AfterShown(Of frmTableView)(Sub(f)
                                      Dim col = Enumerable.Range(0, f.DataGridView1.ColumnCount \ 2).First(Function(c) f.DataGridView1.Columns(c * 2).HeaderText = "2024/3")
                                      cellText = CStr(f.DataGridView1(col * 2 + 1, 14).Value)
@@ -120,6 +120,10 @@ Public Class JaldaZaTests
                                      f.FmPopup.Close()
                                      Pump(200)
                                      popupDates.Add(CStr(f.ToolStrip1.Enabled))
+                                     '画面の印刷：画面の画像が印刷画面（018）に渡る
+                                     AfterShown(Of LandeTo.NX.frmSinglePrint)(Sub(pr) printed = CType(Fld(pr, "OrgImage"), Image))
+                                     PopupFavoriteTests.ClickItem(f.TsPrint)
+                                     viewSize = f.Size
                                  End Sub)
         Dim v As New frmTableView("2024/03/15", 0)
         Assert.Null(Failure)
@@ -128,6 +132,7 @@ Public Class JaldaZaTests
         Assert.StartsWith("2024/03/16", popupDates(1))
         Assert.Contains("rainy day", popupDates(1))
         Assert.Equal("True", popupDates(2))
+        Assert.Equal(viewSize, printed.Size)
     End Sub
 
     <Fact>
@@ -188,6 +193,13 @@ Public Class JaldaZaTests
                                   f.Combo1.Text = word
                                   f.SearchBtn.PerformClick()
                                   hits.Add(f.RichTextBox1.Text)
+                                  If word = "bloom" Then
+                                      'ヒットした日をお気に入りへ（先頭ページ）
+                                      f.GetType().GetField("ClickDate", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, "2024/03/15")
+                                      f.Combo2.SelectedIndex = 1
+                                      AfterShown(Of TorbeRaPopup.NX.frmFavorite)(Sub(fv) hits.Add(fv.Label1.Text & "#" & fv.Label3.Text))
+                                      PopupFavoriteTests.ClickItem(f.cmFavorite1)
+                                  End If
                                   If jump Then
                                       Dim pos = f.RichTextBox1.Text.IndexOf(word)
                                       Dim pt = f.RichTextBox1.GetPositionFromCharIndex(pos)
@@ -214,10 +226,11 @@ Public Class JaldaZaTests
         Assert.Null(Failure)
         Assert.Contains("2024/03/15", hits(0))
         Assert.DoesNotContain("2024/04/01", hits(0))
+        Assert.Equal("2024/03/15#1", hits(1))                    'お気に入りの画面に日付とページ
         Assert.Equal("2024/03/15", s.DateLink)                   'メイン画面はこの日付とページへ戻る
         Assert.Equal(1, s.PageLink)
         s = Search("autumn", False, hits)
-        Assert.Contains("該当する文字列は存在しませんでした", hits(1))
+        Assert.Contains("該当する文字列は存在しませんでした", hits(2))
         Assert.Equal("", s.DateLink)
     End Sub
 
