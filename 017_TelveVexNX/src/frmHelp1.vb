@@ -102,7 +102,6 @@ Public Class frmHelp1
         g.DrawLine(p, Me.Width - 2, Me.Height - XY - 1, Me.Width - 2, 0)
 
         p.Dispose()
-        g.Dispose()
     End Sub
 
     Private Sub Label2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Label2.Click
