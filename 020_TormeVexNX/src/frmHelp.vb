@@ -114,7 +114,6 @@ Public Class frmHelp
         g.DrawLine(p, Me.Width - 2, Me.Height - (XY) - 1, Me.Width - 2, 0)   '直線描画
 
         p.Dispose()
-        g.Dispose()
 
     End Sub
 
