@@ -75,10 +75,17 @@ Public Class CyriBexTests
     End Sub
 
     <Fact>
-    Public Sub ABrokenLinkIsReportedWhenClicked()
+    Public Sub ADiaryLinkOpensThatDayInThePopupAndABrokenLinkIsReported()
         NewRoot()
         Using owner As New Form()
             owner.Show()
+            Call New clsFileLinkClick().FileLinkClick("2023/04/01", 1, owner)
+            Pump(500)
+            Dim popup = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().FullName = "TorbeRaPopup.NX.FrmPopup")
+            Assert.NotNull(popup)
+            Assert.Equal(#2023/04/01#, CDate(CallByName(popup, "PopupDate", CallType.Get)))
+            popup.Close()
+
             Call New clsFileLinkClick().FileLinkClick("/nowhere/missing.txt", 0, owner)
             Assert.Contains(UiDriver.Messages, Function(m) m.Contains("リンク先が見つかりません"))
         End Using
