@@ -7,8 +7,8 @@ Public Class BelraRaTests
     ' A day with two photos stored as the main window stores them: IMAGE\yyyyMMdd\ and the INI comment file.
     Private Function DayWithTwoPhotos() As Date
         Dim root = NewRoot().Replace("\", "/")
-        Picture(400, 300, Color.Red, root & "IMAGE/20240406/a.jpg")
-        Picture(300, 400, Color.Green, root & "IMAGE/20240406/b.jpg")
+        PhotoKit.Picture(400, 300, Color.Red, root & "IMAGE/20240406/a.jpg")
+        PhotoKit.Picture(300, 400, Color.Green, root & "IMAGE/20240406/b.jpg")
         File.WriteAllText(root & "IMAGE/20240406/20240406.txt",
                           "[記念写真コメント]" & vbCrLf & "a.jpg=桜" & vbCrLf & "[並び順]" & vbCrLf & "00=b.jpg" & vbCrLf & "01=a.jpg" & vbCrLf,
                           Text.Encoding.GetEncoding(932))
@@ -24,7 +24,7 @@ Public Class BelraRaTests
         OnShown(Of Viewer)(Sub(f)
                                Pump(300)
                                first = f.ssLabel4.Text & " " & f.ssLabel5.Text
-                               Raise(f.PictureBox5, "OnMouseClick", Mouse(5, 5))
+                               PhotoKit.Raise(f.PictureBox5, "OnMouseClick", PhotoKit.Mouse(5, 5))
                                Pump(300)
                                second = f.ssLabel4.Text & " " & f.ssLabel5.Text
                                comment = f.Label1.Text
@@ -45,12 +45,12 @@ Public Class BelraRaTests
         Dim shown As New List(Of String)
         OnShown(Of Viewer)(Sub(f)
                                Pump(300)
-                               ClickItem(f.tsSlide)
+                               PhotoKit.ClickItem(f.tsSlide)
                                For i = 1 To 2
                                    Pump(1300)
                                    shown.Add(f.ssLabel5.Text)
                                Next
-                               ClickItem(f.tsSlide)
+                               PhotoKit.ClickItem(f.tsSlide)
                            End Sub)
         Call New BelraRa.NX.PhotoEnlarge().PhotoEnlarge(day, 0)
 
@@ -68,7 +68,7 @@ Public Class BelraRaTests
                                        End Sub, keepOpen:=True)
         OnShown(Of Viewer)(Sub(f)
                                Pump(300)
-                               ClickItem(f.tsTool)
+                               PhotoKit.ClickItem(f.tsTool)
                            End Sub)
         Call New BelraRa.NX.PhotoEnlarge().PhotoEnlarge(day, 1)
 

@@ -7,7 +7,7 @@ Imports BrineDor.NX
 Public Class BrineDorTests
     ' Opens frmPhotoList as the main window does (Form1.15 mnPhotoDisplaySub) with photos a, b, c of 2024/04/06.
     Private Function OpenList(act As Action(Of frmPhotoList)) As frmPhotoList
-        Dim img = {Picture(400, 300, Color.Red), Picture(300, 400, Color.Green), Picture(200, 200, Color.Blue)}
+        Dim img = {PhotoKit.Picture(400, 300, Color.Red), PhotoKit.Picture(300, 400, Color.Green), PhotoKit.Picture(200, 200, Color.Blue)}
         OnShown(Of frmPhotoList)(Sub(f)
                                      Pump(300)
                                      act(f)
@@ -27,9 +27,9 @@ Public Class BrineDorTests
     ' The photo's context menu item, after a right click on photo idx.
     Private Sub Menu(f As frmPhotoList, idx As Integer, item As ToolStripItem)
         Dim box = f.Panel1.Controls.Find("PictureBox1_" & idx.ToString("000"), True)(0)
-        Raise(box, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+        PhotoKit.Raise(box, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
         f.ContextMenuStrip1.Close()
-        Raise(f.ContextMenuStrip1, "OnItemClicked", New ToolStripItemClickedEventArgs(item))
+        PhotoKit.Raise(f.ContextMenuStrip1, "OnItemClicked", New ToolStripItemClickedEventArgs(item))
     End Sub
 
     <Fact>
@@ -41,7 +41,7 @@ Public Class BrineDorTests
                                 t.GetField("OperationFlag", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, "SORT")
                                 t.GetField("MotoIndex", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, 0)
                                 Dim target = f.Panel1.Controls.Find("PictureBox1_002", True)(0)
-                                Raise(target, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, "SORT"), 0, 0, 0, DragDropEffects.All, DragDropEffects.Copy))
+                                PhotoKit.Raise(target, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, "SORT"), 0, 0, 0, DragDropEffects.All, DragDropEffects.Copy))
                                 Menu(f, 0, f.csPhotoDelete)
                             End Sub)
         Assert.Null(Failure)
@@ -60,7 +60,7 @@ Public Class BrineDorTests
         Dim links As Integer
         OnShown(Of frmComment)(Sub(c)
                                    links = c.FlowLayoutPanel1.Controls.Count
-                                   Raise(c.FlowLayoutPanel1.Controls(1), "OnClick", Mouse(2, 2))
+                                   PhotoKit.Raise(c.FlowLayoutPanel1.Controls(1), "OnClick", PhotoKit.Mouse(2, 2))
                                    c.TextBox1.AppendText(vbCrLf & "嵐山/渡月橋")
                                    c.SaveBtn.PerformClick()
                                End Sub, keepOpen:=True)
@@ -77,8 +77,8 @@ Public Class BrineDorTests
     Public Sub ResizeAndRotateFromTheList()
         NewRoot()
         OnShown(Of frmSizeChange)(Sub(s)
-                                      ClickItem(s.tsRight90)
-                                      ClickItem(s.tsSave)
+                                      PhotoKit.ClickItem(s.tsRight90)
+                                      PhotoKit.ClickItem(s.tsSave)
                                   End Sub, keepOpen:=True)
         Dim list = OpenList(Sub(f) Menu(f, 0, f.csPhotoSize))
         Assert.Null(Failure)
@@ -95,13 +95,13 @@ Public Class BrineDorTests
                                     Dim pb = t.PictureBox1
                                     Dim r = Math.Min(pb.ClientSize.Width / 400, pb.ClientSize.Height / 300)
                                     Dim ox = (pb.ClientSize.Width - 400 * r) / 2, oy = (pb.ClientSize.Height - 300 * r) / 2
-                                    Raise(pb, "OnMouseDown", Mouse(CInt(ox + 100 * r), CInt(oy + 50 * r)))
-                                    Raise(pb, "OnMouseMove", Mouse(CInt(ox + 300 * r), CInt(oy + 250 * r)))
-                                    Raise(pb, "OnMouseUp", Mouse(CInt(ox + 300 * r), CInt(oy + 250 * r)))
+                                    PhotoKit.Raise(pb, "OnMouseDown", PhotoKit.Mouse(CInt(ox + 100 * r), CInt(oy + 50 * r)))
+                                    PhotoKit.Raise(pb, "OnMouseMove", PhotoKit.Mouse(CInt(ox + 300 * r), CInt(oy + 250 * r)))
+                                    PhotoKit.Raise(pb, "OnMouseUp", PhotoKit.Mouse(CInt(ox + 300 * r), CInt(oy + 250 * r)))
                                     t.TsTrimming.PerformClick()
                                     t.TsSave.PerformClick()
                                 End Sub, keepOpen:=True)
-        Dim w As New frmTrimming(0, 0, Picture(400, 300, Color.Red), False)
+        Dim w As New frmTrimming(0, 0, PhotoKit.Picture(400, 300, Color.Red), False)
         Assert.Null(Failure)
         Assert.True(w.updateLink)
         Assert.InRange(w.imageLink.Width, 198, 202)
@@ -116,12 +116,12 @@ Public Class BrineDorTests
         Dim onError As Threading.ThreadExceptionEventHandler = Sub(s, e) errs.Add(e.Exception)
         AddHandler Application.ThreadException, onError
         OnShown(Of frmTrimming)(Sub(t)
-                                    Raise(t.TsOnePoint, "OnMouseEnter", EventArgs.Empty)
+                                    PhotoKit.Raise(t.TsOnePoint, "OnMouseEnter", EventArgs.Empty)
                                     Pump(600)
                                     helpText = Application.OpenForms.OfType(Of frmHelp)().First().Label2.Text
-                                    Raise(t.TsOnePoint, "OnMouseLeave", EventArgs.Empty)
+                                    PhotoKit.Raise(t.TsOnePoint, "OnMouseLeave", EventArgs.Empty)
                                 End Sub)
-        Dim w As New frmTrimming(Picture(100, 100, Color.Red))
+        Dim w As New frmTrimming(PhotoKit.Picture(100, 100, Color.Red))
         RemoveHandler Application.ThreadException, onError
         Assert.Null(Failure)
         Assert.Empty(errs)                                   'the shaped popup paints
@@ -137,7 +137,7 @@ Public Class BrineDorTests
                                       b.TrackBar1.Value = 50
                                       b.TsSave.PerformClick()
                                   End Sub, keepOpen:=True)
-        Dim w As New frmBrightDark(Picture(100, 80, Color.FromArgb(100, 100, 100)))
+        Dim w As New frmBrightDark(PhotoKit.Picture(100, 80, Color.FromArgb(100, 100, 100)))
         Assert.Null(Failure)
         Assert.True(w.updateLink)
         Assert.Equal(86, CType(w.imageLink, Bitmap).GetPixel(10, 10).R)       '128 + (100 - 128) x 1.5
@@ -150,15 +150,15 @@ Public Class BrineDorTests
         Dim deleteAfterCancel As Boolean
         OnShown(Of frmDrawString)(Sub(d)
                                       d.TextBox1.Text = "桜"
-                                      Raise(d.PictureBox1, "OnMouseDoubleClick", Mouse(10, 10))
+                                      PhotoKit.Raise(d.PictureBox1, "OnMouseDoubleClick", PhotoKit.Mouse(10, 10))
                                       d.OkBtn.PerformClick()
                                       d.TextBox1.Text = "花"
-                                      Raise(d.PictureBox1, "OnMouseDoubleClick", Mouse(50, 50))
+                                      PhotoKit.Raise(d.PictureBox1, "OnMouseDoubleClick", PhotoKit.Mouse(50, 50))
                                       d.CancelBtn.PerformClick()
                                       deleteAfterCancel = d.TsStringDelete.Enabled        'a string is still on the photo
-                                      ClickItem(d.TsSave)
+                                      PhotoKit.ClickItem(d.TsSave)
                                   End Sub, keepOpen:=True)
-        Dim org = Picture(400, 300, Color.White)
+        Dim org = PhotoKit.Picture(400, 300, Color.White)
         Dim w As New frmDrawString(org, "")
         Assert.Null(Failure)
         Assert.True(deleteAfterCancel)
@@ -177,7 +177,7 @@ Public Class BrineDorTests
     <Fact>
     Public Sub CopyAPhotoToAnotherDay()
         Dim root = NewRoot().Replace("\", "/")
-        Picture(50, 50, Color.Red, root & "IMAGE/20240410/x.jpg")
+        PhotoKit.Picture(50, 50, Color.Red, root & "IMAGE/20240410/x.jpg")
         OnShown(Of frmPhotoCopy)(Sub(c)
                                      c.DateTimePicker1.Value = #4/10/2024#
                                      c.CopyBtn.PerformClick()
@@ -185,7 +185,7 @@ Public Class BrineDorTests
         Using obj As New frmPhotoCopy
             obj.CurDateLink = #4/6/2024#
             obj.OrgFNameLink = "x.jpg"
-            obj.imageLink = Picture(400, 300, Color.Green)
+            obj.imageLink = PhotoKit.Picture(400, 300, Color.Green)
             obj.ShowDialog()
         End Using
         Assert.Null(Failure)
@@ -214,16 +214,16 @@ Public Class BrineDorTests
 
     ' Photos p1, p2 to import, and frmPhotoAdd answered with both selected, then closed with save or exit.
     Private Sub ImportTwo(root As String, save As Boolean)
-        Picture(800, 600, Color.Red, root.Replace("\", "/") & "pictures/trip/p1.jpg")
-        Picture(800, 600, Color.Blue, root.Replace("\", "/") & "pictures/trip/p2.jpg")
+        PhotoKit.Picture(800, 600, Color.Red, root.Replace("\", "/") & "pictures/trip/p1.jpg")
+        PhotoKit.Picture(800, 600, Color.Blue, root.Replace("\", "/") & "pictures/trip/p2.jpg")
         SaveSetting("TorbeRa.NP", "Photo", "picFolder", root.Replace("\", "/") & "pictures")
         SaveSetting("TorbeRa.NP", "Photo", "picSize", "0")
         OnShown(Of DrabeMex.NX.frmPhotoAdd)(Sub(a)
                                                 Pump(200)
-                                                Raise(a.TreeView1, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(a.TreeView1.Nodes(0).Nodes(0), MouseButtons.Left, 1, 0, 0))
+                                                PhotoKit.Raise(a.TreeView1, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(a.TreeView1.Nodes(0).Nodes(0), MouseButtons.Left, 1, 0, 0))
                                                 CType(a.Panel1.Controls.Find("PicSelBtn_00000", True)(0), Button).PerformClick()
                                                 CType(a.Panel1.Controls.Find("PicSelBtn_00001", True)(0), Button).PerformClick()
-                                                ClickItem(If(save, a.tsSave, a.tsExit))
+                                                PhotoKit.ClickItem(If(save, a.tsSave, a.tsExit))
                                             End Sub, keepOpen:=True)
     End Sub
 
@@ -232,8 +232,8 @@ Public Class BrineDorTests
         Dim root = NewRoot()
         ImportTwo(root, True)
         Dim frame = OpenFrame(root, Sub(f)
-                                        Raise(f.PhotoBtn, "OnMouseClick", Mouse(5, 5))
-                                        ClickItem(f.TsSave)
+                                        PhotoKit.Raise(f.PhotoBtn, "OnMouseClick", PhotoKit.Mouse(5, 5))
+                                        PhotoKit.ClickItem(f.TsSave)
                                     End Sub)
         Assert.Null(Failure)
         Assert.True(frame.updateLink)
@@ -246,7 +246,7 @@ Public Class BrineDorTests
         'the frame's slot picker (Form1.21 tsSelect5)
         OnShown(Of frmPhotoFrame2)(Sub(f)
                                        Pump(300)
-                                       Raise(f.Controls.Find("PicBox_1", True)(0), "OnMouseClick", Mouse(5, 5))
+                                       PhotoKit.Raise(f.Controls.Find("PicBox_1", True)(0), "OnMouseClick", PhotoKit.Mouse(5, 5))
                                    End Sub)
         Dim picker As New frmPhotoFrame2(paths, 0)
         Assert.Null(Failure)
@@ -261,7 +261,7 @@ Public Class BrineDorTests
         Answer = DialogResult.Yes
         Dim saveOffered As Boolean = True
         Dim frame = OpenFrame(root, Sub(f)
-                                        Raise(f.PhotoBtn, "OnMouseClick", Mouse(5, 5))
+                                        PhotoKit.Raise(f.PhotoBtn, "OnMouseClick", PhotoKit.Mouse(5, 5))
                                         saveOffered = f.TsSave.Enabled
                                     End Sub)
         Assert.Null(Failure)

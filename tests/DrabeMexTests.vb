@@ -7,8 +7,8 @@ Public Class DrabeMexTests
     ' A picture folder with a sub-folder "trip" of two 1600x1200 photos; picSize is the size rule.
     Private Function PictureFolder(picSize As String) As String
         Dim src = NewRoot().Replace("\", "/") & "pictures"
-        Picture(1600, 1200, Color.Red, src & "/trip/p1.jpg")
-        Picture(1600, 1200, Color.Blue, src & "/trip/p2.jpg")
+        PhotoKit.Picture(1600, 1200, Color.Red, src & "/trip/p1.jpg")
+        PhotoKit.Picture(1600, 1200, Color.Blue, src & "/trip/p2.jpg")
         SaveSetting("TorbeRa.NP", "Photo", "picFolder", src)
         SaveSetting("TorbeRa.NP", "Photo", "picSize", picSize)
         Return src
@@ -18,7 +18,7 @@ Public Class DrabeMexTests
     Private Sub SelectPhotos(f As frmPhotoAdd, ParamArray idx() As Integer)
         Pump(200)
         Dim node = f.TreeView1.Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(n) n.Text.StartsWith("trip"))
-        Raise(f.TreeView1, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 0, 0))
+        PhotoKit.Raise(f.TreeView1, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 0, 0))
         For Each i In idx
             CType(f.Panel1.Controls.Find("PicSelBtn_" & i.ToString("00000"), True)(0), Button).PerformClick()
         Next
@@ -31,7 +31,7 @@ Public Class DrabeMexTests
         OnShown(Of frmPhotoAdd)(Sub(f)
                                     SelectPhotos(f, 0, 1)
                                     treeText = f.TreeView1.Nodes(0).Nodes(0).Text
-                                    ClickItem(f.tsSave)
+                                    PhotoKit.ClickItem(f.tsSave)
                                 End Sub)
         Dim add As New frmPhotoAdd(True, 5)
 
@@ -54,7 +54,7 @@ Public Class DrabeMexTests
         Answer = DialogResult.Yes
         OnShown(Of frmPhotoAdd)(Sub(f)
                                     SelectPhotos(f, 1)
-                                    ClickItem(f.tsExit)
+                                    PhotoKit.ClickItem(f.tsExit)
                                 End Sub)
         Dim add As New frmPhotoAdd(True, 5)
 
@@ -75,7 +75,7 @@ Public Class DrabeMexTests
                                   End Sub, keepOpen:=True)
         OnShown(Of frmPhotoAdd)(Sub(f)
                                     SelectPhotos(f, 0)
-                                    ClickItem(f.tsSave)
+                                    PhotoKit.ClickItem(f.tsSave)
                                 End Sub)
         Dim add As New frmPhotoAdd(True, 5)
 

@@ -4,9 +4,9 @@ Imports Xunit
 Imports LandeTo.NX
 
 ' Small helpers of the photo parts' tests (001, 003, 007, 018, 023).
-Public Module PhotoKit
+Public NotInheritable Class PhotoKit
     ' A plain picture of one colour saved as JPEG (returns the path) or kept in memory.
-    Public Function Picture(w As Integer, h As Integer, c As Color, Optional file As String = Nothing) As Image
+    Public Shared Function Picture(w As Integer, h As Integer, c As Color, Optional file As String = Nothing) As Image
         Dim bmp As New Bitmap(w, h)
         Using g = Graphics.FromImage(bmp)
             g.Clear(c)
@@ -19,7 +19,7 @@ Public Module PhotoKit
     End Function
 
     ' Calls a control's protected On<Event> method, so its handlers run as for a real mouse/key event.
-    Public Sub Raise(target As Object, onName As String, args As EventArgs)
+    Public Shared Sub Raise(target As Object, onName As String, args As EventArgs)
         Dim t = target.GetType()
         Dim m As MethodInfo = Nothing
         While m Is Nothing AndAlso t IsNot Nothing
@@ -31,17 +31,17 @@ Public Module PhotoKit
 
     ' A tool strip button click as Windows Forms makes it: the item's Click and its strip's ItemClicked
     ' (Mono's PerformClick raises only the first).
-    Public Sub ClickItem(item As ToolStripItem)
+    Public Shared Sub ClickItem(item As ToolStripItem)
         item.PerformClick()
         Raise(item.Owner, "OnItemClicked", New ToolStripItemClickedEventArgs(item))
     End Sub
 
-    Public Function Mouse(x As Integer, y As Integer, Optional delta As Integer = 0) As MouseEventArgs
+    Public Shared Function Mouse(x As Integer, y As Integer, Optional delta As Integer = 0) As MouseEventArgs
         Return New MouseEventArgs(MouseButtons.Left, 1, x, y, delta)
     End Function
 
     ' Presses OK in the next print dialog (Mono's own "Print" dialog form).
-    Public Sub AnswerPrintDialog()
+    Public Shared Sub AnswerPrintDialog()
         Dim tm As New Timer With {.Interval = 100}
         AddHandler tm.Tick, Sub()
                                 For Each f As Form In Application.OpenForms
@@ -56,28 +56,28 @@ Public Module PhotoKit
     End Sub
 
     ' PDF files the cups-pdf printer has written for this user.
-    Public Function PdfFiles() As String()
+    Public Shared Function PdfFiles() As String()
         Dim dir = "/var/spool/cups-pdf/" & Environment.UserName
         Return If(Directory.Exists(dir), Directory.GetFiles(dir, "*.pdf"), New String() {})
     End Function
-End Module
+End Class
 
 ' 018: printing one photo (or a screen image) with its date, comment and EXIF line.
 Public Class LandeToTests
     <Fact>
     Public Sub PrintsOnePhotoWithDateAndCommentToThePdfPrinter()
         NewRoot()
-        Dim before = PdfFiles().Length
+        Dim before = PhotoKit.PdfFiles().Length
         Dim label2 As String = Nothing
         OnShown(Of frmSinglePrint)(Sub(f)
                                        label2 = f.Label2.Text
                                        f.CheckBox1.Checked = True
                                        f.CheckBox2.Checked = True
                                        f.RadioButton3.Checked = True
-                                       AnswerPrintDialog()
+                                       PhotoKit.AnswerPrintDialog()
                                        f.PrintBtn.PerformClick()
                                    End Sub)
-        Dim frm As New frmSinglePrint With {.cmdImgTypePro = 0, .cmdImageDataPro = Picture(640, 480, Color.SteelBlue),
+        Dim frm As New frmSinglePrint With {.cmdImgTypePro = 0, .cmdImageDataPro = PhotoKit.Picture(640, 480, Color.SteelBlue),
                                             .cmdCommentDataPro = "家族で" & vbTab & "花見", .cmdDatePro = #4/6/2024#}
         frm.ShowDialog()
         frm.Dispose()
@@ -85,10 +85,10 @@ Public Class LandeToTests
         Assert.Null(Failure)
         Assert.Equal("家族で 花見", label2)                 'a tab in the comment prints as a space
         Dim sw = Stopwatch.StartNew()
-        While PdfFiles().Length = before AndAlso sw.ElapsedMilliseconds < 60000
+        While PhotoKit.PdfFiles().Length = before AndAlso sw.ElapsedMilliseconds < 60000
             Threading.Thread.Sleep(500)
         End While
-        Assert.Equal(before + 1, PdfFiles().Length)
+        Assert.Equal(before + 1, PhotoKit.PdfFiles().Length)
         Assert.Equal("メイリオ", GetSetting("LandeTo.NX", "print", "FontName"))
     End Sub
 
@@ -97,7 +97,7 @@ Public Class LandeToTests
         NewRoot()
         Dim textGroup As Boolean = True
         OnShown(Of frmSinglePrint)(Sub(f) textGroup = f.GroupBox2.Visible)
-        Dim frm As New frmSinglePrint With {.cmdImgTypePro = 1, .cmdImageDataPro = Picture(300, 200, Color.White)}
+        Dim frm As New frmSinglePrint With {.cmdImgTypePro = 1, .cmdImageDataPro = PhotoKit.Picture(300, 200, Color.White)}
         frm.ShowDialog()
         frm.Dispose()
         Assert.Null(Failure)

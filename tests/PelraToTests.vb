@@ -10,11 +10,11 @@ Public Class PelraToTests
         OnShown(Of BrineDor.NX.frmTrimming)(Sub(t) trimmingShown = True)
         OnShown(Of Paste)(Sub(f)
                               Pump(200)
-                              ClickItem(f.TsTrimming)                 'opened and left without a change
-                              ClickItem(f.TsTo90)
+                              PhotoKit.ClickItem(f.TsTrimming)                 'opened and left without a change
+                              PhotoKit.ClickItem(f.TsTo90)
                               f.MiddleButton.PerformClick()
                           End Sub, keepOpen:=True)
-        Dim fm As New Paste(Picture(400, 300, Color.Red))
+        Dim fm As New Paste(PhotoKit.Picture(400, 300, Color.Red))
         Assert.Null(Failure)
         Assert.True(trimmingShown)
         Assert.Equal(New Size(300, 400), fm.PhotoImageLink.Size)
@@ -30,17 +30,17 @@ Public Class PelraToTests
                               Pump(200)
                               Dim pb = f.PictureBox2
                               For i = 1 To 30
-                                  Raise(pb, "OnMouseWheel", Mouse(5, 5, 120))
+                                  PhotoKit.Raise(pb, "OnMouseWheel", PhotoKit.Mouse(5, 5, 120))
                               Next
                               Dim left = pb.Left, loc = f.Location
-                              Raise(pb, "OnMouseDown", Mouse(100, 100))
-                              Raise(pb, "OnMouseMove", Mouse(40, 100))
-                              Raise(pb, "OnMouseUp", Mouse(40, 100))
+                              PhotoKit.Raise(pb, "OnMouseDown", PhotoKit.Mouse(100, 100))
+                              PhotoKit.Raise(pb, "OnMouseMove", PhotoKit.Mouse(40, 100))
+                              PhotoKit.Raise(pb, "OnMouseUp", PhotoKit.Mouse(40, 100))
                               moved = left - pb.Left
                               formMoved = f.Location.X - loc.X
-                              ClickItem(f.TsExit)
+                              PhotoKit.ClickItem(f.TsExit)
                           End Sub, keepOpen:=True)
-        Dim fm As New Paste(Picture(400, 300, Color.Red))
+        Dim fm As New Paste(PhotoKit.Picture(400, 300, Color.Red))
         Assert.Null(Failure)
         Assert.Equal(60, moved)
         Assert.Equal(0, formMoved)
