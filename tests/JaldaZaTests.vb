@@ -55,9 +55,14 @@ Public Class JaldaZaTests
         Dim root = NewRoot()
         SaveSetting("TorbeRa.NP", "NoteView", "noteViewYobi", "0")
         PopupFavoriteTests.WriteDay(root, #2024/03/15#, "Hanami", "Cherry trees in full bloom.")
-        Dim dayText = "", gridText = "", firstDay = "", firstDayAfter = ""
+        QuaroRoTests.WritePhoto(root, "20240315", "a.jpg", "満開の桜", 0)
+        Dim dayText = "", gridText = "", firstDay = "", firstDayAfter = "", photoPopup = ""
         AfterShown(Of frmNoteView)(Sub(f)
                                     Dim rtb = CType(Fld(f, "RichTextBox2"), RichTextBox())
+                                    '写真のサムネイルを指すと拡大と名前・コメントが出る
+                                    Dim thumb = CType(Fld(f, "PictureBox4"), PictureBox())(5 * JaldaZa.NX.Module1.PicMaxKensu)
+                                    Handler(f, "PictureBox4_MouseHover", thumb, EventArgs.Empty)
+                                    photoPopup = f.Panel7.Visible & " " & f.Label3.Text & " " & f.Label4.Text & " " & (f.PictureBox3.Image IsNot Nothing)
                                     dayText = rtb(5).Text                    '日曜始まり：3/15(金)は6枚目
                                     gridText = CStr(f.DataGridView1.Rows(14).Cells(2).Value)
                                     firstDay = CType(Fld(f, "Label1"), Label())(0).Text
@@ -75,6 +80,7 @@ Public Class JaldaZaTests
         Assert.Contains("full bloom", dayText)
         Assert.Equal("Hanami", gridText)
         Assert.StartsWith("3/10", firstDay)
+        Assert.Equal("True a.jpg 満開の桜 True", photoPopup)
         AfterShown(Of frmNoteView)(Sub(f) firstDayAfter = CType(Fld(f, "Label1"), Label())(0).Text)
         v = New frmNoteView("2024/03/15", 0)
         Assert.StartsWith("3/11", firstDayAfter)            '保存した設定が次に開いた時に効く

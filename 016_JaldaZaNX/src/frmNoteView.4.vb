@@ -161,7 +161,8 @@ Partial Public Class frmNoteView
         Dim pathStr As String
         pathStr = Replace(DateAdd(DateInterval.Day, Int(index / PicMaxKensu), CDate(startDate)).ToString("yyyy/MM/dd"), "/", "")
 
-        Dim photoImage As System.Drawing.Image = System.Drawing.Image.FromFile(ImageFolder & Replace(pathStr, "/", "") & "\" & FileInfo(0))
+        Dim photoImage As System.Drawing.Image = Nothing   '無い写真は Nothing のまま（下の Try で loadFail を表示）
+        Call New PictureReadAndDisp2().NormalPicGetSub(ImageFolder & Replace(pathStr, "/", "") & "\" & FileInfo(0), photoImage)
         Dim exif As New ExifInfo
         exif.GetExifInfo(photoImage, "")
         Dim DateTimeOriginal As String = exif.DateTimeOriginal
