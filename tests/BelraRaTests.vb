@@ -17,12 +17,20 @@ Public Class BelraRaTests
         Return #4/6/2024#
     End Function
 
+    ' Waits for the viewer's Shown to draw the first photo.
+    Private Sub WaitDrawn(f As Viewer)
+        Dim sw = Stopwatch.StartNew()
+        While f.ssLabel5.Text = "" AndAlso sw.ElapsedMilliseconds < 5000
+            Pump(50)
+        End While
+    End Sub
+
     <Fact>
     Public Sub EnlargesADaysPhotosAndStepsToTheNext()
         Dim day = DayWithTwoPhotos()
         Dim first As String = "", second As String = "", comment As String = ""
         OnShown(Of Viewer)(Sub(f)
-                               Pump(300)
+                               WaitDrawn(f)
                                first = f.ssLabel4.Text & " " & f.ssLabel5.Text
                                PhotoKit.Raise(f.PictureBox5, "OnMouseClick", PhotoKit.Mouse(5, 5))
                                Pump(300)
@@ -44,7 +52,7 @@ Public Class BelraRaTests
         SaveSetting("TorbeRa.NP", "PhotoViewer", "dispCycle", "1")
         Dim shown As New List(Of String)
         OnShown(Of Viewer)(Sub(f)
-                               Pump(300)
+                               WaitDrawn(f)
                                PhotoKit.ClickItem(f.tsSlide)
                                For i = 1 To 2
                                    Pump(1300)
@@ -67,7 +75,7 @@ Public Class BelraRaTests
                                            t.kosinBtn.PerformClick()
                                        End Sub, keepOpen:=True)
         OnShown(Of Viewer)(Sub(f)
-                               Pump(300)
+                               WaitDrawn(f)
                                PhotoKit.ClickItem(f.tsTool)
                            End Sub)
         Call New BelraRa.NX.PhotoEnlarge().PhotoEnlarge(day, 1)

@@ -202,7 +202,7 @@ Public Class BrineDorTests
     Private Function OpenFrame(root As String, act As Action(Of frmPhotoFrame)) As frmPhotoFrame
         Dim g = root & "pfDataFolder\G2\"
         OnShown(Of frmPhotoFrame)(Sub(f)
-                                      Pump(300)
+                                      Pump(1000)
                                       act(f)
                                   End Sub)
         Dim frame As New frmPhotoFrame With {.PathLink = New String(9) {}, .TStrip3LocLink = New Point(0, 0), .heightLink = 200,
