@@ -145,15 +145,28 @@ Public Class JaldaZaTests
     Public Sub BatchViewListsDaysByPage()
         Dim root = NewRoot()
         PopupFavoriteTests.WriteDay(root, #2024/03/15#, "", "Cherry trees in full bloom.")
-        Dim row15 = "", row16 = "x"
+        PopupFavoriteTests.WriteDay(root, #2024/03/16#, "", "A rainy day.")
+        Dim row15 = "", row16 = "x", popup As New List(Of String)
         AfterShown(Of frmBatchView)(Sub(f)
                                      row15 = CStr(f.DataGridViewEx1(1, 14).Value)
-                                     row16 = CStr(f.DataGridViewEx1(1, 15).Value)
+                                     row16 = CStr(f.DataGridViewEx1(1, 17).Value)
+                                     'セルをクリックするとその日のポップアップ、次へで次の日
+                                     Dim r = f.DataGridViewEx1.GetCellDisplayRectangle(1, 14, False)
+                                     Handler(f, "DataGridViewEx1_MouseClick", f.DataGridViewEx1, New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0))
+                                     Pump(800)
+                                     popup.Add(f.FmPopup.Label1.Text)
+                                     PopupFavoriteTests.ClickItem(f.FmPopup.tsNext)
+                                     popup.Add(f.FmPopup.Label1.Text & " " & f.FmPopup.RichTextBox1.Text & " row " & f.RowIdx)
+                                     f.FmPopup.Close()
+                                     Pump(200)
                                  End Sub)
         Dim v As New frmBatchView("2024/03")
         Assert.Null(Failure)
         Assert.Contains("full bloom", row15)
         Assert.Equal("", If(row16, ""))
+        Assert.Equal("2024/03/15", popup(0))
+        Assert.StartsWith("2024/03/16 A rainy day.", popup(1))
+        Assert.EndsWith("row 15", popup(1))
     End Sub
 
     <Fact>
