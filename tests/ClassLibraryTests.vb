@@ -7,7 +7,7 @@ Public Class ClassLibraryTests
     ' A day as the main program assembles it: "Topics:" line, page 1, marked page 3, tab count, tab names.
     Private Shared Function DayBox() As RichTextBox
         Dim rtb As New RichTextBox
-        rtb.Text = "Topics:Trip to the sea" & vbLf & "First page" & vbLf & "=====###%%%2" & vbLf & "Third page" & vbLf &
+        rtb.Text = "Topics:海へ旅行" & vbLf & "一ページ目" & vbLf & "=====###%%%2" & vbLf & "Third page" & vbLf &
                    "=====###%%%8" & vbLf & "4" & vbLf & "=====###%%%9" & vbLf & "Work,Memo,C,D,E,F,G"
         Return rtb
     End Function
@@ -19,8 +19,8 @@ Public Class ClassLibraryTests
         Dim topics As New RichTextBox, pages(7) As RichTextBox, names(6) As String, tabSu As Integer
         For i = 0 To 7 : pages(i) = New RichTextBox : Next
         rw.DiarySplit(loaded, topics, pages, "Sans", 10, names, tabSu)
-        Assert.Equal("Trip to the sea", topics.Text)
-        Assert.Equal("First page", pages(0).Text)
+        Assert.Equal("海へ旅行", topics.Text)
+        Assert.Equal("一ページ目", pages(0).Text)
         Assert.Equal("", pages(1).Text)
         Assert.Equal("Third page", pages(2).Text)
         Assert.Equal(4, tabSu)
