@@ -361,7 +361,7 @@ Partial Public Class Form1
                 Dim txt As String = ""
                 ' An eIdx of 0 means an empty or one-character view, and the substring is skipped.
                 If eIdx > 0 Then
-                    txt = Body1.Text.Substring(sIdx, eIdx - sIdx + 1)
+                    txt = Body1.Text.Substring(sIdx, Math.Min(eIdx - sIdx + 1, Body1.TextLength - sIdx))
                     For ii As Integer = 0 To txt.Length - 1
                         Dim aa As String = txt.Substring(ii, 1)
                         If aa = vbTab Then DrawMarkEngineSub(g, txt.Substring(ii, 1), (sIdx + ii), Body1)

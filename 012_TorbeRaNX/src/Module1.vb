@@ -864,9 +864,14 @@ Module Module1
         Do
             i = RTBox.Text.IndexOf(vbLf, startPos)
             If i >= 0 Then
+                Dim lenBefore As Integer = RTBox.TextLength
                 RTBox.SelectionStart = i
                 RTBox.SelectionLength = 1
                 RTBox.SelectedText = ""
+                If RTBox.TextLength = lenBefore Then    'Mono は最後の段落の改行を消さない
+                    If RTBox.Text.Replace(vbLf, "") = "" Then RTBox.Clear()
+                    Exit Do
+                End If
             End If
             ' The next search starts at the same index, because the deletion moved the following
             ' character there.

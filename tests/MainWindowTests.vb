@@ -1,0 +1,220 @@
+Imports System.IO
+Imports System.Reflection
+Imports Microsoft.Win32
+Imports Xunit
+Imports TorbeRa.NX
+
+' 012: the main program started the way My.MyApplication starts it (Startup, then the main window
+' as My.Forms.Form1), and the main window's own jobs driven through its menus and dialogs.
+Public Class MainWindowFixture
+    Implements IDisposable
+
+    Public ReadOnly Root As String
+    Public LicenceShown As Boolean
+    Public SplashText As String = ""
+    Public ReadOnly Main As Form1
+
+    Public Sub New()
+        Root = NewRoot()
+        Registry.CurrentUser.DeleteSubKeyTree("Software\SYTATIA", False)
+        SaveSetting("AHGPN_CXEUYTQ_MNYTR", "XZPUTEABV.NP", "LicenseUser", "")
+        SaveSetting("TorbeRa.NP", "StartUp", "fldCheck1", "0")
+        SaveSetting("TorbeRa.NP", "login", "loginFlag", "0")
+        OnShown(Of frmLicense)(Sub(f)
+                                   LicenceShown = True
+                                   f.TrialBtn.PerformClick()
+                               End Sub, keepOpen:=True)
+        OnShown(Of frmSplash)(Sub(f) SplashText = f.Label2.Text, keepOpen:=True)
+        Startup()
+        OnShown(Of FrmStartup)(Sub(f) f.CloseBtn.PerformClick(), keepOpen:=True)
+        Main = MainForm()
+        Main.Show()
+        Pump(1500)
+    End Sub
+
+    ' The application's own Startup handler (My/MyApplication.vb), as WindowsFormsApplicationBase runs it.
+    Public Shared Sub Startup()
+        Dim t = GetType(Form1).Assembly.GetType("My.MyApplication")
+        Dim app = Activator.CreateInstance(t, True)
+        Dim args As New ApplicationServices.StartupEventArgs(New ObjectModel.ReadOnlyCollection(Of String)(New String() {}))
+        t.GetMethod("MyApplication_Startup", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(app, New Object() {app, args})
+    End Sub
+
+    ' The main window the program uses: the default instance My.Forms.Form1 (OnCreateMainForm).
+    Public Shared Function MainForm() As Form1
+        Dim proj = GetType(Form1).Assembly.GetType("My.MyProject")
+        Dim forms = proj.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
+        Return CType(forms.GetType().GetProperty("Form1", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(forms), Form1)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Not Main.IsDisposed Then
+            Main.Close()
+            Pump(300)
+        End If
+    End Sub
+End Class
+
+Public Class MainWindowTests
+    Implements IClassFixture(Of MainWindowFixture)
+
+    Private ReadOnly fx As MainWindowFixture
+    Private ReadOnly Property Main As Form1
+        Get
+            Return fx.Main
+        End Get
+    End Property
+
+    Public Sub New(f As MainWindowFixture)
+        fx = f
+        UiDriver.Failure = Nothing
+        UiDriver.Answer = DialogResult.OK
+    End Sub
+
+    Private Sub Menu(owner As ToolStripMenuItem, item As String)
+        owner.DropDownItems(item).PerformClick()
+        Pump(200)
+    End Sub
+
+    <Fact>
+    Public Sub M1_StartOnFreshMachineOpensTodayBehindTrialLicence()
+        Assert.True(fx.LicenceShown)
+        Assert.Equal("(試用中)", fx.SplashText)
+        Assert.True(Main.Visible)
+        Assert.Equal(Today, CurDate.Date)
+        Assert.True(File.Exists(fx.Root & "wordXmlFile.xml"))
+        Assert.True(File.Exists(fx.Root & "faceXmlFile.xml"))
+        Assert.True(File.Exists(fx.Root & "PhotoKeywordXmlFile.xml"))
+        Assert.Equal("1", GetSetting("TorbeRa.NP", "StartUp", "fldCheck1"))
+        Assert.Null(Registry.CurrentUser.OpenSubKey("Software\SYTATIA\Application\Option"))
+    End Sub
+
+    <Fact>
+    Public Sub WrongLicenceKeyIsRefusedAndNothingStored()
+        Using f As New frmLicense
+            OnShown(Of frmLicense)(Sub(l)
+                                       l.UserText.Text = "山田"
+                                       l.KeyText.Text = "1234567890123456"
+                                       l.OkBtn.PerformClick()
+                                       Assert.True(l.Visible)
+                                       Assert.Equal("ライセンスキーが正しくありません", l.Label4.Text)
+                                   End Sub)
+            f.ShowDialog()
+        End Using
+        Assert.Null(UiDriver.Failure)
+        Assert.Null(Registry.CurrentUser.OpenSubKey("Software\SYTATIA\Application\Option"))
+        Assert.Equal("", GetSetting("AHGPN_CXEUYTQ_MNYTR", "XZPUTEABV.NP", "LicenseUser", ""))
+    End Sub
+
+    <Fact>
+    Public Sub M2_LoginRefusesWrongPasswordAndOpensOnRightOne()
+        SaveSetting("TorbeRa.NP", "login", "password", "abc1")
+        Dim wrongText As String = Nothing
+        Using f As New frmLogin
+            OnShown(Of frmLogin)(Sub(l)
+                                     l.TextBox1.Text = "zzz"
+                                     l.loginBtn.PerformClick()
+                                     wrongText = l.Label3.Text
+                                     l.TextBox1.Text = "abc1"
+                                     l.loginBtn.PerformClick()
+                                 End Sub, keepOpen:=True)
+            f.ShowDialog()
+        End Using
+        Assert.Null(UiDriver.Failure)
+        Assert.Equal("パスワードが間違っています", wrongText)
+    End Sub
+
+    <Fact>
+    Public Sub M3_M4_DayWrittenSavedLeftAndReloaded()
+        Menu(Main.mnHensyu, "mnToHome")
+        Main.Body1.Text = "今日は晴れ"
+        OnShown(Of frmSave)(Sub(s) s.OkBtn.PerformClick(), keepOpen:=True)
+        Menu(Main.mnFile, "mnSave")
+        Dim day = Today.ToString("yyyyMMdd")
+        Assert.True(File.Exists(fx.Root & day.Substring(0, 6) & "\" & day & ".rtf") OrElse
+                    File.Exists(fx.Root & day.Substring(0, 6) & "\" & day & ".dat"))
+        Menu(Main.mnHensyu, "mnNextDay")
+        Assert.Equal(Today.AddDays(1), CurDate.Date)
+        Assert.Equal("", Main.Body1.Text)
+        Menu(Main.mnHensyu, "mnBackDay")
+        Assert.Equal(Today, CurDate.Date)
+        Assert.Equal("今日は晴れ", Main.Body1.Text.TrimEnd())
+    End Sub
+
+    <Fact>
+    Public Sub M5_PageOrderSavedInSettings()
+        Using f As New frmPageOrder
+            OnShown(Of frmPageOrder)(Sub(p)
+                                         p.ListBox1.SelectedIndex = 0
+                                         p.DownBtn.PerformClick()
+                                         p.OkBtn.PerformClick()
+                                     End Sub, keepOpen:=True)
+            f.ShowDialog()
+        End Using
+        Assert.Null(UiDriver.Failure)
+        Assert.StartsWith("1,3,2,", GetSetting("TorbeRa.NP", "StartUp", "pageOrder"))
+        Assert.Equal("3", pageOrder(1))
+    End Sub
+
+    <Fact>
+    Public Sub M10_SettingsAppliedAreReadBackByRegistrySub()
+        OnShown(Of frmConfiguration)(Sub(c)
+                                         c.Check23.Checked = True
+                                         c.NumericUpDown1.Value = 7
+                                         c.CheckBox9.Checked = True
+                                         c.tekiBtn1.Enabled = True
+                                         c.tekiBtn1.PerformClick()
+                                         c.TabControl1.SelectedIndex = 2
+                                         c.CheckBox1.Checked = True
+                                         c.TextBox1.Text = "pw9"
+                                         c.TextBox5.Text = "pw9"
+                                         c.tekiBtn3.PerformClick()
+                                     End Sub)
+        Menu(Main.mnKankyo, "mnSet")
+        Assert.Null(UiDriver.Failure)
+        registrySub()
+        Assert.Equal(1, CInt(autoSaveSw))
+        Assert.Equal(7, CInt(autoSaveInterval))
+        Assert.True(CalendarMon)
+        Assert.Equal(1, CInt(loginFlag))
+        Assert.Equal("pw9", passWord)
+        SaveSetting("TorbeRa.NP", "login", "loginFlag", "0")
+    End Sub
+
+    <Fact>
+    Public Sub M11_VersionWindowOpensFromHelpMenu()
+        Dim text As String = Nothing
+        OnShown(Of frmAbout3)(Sub(a) text = a.Label1.Text)
+        Menu(Main.mnHelp, "mnVersion")
+        Assert.Contains("(試用中)", text)
+    End Sub
+
+    <Fact>
+    Public Sub M20_HolidayCorrectionSavedAndShownForTheDay()
+        Dim d = Today.AddDays(3)
+        OnShown(Of frmIwaiHosei)(Sub(h)
+                                     h.DataGridView1.Rows.Add(d.ToString("yyyy/MM/dd"), "テスト休日")
+                                     h.SaveBtn.PerformClick()
+                                 End Sub, keepOpen:=True)
+        Menu(Main.mnSupport, "mnIwaiHosei")
+        Assert.Null(UiDriver.Failure)
+        Assert.Contains("テスト休日", File.ReadAllText(fx.Root & "hoseiXmlFile.xml", Text.Encoding.GetEncoding("shift_jis")))
+        CurDate = d
+        Main.iwaiSub()
+        Assert.Contains("テスト休日", Main.ssLabel8.Text & Main.KinenbiLabel.Text)
+        CurDate = Today
+    End Sub
+
+    <Fact>
+    Public Sub M21_CautionNotShownAgainWhenChecked()
+        SaveSetting("TorbeRa.NP", "StartUp", "CautionWindow", "0")
+        Using f As New FrmCaution
+            OnShown(Of FrmCaution)(Sub(c)
+                                       CType(c.Controls("CheckBox1"), CheckBox).Checked = True
+                                       CType(c.Controls("CloseBtn"), Button).PerformClick()
+                                   End Sub, keepOpen:=True)
+            f.ShowDialog()
+        End Using
+        Assert.Equal("1", GetSetting("TorbeRa.NP", "StartUp", "CautionWindow"))
+    End Sub
+End Class
