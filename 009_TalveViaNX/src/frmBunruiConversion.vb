@@ -322,7 +322,7 @@ Public Class frmBunruiConversion
 
         For i = 0 To DataStringArray.GetUpperBound(0)
             ' Rejoins with LF, the separator used when reading.
-            DataStr &= DataStringArray(i) & vbLf
+            DataStr &= DataStringArray(i) & IIf(i < DataStringArray.GetUpperBound(0), vbLf, "")
         Next
         Call encryptSub(DataStr, MoneyFile)
     End Sub

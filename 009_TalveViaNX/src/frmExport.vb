@@ -127,7 +127,6 @@ Public Class frmExport
     Private Sub StartBtn_Click(sender As Object, e As EventArgs) Handles StartBtn.Click
         'エクスポート
         ExportGoSub()
-        EditorBtn.Enabled = True
 
 
     End Sub
