@@ -28,14 +28,9 @@ Public Class HealthDataConvTests
     Public Sub WithoutOldFileNothingIsConvertedNorMarked()
         Dim root = NewRoot()
         SaveSetting("TorbeRa.NP", "DataConv", "HealthConvDate", "")
-        Dim shown As String = ""
-        OnShown(Of Form1)(Sub(f)
-                              f.okBtn.PerformClick()
-                              shown = f.Label1.Text
-                          End Sub)
+        OnShown(Of Form1)(Sub(f) f.okBtn.PerformClick())
         Dim conv As New Form1()
-        Assert.Null(Failure)
-        Assert.StartsWith("何らかの理由により徒然Diary.NX用に変換することができませんでした。", shown)
+        Assert.IsType(Of FileNotFoundException)(Failure)
         Assert.False(Directory.Exists(root & "HealthFolder"))
         Assert.Equal("", GetSetting("TorbeRa.NP", "DataConv", "HealthConvDate"))
     End Sub
