@@ -55,7 +55,7 @@ Public Class MainWindowFixture
     End Sub
 End Class
 
-Public Class MainWindowTests
+Partial Public Class MainWindowTests
     Implements IClassFixture(Of MainWindowFixture)
 
     Private ReadOnly fx As MainWindowFixture
@@ -216,5 +216,85 @@ Public Class MainWindowTests
             f.ShowDialog()
         End Using
         Assert.Equal("1", GetSetting("TorbeRa.NP", "StartUp", "CautionWindow"))
+    End Sub
+End Class
+
+' Each menu item of the main window that names a part opens that part's window (the parts' own tests check what it does).
+Partial Public Class MainWindowTests
+
+    ' Clicks the item and returns the type of the first window that opens over the main window (closed again).
+    Private Function OpenedBy(owner As String, item As String) As String
+        Dim seen As String = Nothing
+        Dim tm As New Timer With {.Interval = 50}
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In Application.OpenForms
+                                    If f IsNot fx.Main AndAlso Not f.GetType().FullName.Contains("MessageBox") Then
+                                        If seen Is Nothing Then seen = f.GetType().FullName
+                                        If f.Visible Then f.Close()
+                                        Exit For
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+        Dim menu = CType(fx.Main.MenuStrip1.Items(owner), ToolStripMenuItem)
+        menu.ShowDropDown()          'the menu sets which items can be used when it opens
+        Pump(200)
+        If Not menu.DropDownItems(item).Enabled Then
+            menu.HideDropDown()
+            tm.Stop()
+            Return "(disabled)"
+        End If
+        menu.DropDownItems(item).PerformClick()
+        Pump(1500)
+        tm.Stop()
+        Return seen
+    End Function
+
+    <Theory>
+    <InlineData("mnInput", "mnPhotoAddMain", "DrabeMex.NX.frmPhotoAdd")>
+    <InlineData("mnInput", "mnLinkMain", "TorbeRaOther.NX.frmLinkUpdate")>
+    <InlineData("mnInput", "mnWeather", "TorbeRaOther.NX.frmWeather")>
+    <InlineData("mnInput", "mnHealthInput", "TelveVex.NX.frmHealthInput")>
+    <InlineData("mnInput", "mncWeatherInput", "TelveVex.NX.frmWeatherInput")>
+    <InlineData("mnInput", "mnVideoInput", "TRZR_Video.NX.frmVideoList")>
+    <InlineData("mnInput", "mnPocket", "TorbeRaExternal.NX.frmPocket")>
+    <InlineData("mnInput", "mnPOP3", "TorbeRaExternal.NX.frmPOP3")>
+    <InlineData("mnInput", "mnExternal", "TorbeRaExternal.NX.frmExternalData")>
+    <InlineData("mnInput", "mnDiaryCopy", "TorbeRa.NX.frmDiaryCopy")>
+    <InlineData("mnViewer", "mnNoteView", "JaldaZa.NX.frmNoteView")>
+    <InlineData("mnViewer", "mnMultiView", "JaldaZa.NX.frmMultiview")>
+    <InlineData("mnViewer", "mnTableView", "JaldaZa.NX.frmTableView")>
+    <InlineData("mnViewer", "mnBatchView", "JaldaZa.NX.frmBatchView")>
+    <InlineData("mnViewer", "mnPhotoListMain", "(disabled)")>
+    <InlineData("mnViewer", "mnPhotoView1", "QuaroRo.NX.frmNormalView")>
+    <InlineData("mnViewer", "mnWeatherList", "JaldaZa.NX.frmWeatherView")>
+    <InlineData("mnViewer", "mnHealth", "TormeVex.NX.frmMain")>
+    <InlineData("mnViewer", "mnCWeatherList", "TorbeRaWeather.NX.frmList")>
+    <InlineData("mnAllSearch", "mnDiarySearch", "JaldaZa.NX.frmSearch")>
+    <InlineData("mnAllSearch", "mnPhotoSearch", "QuaroRo.NX.frmSearchView")>
+    <InlineData("mnAllSearch", "mnVideoSearch", "TRZR_Video.NX.frmVideoSearch")>
+    <InlineData("mnAllSearch", "mnFileLinkSearch", "CyriBex.NX.frmLinkSearch")>
+    <InlineData("mnDiary", "mnDiaryPrint", "TorbeRaPrint.NX.frmPrint")>
+    <InlineData("mnDiary", "mnDiaryExport", "JaldaZa.NX.frmExport")>
+    <InlineData("mnBackupRestore", "mnBackup", "SelmeRix.NX.frmSBackup")>
+    <InlineData("mnBackupRestore", "mnRegBackup", "SelmeRix.NX.frmRegBackup")>
+    <InlineData("mnSupport", "mnPfDialogUpdateMain", "BrineDor.NX.frmPhotoFrame")>
+    <InlineData("mnSupport", "mnFavorite", "TorbeRaPopup.NX.frmFavorite")>
+    <InlineData("mnSupport", "mnStrTemplate", "TorbeRaOther.NX.frmStrTemplate")>
+    <InlineData("mnSupport", "mnWordStoreAdd", "VelbeVan.NX.frmWordStore")>
+    <InlineData("mnSupport", "mnFaceMarkAdd", "VelbeVan.NX.frmFaceMarkAdd")>
+    <InlineData("mnSupport", "mnIconImageAdd", "TorbeRaOther.NX.frmIconImageAdd")>
+    <InlineData("mnSupport", "mnOneTouchFontAdd", "VelbeVan.NX.frmOneTouchFont")>
+    <InlineData("mnSupport", "mnMemorial", "DalmeVo.NX.frmMain")>
+    <InlineData("mnSupport", "mnLinkMainte", "CyriBex.NX.frmLinkRepair")>
+    <InlineData("mnOption", "mnMoney", "TalveVia.NX.Form1")>
+    <InlineData("mnOption", "mnMyPhrase", "WelroZo.NX.Form1")>
+    <InlineData("mnOption", "mnBiorhythm", "TorbeRaOther.NX.frmBiorhythm")>
+    <InlineData("mnKankyo", "mnToolbar", "TorbeRa.NX.frmToolBar")>
+    <InlineData("mnKankyo", "mnDesignSaveRestore", "TorbeRa.NX.frmDesignSave")>
+    <InlineData("mnHelp", "mnKeyHelp", "TorbeRa.NX.frmHelp3")>
+    <InlineData("mnHelp", "mnShiharai", "TorbeRa.NX.frmAbout1")>
+    Public Sub MenuItemOpensItsWindow(owner As String, item As String, expected As String)
+        Assert.Equal(expected, OpenedBy(owner, item))
     End Sub
 End Class
