@@ -62,4 +62,32 @@ Public Class DalmeVoTests
         Assert.Null(saved.SelectSingleNode("//記念日[@date='03/05']"))
         Assert.Equal("結婚記念日" & vbTab & "0", saved.SelectSingleNode("//記念日[@date='04/10']").InnerText)
     End Sub
+    <Fact>
+    Public Sub ADropIsRefusedOnAFullDateAndWhereTheSameTextIs()
+        Dim root = NewRoot()
+        Dim xmlFile = root & "kinenbiXmlFile.xml"
+        File.WriteAllText(xmlFile, "<?xml version='1.0' encoding='shift_jis'?><記念日Root><記念日 date=""01/02"">a,b,c,d,e" & vbTab & "0,0,0,0,0</記念日>" &
+                          "<記念日 date=""01/03"">誕生日" & vbTab & "255</記念日></記念日Root>", Text.Encoding.GetEncoding("Shift_JIS"))
+        Dim results As New List(Of String)
+        OnShown(Of frmMain)(
+            Sub(f)
+                Dim jan = f.DataGridView1(0)
+                Dim data = New DataObject(DataFormats.Text, "*" & vbTab & "01/03" & vbTab & "誕生日" & vbTab & "255")
+                For Each col In {1, 2, 3}          '1/2 (five entries), 1/3 (the source), 1/4 (free)
+                    Dim r = jan.GetCellDisplayRectangle(col, 0, False)
+                    Dim p = jan.PointToScreen(New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2))
+                    Raise(jan, "OnDragEnter", New DragEventArgs(data, 8, p.X, p.Y, DragDropEffects.All, DragDropEffects.None))
+                    Dim over = New DragEventArgs(data, 8, p.X, p.Y, DragDropEffects.All, DragDropEffects.None)
+                    Raise(jan, "OnDragOver", over)
+                    results.Add(over.Effect.ToString & " " & f.Label1.Text)
+                Next
+            End Sub)
+        Dim NextForm As New frmMain
+        NextForm.KinenbiXMLPath = xmlFile
+        NextForm.ShowDialog()
+        NextForm.Dispose()
+
+        Assert.Null(Failure)
+        Assert.Equal({"None ５件登録済みです", "None ドラッグ元、又は同じテキストがあります", "Copy "}, results)
+    End Sub
 End Class

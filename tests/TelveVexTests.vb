@@ -87,4 +87,19 @@ Public Class TelveVexTests
         Assert.Equal({"06" & vbTab & "晴れ" & vbTab & "北" & vbTab & "3.5", "MAX" & vbTab & "19.9", "COMMENT" & vbTab & "霜"},
                      File.ReadAllLines(root & "cWeatherFolder\20261201.txt", Encoding.GetEncoding("Shift_JIS")))
     End Sub
+    <Fact>
+    Public Sub ANonNumericHealthValueIsRefusedAndNothingIsWritten()
+        Dim root = NewRoot()
+        Dim stillOpen As Boolean
+        OnShown(Of frmHealthInput)(Sub(f)
+                                       f.DataBox(4).Text = "六十"
+                                       f.okBtn.PerformClick()
+                                       stillOpen = f.Visible
+                                   End Sub)
+        OpenHealthInput("2026/12/01")
+        Assert.Null(Failure)
+        Assert.True(stillOpen)
+        Assert.Contains("体重(kg)には数値を入力して下さい。", Messages)
+        Assert.False(Directory.Exists(root & "HealthFolder"))
+    End Sub
 End Class
