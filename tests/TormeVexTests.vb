@@ -66,4 +66,19 @@ Public Class TormeVexTests
         Assert.Contains("2 件のデータを出力しました。", Messages)
         Assert.Equal("2", GetSetting("TorbeRa.NP", "health", "GraphItem"))
     End Sub
+    <Fact>
+    Public Sub PrintHandsTheCapturedWindowToThePrintDialog()
+        Dim root = NewRoot()
+        Dim printed As Size
+        OnShown(Of frmMain)(Sub(f)
+                                OnShown(Of LandeTo.NX.frmSinglePrint)(Sub(p) printed = HardCopyImage.Size)
+                                f.tsPrint.PerformClick()
+                            End Sub)
+        Dim NextForm As New TormeVex.NX.frmMain
+        NextForm.cmdTodayPro = "2026/11/25"
+        NextForm.ShowDialog()
+        NextForm.Dispose()
+        Assert.Null(Failure)
+        Assert.True(printed.Width > 0)
+    End Sub
 End Class
