@@ -95,17 +95,17 @@ Public Class SyviLiaTests
                     f.cmMemoAdd.PerformClick()
                     Dim mm = FindNode(fd.Nodes, "新しいメモ_1")
                     TypeLabel(f, mm, "買い物")
-                    f.RichTextBox1.Text = "milk and eggs"
+                    f.RichTextBox1.Text = "牛乳を買う"
                     ClickNode(f, fd)                                'switching saves the memo
                     Assert.False(f.RichTextBox1.Visible)
                     ClickNode(f, mm)
-                    Assert.Equal("milk and eggs", f.RichTextBox1.Text.TrimEnd())
+                    Assert.Equal("牛乳を買う", f.RichTextBox1.Text.TrimEnd())
                     Assert.Equal("買い物", f.Label1.Text)
                 End Sub)
         Dim file = root & "MemoFolder/仕事/買い物.dat"
         Assert.True(IO.File.Exists(file))
         Assert.NotEqual(AscW("{"c), CInt(IO.File.ReadAllBytes(file)(0)))   'not plain RTF on disk
-        Assert.Equal("milk and eggs", ReadMemo(file))
+        Assert.Equal("牛乳を買う", ReadMemo(file))
     End Sub
 
     <Fact>
