@@ -28,9 +28,14 @@ Public Class HealthDataConvTests
     Public Sub WithoutOldFileNothingIsConvertedNorMarked()
         Dim root = NewRoot()
         SaveSetting("TorbeRa.NP", "DataConv", "HealthConvDate", "")
-        OnShown(Of Form1)(Sub(f) f.okBtn.PerformClick())
+        Dim shown As String = ""
+        OnShown(Of Form1)(Sub(f)
+                              f.okBtn.PerformClick()
+                              shown = f.Label1.Text
+                          End Sub)
         Dim conv As New Form1()
-        Assert.IsType(Of FileNotFoundException)(Failure)
+        Assert.Null(Failure)
+        Assert.StartsWith("何らかの理由により徒然Diary.NX用に変換することができませんでした。", shown)
         Assert.False(Directory.Exists(root & "HealthFolder"))
         Assert.Equal("", GetSetting("TorbeRa.NP", "DataConv", "HealthConvDate"))
     End Sub

@@ -103,16 +103,13 @@ Public Class Form1
         cancelBtn.Enabled = False
         afterBtn.Enabled = False
 
-        Dim TRZR_Path As String                             'データパス
-        TRZR_Path = GetSetting("TorbeRa.NP", "StartUp", "PATH")
-
         filenumber = FreeFile()
         healthFile = TRZR_Path & "healthFile.dat"
-        File.SetAttributes(healthFile, FileAttributes.Normal)       '一応、読み取り専用属性を解除する
-        File.SetAttributes(healthFile, FileAttributes.Archive)
-        FileOpen(filenumber, healthFile, OpenMode.Random, , , Len(healthFileRec))
-
         Try
+            File.SetAttributes(healthFile, FileAttributes.Normal)       '一応、読み取り専用属性を解除する
+            File.SetAttributes(healthFile, FileAttributes.Archive)
+            FileOpen(filenumber, healthFile, OpenMode.Random, , , Len(healthFileRec))
+
             convDate = "2000/01/01"
             Do While convDate <= Today.ToString("yyyy/MM/dd")
                 record = DateDiff(DateInterval.Day, #1/1/2000#, convDate) + 1
@@ -209,6 +206,7 @@ Public Class Form1
             Label1.Text = Label1.Text & "徒然Diary.NXへの移行が完了した時点で､徒然Diaryで記録したデータ" & vbCrLf
             Label1.Text = Label1.Text & "（日記用ﾙｰﾄﾌｫﾙﾀﾞ\helathFile.dat）を削除して下さい。" & vbCrLf
             Label1.Text = Label1.Text & "しなくても動作に支障はありませんが､削除によって不要なﾃﾞｰﾀが消滅します。"
+            SaveSetting("TorbeRa.NP", "DataConv", "HealthConvDate", "Y" & Today)
 
         Catch ex As Exception
             Label1.Text = ""
@@ -225,7 +223,6 @@ Public Class Form1
         cancelBtn.Visible = False
         afterBtn.Enabled = True
         afterBtn.Text = "継続"
-        SaveSetting("TorbeRa.NP", "DataConv", "HealthConvDate", "Y" & Today)
         FileClose(filenumber)
         Cursor.Current = Cursors.Default
     End Sub
