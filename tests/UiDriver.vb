@@ -12,6 +12,7 @@ Public Module UiDriver
     ' A fresh data root for one test, set as the program's own setting.
     Public Function NewRoot() As String
         MonoRtf.MonoRtfFix.RtfWriterFixSub()        'as the programs do at start
+        MonoRtf.MonoShellOpen.ShellOpenFixSub()
         Dim root = Path.Combine(Path.GetTempPath(), "trzr_" & Guid.NewGuid().ToString("N")) & "\"
         Directory.CreateDirectory(root)
         SaveSetting("TorbeRa.NP", "StartUp", "PATH", root)

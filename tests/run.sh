@@ -7,7 +7,7 @@ if [ -d stubs ] && [ -f stubs/build.sh ]; then bash stubs/build.sh || exit 1; fi
 home=$(mktemp -d)
 out=$(mktemp)
 cd bin
-HOME="$home" LANG=ja_JP.UTF-8 LC_ALL=ja_JP.UTF-8 MONO_IOMAP=all LD_LIBRARY_PATH="$PWD" \
+PATH="$PWD/../stubs/opener:$PATH" HOME="$home" LANG=ja_JP.UTF-8 LC_ALL=ja_JP.UTF-8 MONO_IOMAP=all LD_LIBRARY_PATH="$PWD" \
   timeout 3000 xvfb-run -a -s "-screen 0 1600x1200x24" mono xunit.console.exe TorbeRa.Tests.dll -parallel none "$@" 2>&1 | tee "$out"
 rc=${PIPESTATUS[0]}
 line=$(grep -E "Total: [0-9]+" "$out" | tail -1)

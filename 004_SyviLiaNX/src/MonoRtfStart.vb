@@ -1,6 +1,7 @@
 Partial Class Form1
-    ' 起動前に一度だけ RTF の書き出しを直す（stubs/MonoRtf）
+    ' 起動前に一度だけ RTF の書き出しと文書の起動を直す（stubs/MonoRtf）
     Shared Sub New()
         MonoRtf.MonoRtfFix.RtfWriterFixSub()
+        MonoRtf.MonoShellOpen.ShellOpenFixSub()
     End Sub
 End Class
