@@ -71,6 +71,12 @@ Partial Public Class MainWindowTests
         UiDriver.Answer = DialogResult.OK
     End Sub
 
+    ' A tool bar button as the user clicks it: the strip's ItemClicked (Mono's PerformClick does not raise it).
+    Private Sub ClickItem(strip As ToolStrip, item As String)
+        GetType(ToolStrip).GetMethod("OnItemClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(strip, New Object() {New ToolStripItemClickedEventArgs(strip.Items(item))})
+        Pump(200)
+    End Sub
+
     Private Sub Menu(owner As ToolStripMenuItem, item As String)
         owner.DropDownItems(item).PerformClick()
         Pump(200)
@@ -236,6 +242,7 @@ Partial Public Class MainWindowTests
                                 Next
                             End Sub
         tm.Start()
+        fx.Main.TabControl3.SelectedTab = fx.Main.TabPage_PFrame     'the photo frame menu works on its tab
         Dim menu = CType(fx.Main.MenuStrip1.Items(owner), ToolStripMenuItem)
         menu.ShowDropDown()          'the menu sets which items can be used when it opens
         Pump(200)
@@ -296,5 +303,135 @@ Partial Public Class MainWindowTests
     <InlineData("mnHelp", "mnShiharai", "TorbeRa.NX.frmAbout1")>
     Public Sub MenuItemOpensItsWindow(owner As String, item As String, expected As String)
         Assert.Equal(expected, OpenedBy(owner, item))
+    End Sub
+End Class
+
+' The side tabs, settings dialogs of the side tabs, BGM, reuse of a past diary and the memo program.
+Partial Public Class MainWindowTests
+    <Fact>
+    Public Sub M12_DiaryListShowsThePastDays()
+        Assert.Contains(Today.AddDays(-1).ToString("yyyy/MM/dd"), Main.RichTextBox1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub M13_BoardPageSavedWhenLeavingTheTab()
+        Main.TabControl3.SelectedTab = Main.TabPage_TZBoard
+        Pump(300)
+        Main.TZBoardRTB.Text = "掲示板のメモ"
+        Main.TabControl3.SelectedTab = Main.TabPage_PFrame
+        Pump(300)
+        Dim f = fx.Root & "tBoardFolder\" & (curTBoardIdx + 1) & ".rtf"
+        Assert.True(File.Exists(f))
+        Dim r As New RichTextBox
+        r.LoadFile(f)
+        Assert.Contains("掲示板のメモ", r.Text)
+    End Sub
+
+    <Fact>
+    Public Sub M14_MemorialTabSettingsSaved()
+        Main.TabControl3.SelectedTab = Main.TabPage_Memorial
+        Pump(300)
+        OnShown(Of frmConfiguration5)(Sub(c)
+                                          c.NumericE.Value = 14
+                                          c.tsSave.PerformClick()
+                                      End Sub, keepOpen:=True)
+        ClickItem(Main.ToolStrip10, "tsConfiguration10")
+        Assert.Null(UiDriver.Failure)
+        Assert.Equal("14", GetSetting("TorbeRa.NP", "StartUp", "intNisuE4"))
+        Assert.Equal(14, intNisuE4)
+    End Sub
+
+    <Fact>
+    Public Sub X6_MyPhraseReaderSettingsSaved()
+        Main.TabControl2.SelectedTab = Main.MyPhrasePage
+        Pump(300)
+        OnShown(Of frmConfiguration4)(Sub(c)
+                                          c.ComboInterval.SelectedIndex = 2
+                                          c.CheckTitle.Checked = False
+                                          c.tsSave.Enabled = True
+                                          c.tsSave.PerformClick()
+                                      End Sub, keepOpen:=True)
+        ClickItem(Main.ToolStrip9, "TsTool9")
+        Assert.Null(UiDriver.Failure)
+        Assert.Equal("2", GetSetting("TorbeRa.NP", "MyPhrase", "Interval"))
+        Assert.False(MyPhraseTitle)
+    End Sub
+
+    <Fact>
+    Public Sub M18_BgmSetInSettingsStartsAndStopsFromTheMenu()
+        Dim song = fx.Root.Replace("/", "\") & "song.mp3"          'as frmConfiguration keeps a chosen file
+        File.WriteAllBytes(song, New Byte() {0})
+        SaveSetting("TorbeRa.NP", "bgm", "bgmYesNo", "1/0/0/0/0")
+        SaveSetting("TorbeRa.NP", "bgm", "bgmFileName", song & "////")
+        SaveSetting("TorbeRa.NP", "bgm", "bgmIniStart", "0")
+        registrySub()
+        OnShown(Of frmConfiguration)(Sub(c)
+                                         c.TabControl1.SelectedIndex = 3
+                                         GetType(frmConfiguration).GetMethod("TabControl1_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, New Object() {c.TabControl1, EventArgs.Empty})
+                                         c.Check2.Checked = True
+                                         c.tekiBtn4.Enabled = True
+                                         c.tekiBtn4.PerformClick()
+                                     End Sub)
+        Menu(Main.mnKankyo, "mnSet")
+        Assert.Null(UiDriver.Failure)
+        Assert.Equal("1", GetSetting("TorbeRa.NP", "bgm", "bgmFlag"))
+        Menu(Main.mnSupport, "mnBGMControl")
+        Assert.True(Main.tsBGMControl.Checked)
+        Assert.Contains("song.mp3", Main.ssLabel4.Text)
+        Menu(Main.mnSupport, "mnBGMControl")
+        Assert.False(Main.tsBGMControl.Checked)
+        SaveSetting("TorbeRa.NP", "bgm", "bgmFlag", "0")
+        registrySub()
+    End Sub
+
+    <Fact>
+    Public Sub M19_PastDiaryCopiedIntoToday()
+        Menu(Main.mnHensyu, "mnToHome")
+        Menu(Main.mnHensyu, "mnBackDay")
+        Main.Body1.Text = "昨日の出来事"
+        Menu(Main.mnHensyu, "mnNextDay")
+        Assert.Equal(Today, CurDate.Date)
+        OnShown(Of frmDiaryCopy)(Sub(d)
+                                     d.DateTimePicker1.Value = Today.AddDays(-1)
+                                     d.CopyBtn.PerformClick()
+                                 End Sub, keepOpen:=True)
+        Menu(Main.mnInput, "mnDiaryCopy")
+        Assert.Null(UiDriver.Failure)
+        Assert.Contains("昨日の出来事", Main.Topics1.Text & Main.Body1.Text)     'at the caret of the box in use
+        Assert.True(textUpdateFlag1)
+    End Sub
+
+    <Fact>
+    Public Sub M22_MemoProgramStartedBesideTheExe()
+        Menu(Main.mnOption, "mnMemo")
+        Dim p = CType(GetType(Form1).GetProperty("pr_Memo", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Main), Process)
+        Assert.NotNull(p)
+        Assert.EndsWith("SyviLia.NX.exe", p.StartInfo.FileName)
+        Try
+            If Not p.HasExited Then p.Kill()
+        Catch ex As InvalidOperationException     'already ended: the main window's Exited handler closed it
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub M10_ToolbarButtonsHiddenAndDesignSetSaved()
+        OnShown(Of frmToolBar)(Sub(t)
+                                   t.DataGridView1.Rows(0).Cells(1).Value = "×"
+                                   t.TsSave.Enabled = True
+                                   t.TsSave.PerformClick()
+                               End Sub)
+        Menu(Main.mnKankyo, "mnToolbar")
+        Assert.Null(UiDriver.Failure)
+        Assert.NotEqual("", GetSetting("TorbeRa.NP", "StartUp", "ToolbarArray", ""))
+        SaveSetting("TorbeRa.NP", "StartUp", "ToolbarArray", "")
+
+        UiDriver.Answer = DialogResult.Yes
+        OnShown(Of frmDesignSave)(Sub(d)
+                                      d.ComboBox1.Text = "配色テスト"
+                                      GetType(ToolStrip).GetMethod("OnItemClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(d.ToolStrip1, New Object() {New ToolStripItemClickedEventArgs(d.ToolStrip1.Items("tsSave"))})
+                                  End Sub)
+        Menu(Main.mnKankyo, "mnDesignSaveRestore")
+        Assert.Null(UiDriver.Failure)
+        Assert.Contains("配色テスト", File.ReadAllText(fx.Root & "designSave.xml", Text.Encoding.GetEncoding("shift_jis")))
     End Sub
 End Class

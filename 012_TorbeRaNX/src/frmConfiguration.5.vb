@@ -555,7 +555,8 @@ Partial Public Class frmConfiguration
             ofd.Filter = "音楽ファイル|*.mp3;*.wav;*.mid;*.midi;*.wma|すべてのファイル|*.*"
             If bgmFileNameWork(i) <> "" Then ofd.InitialDirectory = Path.GetDirectoryName(bgmFileNameWork(i))
             If ofd.ShowDialog = DialogResult.OK Then
-                bgmFileNameWork(i) = ofd.FileName
+                '設定は「/」区切りで保存するので、パスの区切りは「\」にしておく（Mono は MONO_IOMAP で読める）
+                bgmFileNameWork(i) = ofd.FileName.Replace("/", "\")
                 Text9(i).Text = Path.GetFileName(ofd.FileName)
                 ToolTip1.SetToolTip(Text9(i), ofd.FileName)
                 Check4(i).Checked = True

@@ -216,9 +216,9 @@ Public Class frmToolBar
         DataGridView.Columns(2).Width = 20 'アイコン列の幅
         ' Column 3 uses Fill, so this width is ignored. It takes whatever is left after the 28 +
         ' 24 + 20 = 72 pixels of the fixed columns.
-        DataGridView.Columns(3).Width = 0 '説明文列の幅
-        DataGridView.Columns(4).Width = 0 '高コントラストのアイコンはここに表示する
-        DataGridView.Columns(5).Width = 0 '名前を表示する列
+        DataGridView.Columns(3).Width = DataGridView.Columns(3).MinimumWidth '説明文列の幅
+        DataGridView.Columns(4).Width = DataGridView.Columns(4).MinimumWidth '高コントラストのアイコンはここに表示する
+        DataGridView.Columns(5).Width = DataGridView.Columns(5).MinimumWidth '名前を表示する列
         DataGridView.Columns(4).Visible = False '高コントラストのアイコンをデータグリッドビューに表示することで、それを読み込んでテーマ色を反転して表示するWindowsのハイコントラストテーマに対応している（参考:（ＮCo 0010～0019））
         DataGridView.Columns(5).Visible = False
         DataGridView.RowsDefaultCellStyle.Font = New Font("メイリオ", 9.0!) 'データグリッドビューのフォントを設定する
