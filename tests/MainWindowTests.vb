@@ -434,4 +434,60 @@ Partial Public Class MainWindowTests
         Assert.Null(UiDriver.Failure)
         Assert.Contains("配色テスト", File.ReadAllText(fx.Root & "designSave.xml", Text.Encoding.GetEncoding("shift_jis")))
     End Sub
+
+    <Fact>
+    Public Sub M10_DataRootCopiedToTheFolderChosenOnTheFirstTab()
+        Dim newRoot = Path.Combine(Path.GetTempPath(), "trzr_new_" & Guid.NewGuid().ToString("N")) & "\"
+        File.WriteAllText(fx.Root & "mark.txt", "x")
+        UiDriver.Answer = DialogResult.Yes
+        OnShown(Of frmConfiguration)(Sub(c)
+                                         'what rootBtn keeps after the folder dialog
+                                         GetType(frmConfiguration).GetField("folderName", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(c, newRoot)
+                                         c.tekiBtn1.Enabled = True
+                                         c.tekiBtn1.PerformClick()
+                                     End Sub)
+        Menu(Main.mnKankyo, "mnSet")
+        Assert.Null(UiDriver.Failure)
+        Assert.True(File.Exists(newRoot & "mark.txt"))
+        Assert.Equal(newRoot, GetSetting("TorbeRa.NP", "StartUp", "PATH"))
+        SaveSetting("TorbeRa.NP", "StartUp", "PATH", fx.Root)
+    End Sub
+
+    <Fact>
+    Public Sub M15_PhotoFrameSettingsSaved()
+        Main.TabControl3.SelectedTab = Main.TabPage_PFrame
+        Pump(300)
+        OnShown(Of frmConfiguration2)(Sub(c)
+                                          c.NumericUpDown2.Text = "45"
+                                          GetType(ToolStrip).GetMethod("OnItemClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c.ToolStrip1, New Object() {New ToolStripItemClickedEventArgs(c.ToolStrip1.Items("tsSave"))})
+                                      End Sub, keepOpen:=True)
+        ClickItem(Main.ToolStrip5, "tsConfiguration5")
+        Assert.Null(UiDriver.Failure)
+        Assert.Equal("45", GetSetting("TorbeRa.NP", "PhotoFrame", "pfSlideInterval"))
+    End Sub
+
+    <Fact>
+    Public Sub M9_HolidayOfTheDayInTheTicker()
+        CurDate = New Date(Today.Year + 1, 1, 1)
+        Main.iwaiSub()
+        Assert.Contains("元日", Main.ssLabel8.Text & Main.KinenbiLabel.Text)
+        CurDate = Today
+        Main.iwaiSub()
+    End Sub
+
+    <Fact>
+    Public Sub M21_IncompleteLoadCautionNotShownAgainWhenChecked()
+        SaveSetting("TorbeRa.NP", "StartUp", "HonbunAbort", "False")
+        Using f As New FrmCaution2
+            f.RetryCtrLink = 10
+            OnShown(Of FrmCaution2)(Sub(c)
+                                        Assert.Contains("10回", c.Label1.Text)
+                                        c.CheckBox1.Checked = True
+                                        c.CloseBtn.PerformClick()
+                                    End Sub, keepOpen:=True)
+            f.ShowDialog()
+        End Using
+        Assert.Null(UiDriver.Failure)
+        Assert.Equal("True", GetSetting("TorbeRa.NP", "StartUp", "HonbunAbort"))
+    End Sub
 End Class
