@@ -34,6 +34,12 @@ Public Module Drive
     Public Sub ClickItem(item As ToolStripItem)
         Raise(item.Owner, "ItemClicked", New ToolStripItemClickedEventArgs(item))
     End Sub
+    ' A blank picture file (through a managed stream: libgdiplus takes a backslash path literally).
+    Public Sub SavePng(file As String)
+        Using b As New Bitmap(16, 16), fs As New FileStream(file, FileMode.Create)
+            b.Save(fs, Imaging.ImageFormat.Png)
+        End Using
+    End Sub
     Public Function LeftClick() As MouseEventArgs
         Return New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)
     End Function

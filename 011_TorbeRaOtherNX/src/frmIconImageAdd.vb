@@ -3,7 +3,7 @@ Imports System.Xml
 Imports TRZR_ClassLibrary
 Public Class frmIconImageAdd
     Dim LoadSw As Boolean = False
-    Dim OyaForm As New TorbeRa.NX.Form1
+    Dim OyaForm As Object
     Dim IconImageFolder As String
     Dim IconImageXmlFile As String
     Dim dragBox As Rectangle
@@ -682,7 +682,7 @@ Public Class frmIconImageAdd
                 If Path.GetExtension(FileNameDel).ToLower() <> ".xml" Then   'XMLファイル以外のファイル名
                     Dim FileSW As Boolean = False
                     For x As Integer = 0 To FlowLayoutPanel1.Controls.Count - 1
-                        If FileNameDel.ToLower() = doGetFilePath(CType(FlowLayoutPanel1.Controls(x), PictureBox).Tag.ToString).ToLower() Then
+                        If FileNameDel.Replace("\", "/").Replace("//", "/").ToLower() = doGetFilePath(CType(FlowLayoutPanel1.Controls(x), PictureBox).Tag.ToString).Replace("\", "/").ToLower() Then
                             FileSW = True          'タグの先頭にこのファイル名がある　タグに何も入っていない場合は先頭にString.Empty
                             Exit For
                         End If

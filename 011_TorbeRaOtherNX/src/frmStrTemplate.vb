@@ -9,7 +9,7 @@ Public Class frmStrTemplate
 
     Dim loadSw As Boolean = False
     Private fmHelp1 As frmHelp1
-    Dim OyaForm As Form1
+    Dim OyaForm As Object
     Private strTemplateFolder As String
     Private strOrderFile As String
     Dim rn As New TreeNode

@@ -33,7 +33,7 @@ Public Class frmWeather
     ''' <summary>
     ''' The constructor replaces this instance, and Oya must actually be a Form1 to fit this field.
     ''' </summary>
-    Dim OyaForm As New TorbeRa.NX.Form1
+    Dim OyaForm As Object
 
     '保存用画面表示用の項目
     Public KionTani As Integer                     '気温の単位 0:摂氏(℃) 1:華氏(°F) 
@@ -77,6 +77,11 @@ Public Class frmWeather
 
         splWeatherImageFolder = ImportDataFolder & "\splWeatherImageFolder"
         splWeatherTextFile = splWeatherImageFolder & "\splWeatherTextFile.txt"
+        If File.Exists(splWeatherTextFile) Then           'お天気マウスオーバー時のテキスト（行：番号 TAB テキスト）
+            For Each s1 As String In File.ReadAllLines(splWeatherTextFile, System.Text.Encoding.GetEncoding("shift_jis"))
+                If CInt(s1.Split(vbTab)(0)) <= splWeatherText.GetUpperBound(0) Then splWeatherText(CInt(s1.Split(vbTab)(0))) = s1.Split(vbTab)(1).Trim
+            Next
+        End If
 
         '----------------------------------------------------------------------
         KionTani = GetSetting("TorbeRa.NP", "splWeather", "KionTani", "0")
@@ -292,7 +297,7 @@ Public Class frmWeather
 
             If System.IO.File.Exists(FileName) = True Then
                 WeatherIdx = IP1 + 1
-                WeatherMark = Image.FromFile(FileName)
+                WeatherMark = Image.FromStream(New MemoryStream(File.ReadAllBytes(FileName)))
 
                 TsSave.Enabled = True
 
@@ -540,7 +545,7 @@ Public Class frmWeather
             FileName = splWeatherImageFolder & "\A" & Format(WeatherIdx - 1, "00") & ".png"
 
             If System.IO.File.Exists(FileName) = True Then
-                WeatherMark = Image.FromFile(FileName)
+                WeatherMark = Image.FromStream(New MemoryStream(File.ReadAllBytes(FileName)))
             End If
 
         End If
@@ -674,7 +679,7 @@ Public Class frmWeather
                         ' Characters 2 and 3 of the name give the index, so "A05.png" goes to
                         ' Picture1(5). A name that is too short, not numeric, or above 29 throws.
                         ' The single catch then ends the loop, and later files are not loaded.
-                        Picture1(CInt(Path.GetFileName(fn).Substring(1, 2))).Image = Image.FromFile(fn)
+                        Picture1(CInt(Path.GetFileName(fn).Substring(1, 2))).Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(fn)))
                     End If
 
                 Next

@@ -1,0 +1,186 @@
+Imports System.IO
+Imports System.Xml
+Imports Xunit
+Imports TorbeRaOther.NX
+
+' 011 TorbeRaOther.NX: text templates, weather mark and temperatures, icon image panel, biorhythm, file links of a day.
+Public Class TorbeRaOtherTests
+    <Fact>
+    Public Sub TemplateIsInsertedWithTodaysDateAndNewOnesAreKept()     'O1
+        Dim root = NewRoot()
+        Dim folder = root & "strTemplateFolder\"
+        Directory.CreateDirectory(folder)
+        Using rtb As New RichTextBox With {.Text = "Today #YY/M/D# at #H:N#"}
+            rtb.SaveFile(folder & "挨拶.rtf", RichTextBoxStreamType.RichText)
+        End Using
+        SaveSetting("TorbeRa.NP", "StrTemplate", "firstTab", "挨拶")
+        Using main As New MainWindowRole
+            main.Show()
+            Dim f As New frmStrTemplate(main, folder)       'as the main window's mnStrTemplateSub
+            f.Show(main)
+            Pump(300)
+            Assert.True(main.tsStrTemplate.Checked)
+            f.insertBtn.PerformClick()
+            Assert.StartsWith("Today " & Now.ToString("yyyy/M/d") & " at " & Now.ToString("HH:mm"), main.Body1.Text)
+            Assert.Equal("本文に挿入しました", f.ssLabel1.Text)
+            f.csTbAdd.PerformClick()
+            f.TreeView1.Nodes(0).LastNode.EndEdit(False)
+            Pump(200)
+            f.Close()
+            Assert.False(main.tsStrTemplate.Checked)
+        End Using
+        Assert.True(File.Exists(folder & "新しいテンプレート_1.rtf"))
+        Assert.Equal({"挨拶", "新しいテンプレート_1"}, File.ReadAllLines(folder & "strOrderFile.txt", Text.Encoding.GetEncoding("shift_jis")))
+    End Sub
+
+    Private Function WeatherIcon(n As Integer) As String
+        Dim folder = Application.StartupPath & "\ImportDataFolder\splWeatherImageFolder\"
+        If Not File.Exists(folder & "A" & n.ToString("00") & ".png") Then
+            Directory.CreateDirectory(folder)
+            SavePng(folder & "A" & n.ToString("00") & ".png")
+        End If
+        Return folder
+    End Function
+
+    <Fact>
+    Public Sub WeatherMarkAndTemperaturesAreSavedForTheDay()     'O2
+        Dim root = NewRoot()
+        Dim folder = WeatherIcon(3)
+        Dim tip As String = ""
+        Using main As New MainWindowRole
+            main.Show()
+            OnShown(Of frmWeather)(Sub(f)
+                                       tip = f.ToolTip1.GetToolTip(f.Picture1_3)
+                                       Raise(f.Picture1_3, "Click", EventArgs.Empty)
+                                       f.ComboBox1.Text = "5"
+                                       f.ComboBox2.Text = "15"
+                                       f.TextBox1.Text = "快晴"
+                                       ClickItem(f.TsSave)
+                                   End Sub)
+            Dim w As New frmWeather(main, New Point(0, 0), 0)    'as the main window's mnWeatherSub
+            w.CurDateLink = #5/3/2024#
+            w.ShowDialog(main)
+            w.Dispose()
+        End Using
+        Assert.Null(Failure)
+        Dim wt As New TRZR_ClassLibrary.Weather(root & "Weather.dat", folder)
+        wt.weatherDataRead(#5/3/2024#)
+        Assert.Equal(4, wt.WeatherMarkIdxPro)
+        Dim ki As New TRZR_ClassLibrary.KionInfo(root & "Kion.dat")
+        ki.KionDataRead("2024/05/03")
+        Assert.Equal({"5", "15", "快晴"}, {ki.KionLStrLink, ki.KionHStrLink, ki.CommentLink})
+        'the mark's tooltip is its line in splWeatherTextFile.txt
+        Dim line = File.ReadAllLines(folder & "splWeatherTextFile.txt", Text.Encoding.GetEncoding("shift_jis")).FirstOrDefault(Function(s) s.StartsWith("3" & vbTab))
+        If line IsNot Nothing Then Assert.Equal(line.Split(vbTab)(1).Trim, tip)
+    End Sub
+
+    <Fact>
+    Public Sub TemperatureRangeSettingsRebuildTheListsOfTheSeason()
+        NewRoot()
+        WeatherIcon(0)
+        SaveSetting("TorbeRa.NP", "splWeather", "KionLHLimit", "-30/50/-30/50/-30/50/-30/50")
+        Dim items As Integer, first As String = ""
+        Using main As New MainWindowRole
+            main.Show()
+            OnShown(Of frmKionToroku)(Sub(k)
+                                          k.KionL(0).Value = 0      'spring
+                                          k.KionH(0).Value = 20
+                                          k.OkBtn.PerformClick()
+                                      End Sub, True)
+            OnShown(Of frmWeather)(Sub(f)
+                                       ClickItem(f.TsTool)
+                                       items = f.ComboBox1.Items.Count
+                                       first = CStr(f.ComboBox2.Items(1))
+                                       ClickItem(f.TsClose)
+                                   End Sub, True)
+            Dim w As New frmWeather(main, New Point(0, 0), 0)
+            w.CurDateLink = #4/10/2024#
+            w.ShowDialog(main)
+            w.Dispose()
+        End Using
+        Assert.Null(Failure)
+        Assert.Equal(22, items)               'blank + 0..20
+        Assert.Equal("20", first)             'the high list runs from the top
+        Assert.Equal("0/20/-30/50/-30/50/-30/50", GetSetting("TorbeRa.NP", "splWeather", "KionLHLimit"))
+    End Sub
+
+    <Fact>
+    Public Sub IconPanelDeletesAnIconAndKeepsTheRest()     'O3
+        Dim root = NewRoot()
+        Dim folder = root & "IconImageFolder\"
+        Directory.CreateDirectory(folder)
+        For Each n In {"a.png", "b.png"}
+            SavePng(folder & n)
+        Next
+        Dim xml = folder & "IconImageXmlFile.xml"
+        File.WriteAllText(xml, "<?xml version='1.0' encoding='shift_jis'?><IconImageRoot><IconImageData><FileName>a.png</FileName><意味>笑</意味><表示>True</表示></IconImageData>" &
+                          "<IconImageData><FileName>b.png</FileName><意味>泣</意味><表示>False</表示></IconImageData></IconImageRoot>", Text.Encoding.GetEncoding("shift_jis"))
+        Using main As New MainWindowRole
+            main.Show()
+            Dim f As New frmIconImageAdd(main, folder, xml)     'as the main window's mnIconImageSub
+            f.Show(main)
+            Pump(300)
+            Assert.True(main.tsIconImageAdd.Checked)
+            Assert.Equal(2, f.FlowLayoutPanel1.Controls.Count)
+            f.IconDeleteSub(0)
+            ClickItem(f.tsSave)
+            Pump(200)
+            Assert.False(main.tsIconImageAdd.Checked)
+        End Using
+        Assert.False(File.Exists(folder & "a.png"))
+        Assert.True(File.Exists(folder & "b.png"))
+        Dim ii As New clsIconImage
+        Assert.Equal(1, ii.IconImageRead(folder, xml))
+        Assert.Equal({"b.png", "泣"}, {ii.rIconImageName(0), ii.rIconImageComment(0)})
+        Assert.False(ii.rIconImageDisplay(0))
+    End Sub
+
+    <Fact>
+    Public Sub BiorhythmShowsTheThreeCyclesForTheBirthDate()     'O9
+        NewRoot()
+        Dim text As String = ""
+        OnShown(Of frmBiorhythm)(Sub(f)
+                                     f.DateTimePicker1.Value = #1/1/2000#
+                                     f.DateTimePicker2.Value = #1/8/2000#
+                                     text = f.Label1.Text
+                                 End Sub)
+        Dim b As New frmBiorhythm
+        b.ShowDialog()
+        b.Dispose()
+        Assert.Null(Failure)
+        Assert.Equal("2000/01/08　身体：94　感情：100　知性：97　", text)
+        Assert.Equal("2000/01/01", GetSetting("TorbeRa.NP", "Biorhythm", "BirthDay"))
+    End Sub
+
+    <Fact>
+    Public Sub FileLinksOfTheDayAreSetAndCleared()     'O10
+        Dim root = NewRoot()
+        Dim labels = {New LinkLabel, New LinkLabel, New LinkLabel}
+        Dim icons = {New PictureBox, New PictureBox, New PictureBox}
+        For i = 0 To 2
+            labels(i).Tag = "" : icons(i).Tag = ""
+        Next
+        labels(2).Text = "古いリンク" : labels(2).Tag = root & "old.txt" : icons(2).Tag = "file"
+        OnShown(Of frmLinkUpdate)(Sub(f)
+                                      Assert.Equal(0, f.ComboBox1(2).SelectedIndex)
+                                      f.ComboBox1(0).SelectedIndex = 2
+                                      f.DateTimePicker1(0).Value = #5/1/2024#
+                                      f.ComboBox1(1).SelectedIndex = 1
+                                      f.TextBox1(1).Text = root
+                                      f.TextBox2(1).Text = "データ"
+                                      f.ClearBtn(2).PerformClick()
+                                      f.OkBtn.PerformClick()
+                                  End Sub, True)
+        Dim lu As New frmLinkUpdate(New Point(0, 0), 0)      'as the main window's mnFileLinkSub
+        lu.cmdLinkLabel1 = labels
+        lu.cmdLinkIcon1 = icons
+        lu.ShowDialog()
+        Assert.Null(Failure)
+        Assert.True(lu.cmdBoolLink)
+        Assert.Same(labels(0), lu.cmdLinkLabel2(0))
+        Assert.Equal({"2024/05/01", "2024/05/01", "diary"}, {labels(0).Text, CStr(labels(0).Tag), CStr(icons(0).Tag)})
+        Assert.Equal({"データ", root, "folder"}, {labels(1).Text, CStr(labels(1).Tag), CStr(icons(1).Tag)})
+        Assert.Equal({"", "", ""}, {labels(2).Text, CStr(labels(2).Tag), CStr(icons(2).Tag)})
+        lu.Dispose()
+    End Sub
+End Class
