@@ -339,7 +339,6 @@ Friend Class frmVideoInput
 
     Private Sub KeywordBtn_Click(sender As Object, e As EventArgs) Handles KeywordBtn.Click
         Dim temp_frmPhotoKeyword As New VelbeVan.NX.frmPhotoKeyword
-        temp_frmPhotoKeyword.ShowDialog()
         ' The keywords are reloaded after the dialog closes, so changes made there appear
         ' immediately.
         Call PhotoKeywordXmlReadSub()

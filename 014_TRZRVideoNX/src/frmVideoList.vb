@@ -35,6 +35,8 @@ Public Class frmVideoList
     ''' </summary>
     Private tsSaveEnabledSave As Boolean
     Public picQuality As Integer = 80
+    Private pTStrip3Loc As Point
+    Private pHeight As Integer
 
     Public ReadOnly Property upDateFlagLink As Boolean
         Get
@@ -46,13 +48,15 @@ Public Class frmVideoList
     ''' The constructor shows the form modally and returns only after it closes, so a caller reads
     ''' upDateFlagLink straight after New.
     ''' </summary>
-    Public Sub New(ByVal DateLink As Date)
+    Public Sub New(ByVal DateLink As Date, Optional ByVal TStrip3Loc As Point = Nothing, Optional ByVal height As Integer = -1)
 
         ' この呼び出しはデザイナーで必要です。
         InitializeComponent()
 
         ' InitializeComponent() 呼び出しの後で初期化を追加します。
         hizuke = DateLink
+        pTStrip3Loc = TStrip3Loc
+        pHeight = height
         CommonRegistryGetSub()
         VideoInfoFolderPath = TRZR_Path & "VideoInfoFolder\"
         CommonInitializeSub(Me)
@@ -88,6 +92,7 @@ Public Class frmVideoList
 
         '---Windowサイズを復元する
         WindowSizeRestoreSaveSub("restore")
+        If pHeight >= 0 Then Me.Location = New Point(pTStrip3Loc.X + 30 * perDPIX, pTStrip3Loc.Y + pHeight)
 
         TextBox3.Font = New Font(TextBox3.Font.Name,
                                      CInt(GetSetting("TorbeRa.NP", "StartUp", "CmtFontSize", "10")))
@@ -367,7 +372,9 @@ Public Class frmVideoList
                     If IO.Path.GetExtension(imgFNameArray(i)).ToLower = ".jpg" Then
                         SaveImageSub(PictureBox1(i).Image, vInfoFolder & "\" & imgFNameArray(i))
                     ElseIf IO.Path.GetExtension(imgFNameArray(i)).ToLower = ".png" Then
-                        PictureBox1(i).Image.Save(vInfoFolder & "\" & imgFNameArray(i), System.Drawing.Imaging.ImageFormat.Png)
+                        Using fs As New IO.FileStream(vInfoFolder & "\" & imgFNameArray(i), IO.FileMode.Create)
+                            PictureBox1(i).Image.Save(fs, System.Drawing.Imaging.ImageFormat.Png)
+                        End Using
                     End If
                 Next
             Catch ex As System.Xml.XmlException
@@ -979,7 +986,9 @@ Public Class frmVideoList
                 New System.Drawing.Imaging.EncoderParameter( _
                     System.Drawing.Imaging.Encoder.Quality, picQuality)
             '導出オブジェクトをファイル保存処理へ
-            objImage.Save(photoFilePath, myImageCodecInfo, myEncoderParameters)
+            Using fs As New IO.FileStream(photoFilePath, IO.FileMode.Create)
+                objImage.Save(fs, myImageCodecInfo, myEncoderParameters)
+            End Using
         Else
             MsgBox("Jpegのエンコーダが存在しないため保存することができません。" & vbCrLf & photoFilePath, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground, "徒然Diary.NX")
             Exit Sub
@@ -1204,6 +1213,7 @@ Public Class frmVideoList
         FlowLayoutPanel1.SuspendLayout()
         FlowLayoutPanel1.Controls.Clear()
         FlowLayoutPanel1.AutoScroll = True
+        If xmlPhotoKeywordRoot Is Nothing Then FlowLayoutPanel1.ResumeLayout() : Exit Sub '写真キーワードXMLファイルがない場合
 
         'ノード一覧を一個ずつ処理する
         For Each xe As System.Xml.XmlElement In xmlPhotoKeywordRoot.ChildNodes
@@ -1242,6 +1252,29 @@ Public Class frmVideoList
             TextBox3.SelectionStart = TextBox3.Text.Length
             TextBox3.Select()
 
+        End If
+    End Sub
+
+    Private Sub PictureBox1_MouseEnter(sender As Object, e As EventArgs)
+        DirectCast(sender, PictureBox).BorderStyle = BorderStyle.FixedSingle
+    End Sub
+
+    Private Sub PictureBox1_MouseLeave(sender As Object, e As EventArgs)
+        DirectCast(sender, PictureBox).BorderStyle = BorderStyle.None
+    End Sub
+
+    '---サムネイルをクリックすると動画を再生する
+    Private Sub PictureBox1_MouseUp(sender As Object, e As MouseEventArgs)
+        If (e.Button And MouseButtons.Left) <> MouseButtons.Left Then Exit Sub
+        Dim vPath As String = CStr(DirectCast(sender, PictureBox).Tag)
+        If IO.File.Exists(vPath) Then
+            Try
+                Process.Start(vPath)
+            Catch ex As Exception
+                MsgBox("動画ファイルが異常なため、再生することができません" & vbCrLf & vbCrLf & vPath, MsgBoxStyle.Critical, "徒然Diary.NX")
+            End Try
+        Else
+            MsgBox("該当する動画ファイルが存在しません" & vbCrLf & vbCrLf & vPath, MsgBoxStyle.Critical, "徒然Diary.NX")
         End If
     End Sub
 
