@@ -75,6 +75,31 @@ Public Class TorbeRaOtherTests
     End Sub
 
     <Fact>
+    Public Sub WeatherViewerOpensOnTheMonthAfterTheDayIsSaved()
+        Dim root = NewRoot()
+        WeatherIcon(0)
+        Dim viewerText As String = Nothing
+        Using main As New MainWindowRole
+            main.Show()
+            OnShown(Of JaldaZa.NX.frmWeatherView)(Sub(v) viewerText = v.Text)
+            OnShown(Of frmWeather)(Sub(f)
+                                       f.TextBox1.Text = "雨"
+                                       ClickItem(f.TsWeatherList)
+                                   End Sub)
+            Dim w As New frmWeather(main, New Point(0, 0), 0)
+            w.CurDateLink = #6/9/2024#
+            w.ShowDialog(main)
+            w.Dispose()
+            Assert.Equal(1, main.WeatherEdits)          'the main window redraws the day's weather first
+        End Using
+        Assert.Null(Failure)
+        Assert.NotNull(viewerText)
+        Dim ki As New TRZR_ClassLibrary.KionInfo(root & "Kion.dat")
+        ki.KionDataRead("2024/06/09")
+        Assert.Equal("雨", ki.CommentLink)
+    End Sub
+
+    <Fact>
     Public Sub TemperatureRangeSettingsRebuildTheListsOfTheSeason()
         NewRoot()
         WeatherIcon(0)
