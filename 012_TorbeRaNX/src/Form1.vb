@@ -212,7 +212,7 @@ Partial Public Class Form1
     Friend WithEvents tsMoney As System.Windows.Forms.ToolStripButton
     Friend WithEvents mnMoney As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents csWordPaste As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents mnWordStoreAdd As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnWordStoreAdd As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents csParaAfterSet As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents csParaAfterSet1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents csParaAfterSet2 As System.Windows.Forms.ToolStripMenuItem
