@@ -160,6 +160,8 @@ Partial Public Class MainWindowTests
         Assert.Null(UiDriver.Failure)
         Assert.StartsWith("1,3,2,", GetSetting("TorbeRa.NP", "StartUp", "pageOrder"))
         Assert.Equal("3", pageOrder(1))
+        SaveSetting("TorbeRa.NP", "StartUp", "pageOrder", "1,2,3,4,5,6,7,8")
+        registrySub()
     End Sub
 
     <Fact>
@@ -185,6 +187,9 @@ Partial Public Class MainWindowTests
         Assert.Equal(1, CInt(loginFlag))
         Assert.Equal("pw9", passWord)
         SaveSetting("TorbeRa.NP", "login", "loginFlag", "0")
+        SaveSetting("TorbeRa.NP", "StartUp", "autoSaveSw", "0")
+        SaveSetting("TorbeRa.NP", "StartUp", "CalendarMon", "False")
+        registrySub()
     End Sub
 
     <Fact>
@@ -231,13 +236,19 @@ Partial Public Class MainWindowTests
     ' Clicks the item and returns the type of the first window that opens over the main window (closed again).
     Private Function OpenedBy(owner As String, item As String) As String
         Dim seen As String = Nothing
+        Dim before As New List(Of Form)
+        For Each f As Form In Application.OpenForms
+            before.Add(f)
+        Next
         Dim tm As New Timer With {.Interval = 50}
         AddHandler tm.Tick, Sub()
                                 For Each f As Form In Application.OpenForms
-                                    If f IsNot fx.Main AndAlso Not f.GetType().FullName.Contains("MessageBox") Then
+                                    If Not before.Contains(f) AndAlso Not f.GetType().FullName.Contains("MessageBox") Then
                                         If seen Is Nothing Then seen = f.GetType().FullName
-                                        If f.Visible Then f.Close()
-                                        Exit For
+                                        If f.Visible Then
+                                            f.Close()
+                                            Exit For
+                                        End If
                                     End If
                                 Next
                             End Sub
