@@ -52,6 +52,7 @@ Public Class MainWindowFixture
             Main.Close()
             Pump(300)
         End If
+        If Not Main.IsDisposed Then Main.Dispose()      'its timers and watchers stop with it
     End Sub
 End Class
 
