@@ -1,5 +1,6 @@
 ' Stand-in: what Windows' shell does for Process.Start(document) and Mono 6.8 lacks (it never runs an
-' opener). A document, folder or address is handed to the desktop's opener `xdg-open` on PATH.
+' opener). A document, folder or address is handed to the desktop's opener `xdg-open` on PATH; a program
+' path written with backslashes gets slashes, so that the program finds its own folder.
 ' Each program of this product calls MonoShellOpen.ShellOpenFixSub() once at start (012, 004, the tests).
 Imports System.IO
 
@@ -20,7 +21,11 @@ Public Module MonoShellOpen
     ''' </summary>
     Public Function ShellExecutePrefix(ByVal __instance As Process, ByVal startInfo As ProcessStartInfo, ByRef __result As Boolean) As Boolean
         Dim name As String = startInfo.FileName
-        If name.EndsWith(".exe", StringComparison.OrdinalIgnoreCase) Then Return True
+        If name.EndsWith(".exe", StringComparison.OrdinalIgnoreCase) Then
+            '「\」区切りのままだと Mono は exe のフォルダを取り違え、その DLL が読めない
+            If File.Exists(name.Replace("\", "/")) Then startInfo.FileName = name.Replace("\", "/")
+            Return True
+        End If
         If Not name.Contains("/") AndAlso Not name.Contains("\") AndAlso Not name.Contains(":") AndAlso
            Path.GetExtension(name) = "" Then Return True                         'PATH 上のプログラム名
         If File.Exists(name.Replace("\", "/")) Then name = name.Replace("\", "/")
