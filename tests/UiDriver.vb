@@ -13,6 +13,8 @@ Public Module UiDriver
     Public Function NewRoot() As String
         MonoRtf.MonoRtfFix.RtfWriterFixSub()        'as the programs do at start
         MonoRtf.MonoShellOpen.ShellOpenFixSub()
+        MonoRtf.MonoClipboard.ClipboardFixSub()
+        MonoRtf.MonoImagePath.ImagePathFixSub()
         Dim root = Path.Combine(Path.GetTempPath(), "trzr_" & Guid.NewGuid().ToString("N")) & "\"
         Directory.CreateDirectory(root)
         SaveSetting("TorbeRa.NP", "StartUp", "PATH", root)

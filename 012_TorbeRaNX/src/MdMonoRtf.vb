@@ -1,9 +1,11 @@
 Namespace My
     Partial Friend Class MyApplication
-        ' 起動前（Startup より前）に一度だけ RTF の書き出しと文書の起動を直す（stubs/MonoRtf）
+        ' 起動前（Startup より前）に一度だけ RTF の書き出し、文書の起動、空のクリップボード、画像ファイルのパスを直す（stubs/MonoRtf）
         Shared Sub New()
             MonoRtf.MonoRtfFix.RtfWriterFixSub()
             MonoRtf.MonoShellOpen.ShellOpenFixSub()
+            MonoRtf.MonoClipboard.ClipboardFixSub()
+            MonoRtf.MonoImagePath.ImagePathFixSub()
         End Sub
     End Class
 End Namespace
