@@ -289,6 +289,7 @@ Partial Public Class MainWindowTests
     <InlineData("mnViewer", "mnWeatherList", "JaldaZa.NX.frmWeatherView")>
     <InlineData("mnViewer", "mnHealth", "TormeVex.NX.frmMain")>
     <InlineData("mnViewer", "mnCWeatherList", "TorbeRaWeather.NX.frmList")>
+    <InlineData("mnViewer", "mnCWeatherGraph", "TorbeRaWeather.NX.frmGraph")>
     <InlineData("mnAllSearch", "mnDiarySearch", "JaldaZa.NX.frmSearch")>
     <InlineData("mnAllSearch", "mnPhotoSearch", "QuaroRo.NX.frmSearchView")>
     <InlineData("mnAllSearch", "mnVideoSearch", "TRZR_Video.NX.frmVideoSearch")>
@@ -296,7 +297,9 @@ Partial Public Class MainWindowTests
     <InlineData("mnDiary", "mnDiaryPrint", "TorbeRaPrint.NX.frmPrint")>
     <InlineData("mnDiary", "mnDiaryExport", "JaldaZa.NX.frmExport")>
     <InlineData("mnBackupRestore", "mnBackup", "SelmeRix.NX.frmSBackup")>
+    <InlineData("mnBackupRestore", "mnRestore", "SelmeRix.NX.frmSRestore")>
     <InlineData("mnBackupRestore", "mnRegBackup", "SelmeRix.NX.frmRegBackup")>
+    <InlineData("mnBackupRestore", "mnRegRestore", "SelmeRix.NX.frmRegRestore")>
     <InlineData("mnSupport", "mnPfDialogUpdateMain", "BrineDor.NX.frmPhotoFrame")>
     <InlineData("mnSupport", "mnFavorite", "TorbeRaPopup.NX.frmFavorite")>
     <InlineData("mnSupport", "mnStrTemplate", "TorbeRaOther.NX.frmStrTemplate")>
@@ -306,6 +309,7 @@ Partial Public Class MainWindowTests
     <InlineData("mnSupport", "mnOneTouchFontAdd", "VelbeVan.NX.frmOneTouchFont")>
     <InlineData("mnSupport", "mnMemorial", "DalmeVo.NX.frmMain")>
     <InlineData("mnSupport", "mnLinkMainte", "CyriBex.NX.frmLinkRepair")>
+    <InlineData("mnSupport", "mnVideoMainte", "TRZR_Video.NX.frmVideoRepair")>
     <InlineData("mnOption", "mnMoney", "TalveVia.NX.Form1")>
     <InlineData("mnOption", "mnMyPhrase", "WelroZo.NX.Form1")>
     <InlineData("mnOption", "mnBiorhythm", "TorbeRaOther.NX.frmBiorhythm")>
@@ -501,5 +505,158 @@ Partial Public Class MainWindowTests
         End Using
         Assert.Null(UiDriver.Failure)
         Assert.Equal("True", GetSetting("TorbeRa.NP", "StartUp", "HonbunAbort"))
+    End Sub
+End Class
+
+' The text boxes' own tools, links, the calendar, the help pages, the outside programs and the
+' photo and video panels of the day.
+Partial Public Class MainWindowTests
+    Private Shared ReadOnly OpenedLog As String = Path.Combine(Application.StartupPath, "outside_programs.log")
+
+    ' Waits until the opener or an outside-program stand-in has noted a line containing text.
+    Private Shared Function Logged(text As String) As Boolean
+        For i = 1 To 50
+            Pump(100)
+            If File.Exists(OpenedLog) AndAlso File.ReadAllText(OpenedLog).Contains(text) Then Return True
+        Next
+        Return False
+    End Function
+
+    ' A right click on the control as Mono makes it: the strip learns its source control, then shows.
+    Private Shared Sub RightClickMenu(strip As ContextMenuStrip, c As Control)
+        GetType(ContextMenuStrip).GetMethod("SetSourceControl", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(strip, New Object() {c})
+        strip.Show(c, New Point(5, 5))
+        Pump(200)
+    End Sub
+
+    <Fact>
+    Public Sub M4_CalendarDayClickedIsShown()
+        Menu(Main.mnHensyu, "mnToHome")
+        Dim cell = Main.Calendar1(3, 3)
+        Assert.Equal(CDate(cell.Tag).Day.ToString(), CStr(cell.Value).TrimStart("*"c))
+        Main.Calendar1.CurrentCell = cell
+        PhotoKit.Raise(Main.Calendar1, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(3, 3, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)))
+        Assert.Equal(CDate(cell.Tag), CurDate.Date)
+        Menu(Main.mnHensyu, "mnToHome")
+    End Sub
+
+    <Fact>
+    Public Sub M6_TextCutAndPastedThroughTheContextMenu()
+        Main.Body1.Text = "朝は雨、夜は晴れ"
+        Main.Body1.Select(0, 3)
+        RightClickMenu(Main.ContextMenuStrip1, Main.Body1)
+        Main.csCut.PerformClick()
+        Pump(200)
+        Assert.Equal("、夜は晴れ", Main.Body1.Text.TrimEnd())
+        Main.Body1.Select(Main.Body1.TextLength, 0)
+        RightClickMenu(Main.ContextMenuStrip1, Main.Body1)
+        Main.csPaste.PerformClick()
+        Pump(200)
+        Assert.Equal("、夜は晴れ朝は雨", Main.Body1.Text.TrimEnd())
+    End Sub
+
+    <Fact>
+    Public Sub M7_StoredWordAndFaceMarkInsertedAtTheCaret()
+        File.WriteAllText(wordXmlFile, "<?xml version='1.0' encoding='shift_jis'?><単語ストアRoot><単語Data>#YMD#の記録</単語Data></単語ストアRoot>", Text.Encoding.GetEncoding("shift_jis"))
+        Main.Body1.Text = ""
+        Main.Topics1_Body1_TZBoardRTB_Enter(Main.Body1, EventArgs.Empty)
+        Main.tsWordInsert.ShowDropDown()
+        Pump(200)
+        PhotoKit.Raise(Main.tsWordInsert, "OnDropDownItemClicked", New ToolStripItemClickedEventArgs(Main.tsWordInsert.DropDownItems(0)))
+        Pump(200)
+        Assert.Equal(Today.ToString("yyyy/MM/dd") & "の記録", Main.Body1.Text.TrimEnd())
+        Main.tsFaceMark.ShowDropDown()
+        Pump(200)
+        Dim mark = CStr(Main.tsFaceMark.DropDownItems(0).Tag).Split(ControlChars.Tab)(0)
+        PhotoKit.Raise(Main.tsFaceMark, "OnDropDownItemClicked", New ToolStripItemClickedEventArgs(Main.tsFaceMark.DropDownItems(0)))
+        Pump(200)
+        Assert.Equal(Today.ToString("yyyy/MM/dd") & "の記録" & mark, Main.Body1.Text.TrimEnd())
+    End Sub
+
+    <Fact>
+    Public Sub M8_LinkInTheTextOpened()
+        PhotoKit.Raise(Main.Body1, "OnLinkClicked", New LinkClickedEventArgs("https://example.com/%E6%97%A5%E8%A8%98"))
+        Assert.True(Logged("https://example.com/日記"))
+    End Sub
+
+    <Fact>
+    Public Sub M11_HelpPagesOpenedFromHelpMenu()
+        Menu(Main.mnHelp, "mnOperation")
+        Menu(Main.mnHelp, "mnNewPC")
+        Assert.True(Logged("Html/Help.htm"))
+        Assert.True(Logged("NewPcHtml/NewPc.html"))
+    End Sub
+
+    <Fact>
+    Public Sub M22_OutsideProgramsStartedFromTheMenus()
+        SaveSetting("TALNOREL_MyPlan.NX", "Startup", "App_Path", Application.StartupPath)
+        SaveSetting("TALNOREL_MyGarden.NX", "startUp", "App_Path", Application.StartupPath)
+        SaveSetting("TALNOREL_IDKeeper.NP", "Startup", "App_Path", Application.StartupPath)
+        ScheduleSoft = 1
+        Main.menuBarSub()
+        Menu(Main.mnSupport, "mnMySchedule")
+        Assert.True(Logged("TALNOREL_MySchedule.NX.exe"))
+        ScheduleSoft = 0
+        Main.menuBarSub()
+        Menu(Main.mnOption, "mnMyPlan")
+        Menu(Main.mnOption, "mnMyGarden")
+        Menu(Main.mnOption, "mnIDKeeperNX")
+        Assert.True(Logged("TALNOREL_MyPlan.NX.exe NoSplash"))
+        Assert.True(Logged("TALNOREL_MyGarden.NX.exe Form6"))
+        Assert.True(Logged("TALNOREL_IDKeeper.NX.exe"))
+    End Sub
+
+    <Fact>
+    Public Sub M16_DroppedPhotoAddedSavedEnlargedAndDeleted()
+        Menu(Main.mnHensyu, "mnToHome")
+        Dim jpg = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"), "花.jpg")
+        PhotoKit.Picture(64, 48, Color.Red, jpg)
+        Dim drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {jpg}), 0, 5, 5, DragDropEffects.Copy, DragDropEffects.None)
+        PhotoKit.Raise(Main.Panel3, "OnDragEnter", drop)
+        Assert.Equal(DragDropEffects.Copy, drop.Effect)
+        PhotoKit.Raise(Main.Panel3, "OnDragDrop", drop)
+        Pump(200)
+        Main.ContextMenuStrip7.Close()
+        Main.csPhotoDragDropAdd.PerformClick()
+        Pump(300)
+        Assert.Equal(1, picKensu)
+        OnShown(Of frmSave)(Sub(s) s.OkBtn.PerformClick(), keepOpen:=True)
+        Menu(Main.mnFile, "mnSave")
+        Dim dir = fx.Root & "IMAGE\" & Today.ToString("yyyyMMdd")
+        Assert.True(File.Exists(dir & "\花.jpg"))
+        Assert.Equal("BelraRa.NX.Form1", OpenedBy("mnViewer", "mnPhotoDisplayMain"))
+        PhotoKit.Raise(Main.Image1(0), "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+        Pump(200)
+        Main.ContextMenuStrip3.Close()
+        Main.csPhotoDelete.PerformClick()
+        OnShown(Of frmSave)(Sub(s) s.OkBtn.PerformClick(), keepOpen:=True)
+        Menu(Main.mnFile, "mnSave")
+        Assert.Equal(0, picKensu)
+        Assert.False(File.Exists(dir & "\花.jpg"))
+    End Sub
+
+    <Fact>
+    Public Sub M17_VideoOfTheDayPlayedAndDeleted()
+        Menu(Main.mnHensyu, "mnToHome")
+        Dim day = Today.ToString("yyyyMMdd")
+        Dim dir = VideoInfoFolderPath & day
+        PhotoKit.Picture(32, 24, Color.Blue, (dir & "\title.jpg").Replace("\", "/"))
+        Dim video = fx.Root & "clip.mp4"
+        File.WriteAllText(video, "")
+        File.WriteAllText(dir & "\" & day & ".xml", "<?xml version='1.0' encoding='shift_jis'?><VideoRoot><VideoData name='clip'><VideoPath>" & video &
+                          "</VideoPath><ImageFileName>title.jpg</ImageFileName><VideoTitle>運動会</VideoTitle><VideoComment></VideoComment></VideoData></VideoRoot>", Text.Encoding.GetEncoding("shift_jis"))
+        VideoImageDrawSub()
+        Assert.Equal(1, VideoKensu)
+        Assert.True(Main.Image2(0).Visible, "thumbnail")
+        Main.Image2_MouseUp(Main.Image2(0), New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Assert.True(Logged("clip.mp4"), "played")
+        Main.Image2_MouseUp(Main.Image2(0), New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+        Pump(200)
+        Main.ContextMenuStrip6.Close()
+        UiDriver.Answer = DialogResult.Yes
+        Main.csVideoDelete.PerformClick()
+        Pump(200)
+        Assert.False(Directory.Exists(dir), "deleted")
+        Assert.False(Main.Image2(0).Visible)
     End Sub
 End Class
