@@ -541,7 +541,7 @@ Partial Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub M6_TextCutAndPastedThroughTheContextMenu()
+    Public Sub M6_TextCutPastedAndDateInsertedThroughTheContextMenu()
         Main.Body1.Text = "朝は雨、夜は晴れ"
         Main.Body1.Select(0, 3)
         RightClickMenu(Main.ContextMenuStrip1, Main.Body1)
@@ -553,6 +553,10 @@ Partial Public Class MainWindowTests
         Main.csPaste.PerformClick()
         Pump(200)
         Assert.Equal("、夜は晴れ朝は雨", Main.Body1.Text.TrimEnd())
+        RightClickMenu(Main.ContextMenuStrip1, Main.Body1)
+        Main.csDateAdd.DropDownItems(0).PerformClick()
+        Pump(200)
+        Assert.Equal("、夜は晴れ朝は雨" & Today.ToString("yyyy/MM/dd"), Main.Body1.Text.TrimEnd())
     End Sub
 
     <Fact>
@@ -562,13 +566,13 @@ Partial Public Class MainWindowTests
         Main.Topics1_Body1_TZBoardRTB_Enter(Main.Body1, EventArgs.Empty)
         Main.tsWordInsert.ShowDropDown()
         Pump(200)
-        PhotoKit.Raise(Main.tsWordInsert, "OnDropDownItemClicked", New ToolStripItemClickedEventArgs(Main.tsWordInsert.DropDownItems(0)))
+        Main.tsWordInsert.DropDownItems(0).PerformClick()
         Pump(200)
         Assert.Equal(Today.ToString("yyyy/MM/dd") & "の記録", Main.Body1.Text.TrimEnd())
         Main.tsFaceMark.ShowDropDown()
         Pump(200)
         Dim mark = CStr(Main.tsFaceMark.DropDownItems(0).Tag).Split(ControlChars.Tab)(0)
-        PhotoKit.Raise(Main.tsFaceMark, "OnDropDownItemClicked", New ToolStripItemClickedEventArgs(Main.tsFaceMark.DropDownItems(0)))
+        Main.tsFaceMark.DropDownItems(0).PerformClick()
         Pump(200)
         Assert.Equal(Today.ToString("yyyy/MM/dd") & "の記録" & mark, Main.Body1.Text.TrimEnd())
     End Sub

@@ -15,6 +15,7 @@ Public Module UiDriver
         MonoRtf.MonoShellOpen.ShellOpenFixSub()
         MonoRtf.MonoClipboard.ClipboardFixSub()
         MonoRtf.MonoImagePath.ImagePathFixSub()
+        MonoRtf.MonoDropDown.DropDownFixSub()
         Dim root = Path.Combine(Path.GetTempPath(), "trzr_" & Guid.NewGuid().ToString("N")) & "\"
         Directory.CreateDirectory(root)
         SaveSetting("TorbeRa.NP", "StartUp", "PATH", root)
