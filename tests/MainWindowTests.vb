@@ -166,6 +166,36 @@ Partial Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub M5_PageTitleOfTheDaySavedAndReloaded()
+        Menu(Main.mnHensyu, "mnToHome")
+        Dim r = Main.TabControl1.GetTabRect(1)
+        PhotoKit.Raise(Main.TabControl1, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, r.X + 3, r.Y + 3, 0))
+        Pump(200)
+        Main.ContextMenuStrip9.Close()
+        Dim tm As New Timer With {.Interval = 50}          'the input box: a plain Form under Mono
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In Application.OpenForms
+                                    If f.GetType() Is GetType(Form) AndAlso f.Text = "タイトルの変更" AndAlso f.Visible Then
+                                        tm.Stop()
+                                        f.Controls.OfType(Of TextBox)().First().Text = "旅行,記"
+                                        f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                        Exit For
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+        Main.csTabHenko2.PerformClick()
+        tm.Stop()
+        Assert.Equal("旅行.記", Main.TabControl1.TabPages(1).Text)
+        OnShown(Of frmSave)(Sub(s) s.OkBtn.PerformClick(), keepOpen:=True)
+        Menu(Main.mnFile, "mnSave")
+        Menu(Main.mnHensyu, "mnNextDay")
+        Assert.NotEqual("旅行.記", Main.TabControl1.TabPages(1).Text)
+        Menu(Main.mnHensyu, "mnBackDay")
+        Assert.Equal("旅行.記", Main.TabControl1.TabPages(1).Text)
+    End Sub
+
+    <Fact>
     Public Sub M10_SettingsAppliedAreReadBackByRegistrySub()
         OnShown(Of frmConfiguration)(Sub(c)
                                          c.Check23.Checked = True
