@@ -670,6 +670,30 @@ Partial Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub M15_DroppedPhotosStoredInTheFrameAndStepped()
+        Main.TabControl3.SelectedTab = Main.TabPage_PFrame
+        Pump(300)
+        Dim before = Main.PfMaisuGet()
+        For Each c In {Color.Red, Color.Blue}
+            Dim jpg = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"), "f.jpg")
+            PhotoKit.Picture(80, 60, c, jpg)
+            Dim drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {jpg}), 0, 5, 5, DragDropEffects.Copy, DragDropEffects.None)
+            PhotoKit.Raise(Main.Image5, "OnDragEnter", drop)
+            PhotoKit.Raise(Main.Image5, "OnDragDrop", drop)
+            Pump(200)
+            Main.ContextMenuStrip7.Close()
+            Main.csPfDragDropAdd.PerformClick()
+            Pump(300)
+            Assert.True(File.Exists(PfPicPath(pfCurrent)))
+        Next
+        Assert.Equal(before + 2, Main.PfMaisuGet())
+        Dim shown = pfCurrent
+        PhotoKit.ClickItem(Main.tsNext5)
+        Pump(1500)
+        Assert.NotEqual(shown, pfCurrent)
+    End Sub
+
+    <Fact>
     Public Sub M17_VideoOfTheDayPlayedAndDeleted()
         Menu(Main.mnHensyu, "mnToHome")
         Dim day = Today.ToString("yyyyMMdd")
