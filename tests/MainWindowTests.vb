@@ -266,6 +266,21 @@ Partial Public Class MainWindowTests
 
     ' Clicks the item and returns the type of the first window that opens over the main window (closed again).
     Private Function OpenedBy(owner As String, item As String) As String
+        Return OpenedBy(Function()
+                            Dim menu = CType(fx.Main.MenuStrip1.Items(owner), ToolStripMenuItem)
+                            menu.ShowDropDown()          'the menu sets which items can be used when it opens
+                            Pump(200)
+                            If Not menu.DropDownItems(item).Enabled Then
+                                menu.HideDropDown()
+                                Return False
+                            End If
+                            menu.DropDownItems(item).PerformClick()
+                            Return True
+                        End Function)
+    End Function
+
+    Private Function OpenedBy(click As Func(Of Boolean)) As String
+        Directory.CreateDirectory(fx.Root & Today.ToString("yyyyMM"))     'a month of diary, else the search window closes at once
         Dim seen As String = Nothing
         Dim before As New List(Of Form)
         For Each f As Form In Application.OpenForms
@@ -285,15 +300,10 @@ Partial Public Class MainWindowTests
                             End Sub
         tm.Start()
         fx.Main.TabControl3.SelectedTab = fx.Main.TabPage_PFrame     'the photo frame menu works on its tab
-        Dim menu = CType(fx.Main.MenuStrip1.Items(owner), ToolStripMenuItem)
-        menu.ShowDropDown()          'the menu sets which items can be used when it opens
-        Pump(200)
-        If Not menu.DropDownItems(item).Enabled Then
-            menu.HideDropDown()
+        If Not click() Then
             tm.Stop()
             Return "(disabled)"
         End If
-        menu.DropDownItems(item).PerformClick()
         Pump(1500)
         tm.Stop()
         Return seen
@@ -349,6 +359,44 @@ Partial Public Class MainWindowTests
     <InlineData("mnHelp", "mnShiharai", "TorbeRa.NX.frmAbout1")>
     Public Sub MenuItemOpensItsWindow(owner As String, item As String, expected As String)
         Assert.Equal(expected, OpenedBy(owner, item))
+    End Sub
+
+    <Theory>
+    <InlineData("ToolStrip1", "tsNoteView", "JaldaZa.NX.frmNoteView")>
+    <InlineData("ToolStrip1", "tsMultiView", "JaldaZa.NX.frmMultiview")>
+    <InlineData("ToolStrip1", "tsTableView", "JaldaZa.NX.frmTableView")>
+    <InlineData("ToolStrip1", "tsBatchView", "JaldaZa.NX.frmBatchView")>
+    <InlineData("ToolStrip1", "tsSearch", "JaldaZa.NX.frmSearch")>
+    <InlineData("ToolStrip1", "tsPrint", "TorbeRaPrint.NX.frmPrint")>
+    <InlineData("ToolStrip1", "tsVideoSearch", "TRZR_Video.NX.frmVideoSearch")>
+    <InlineData("ToolStrip1", "tsFileLinkSearch", "CyriBex.NX.frmLinkSearch")>
+    <InlineData("ToolStrip1", "tsExport", "JaldaZa.NX.frmExport")>
+    <InlineData("ToolStrip1", "tsWeatherList", "JaldaZa.NX.frmWeatherView")>
+    <InlineData("ToolStrip1", "tsHealth", "TormeVex.NX.frmMain")>
+    <InlineData("ToolStrip1", "tsBackup", "SelmeRix.NX.frmSBackup")>
+    <InlineData("ToolStrip1", "tsMemorial", "DalmeVo.NX.frmMain")>
+    <InlineData("ToolStrip1", "tsTool", "TorbeRa.NX.frmConfiguration")>
+    <InlineData("ToolStrip1", "tsMoney", "TalveVia.NX.Form1")>
+    <InlineData("ToolStrip1", "tsMyPhrase", "WelroZo.NX.Form1")>
+    <InlineData("ToolStrip1", "tsBiorhythm", "TorbeRaOther.NX.frmBiorhythm")>
+    <InlineData("ToolStrip1", "tsKeyHelp", "TorbeRa.NX.frmHelp3")>
+    <InlineData("ToolStrip3", "sbPhoto", "DrabeMex.NX.frmPhotoAdd")>
+    <InlineData("ToolStrip3", "sbFileLink", "TorbeRaOther.NX.frmLinkUpdate")>
+    <InlineData("ToolStrip3", "sbWeather", "TorbeRaOther.NX.frmWeather")>
+    <InlineData("ToolStrip3", "sbHealthInput", "TelveVex.NX.frmHealthInput")>
+    <InlineData("ToolStrip3", "sbcWeatherInput", "TelveVex.NX.frmWeatherInput")>
+    <InlineData("ToolStrip3", "sbPOP3", "TorbeRaExternal.NX.frmPOP3")>
+    <InlineData("ToolStrip3", "sbPocket", "TorbeRaExternal.NX.frmPocket")>
+    <InlineData("ToolStrip3", "sbPhotoFrame", "BrineDor.NX.frmPhotoFrame")>
+    <InlineData("ToolStrip3", "sbVideoInput", "TRZR_Video.NX.frmVideoList")>
+    <InlineData("ToolStrip3", "sbFavorite", "TorbeRaPopup.NX.frmFavorite")>
+    <InlineData("ToolStrip3", "sbDiaryCopy", "TorbeRa.NX.frmDiaryCopy")>
+    Public Sub ToolbarButtonOpensItsWindow(strip As String, item As String, expected As String)
+        Dim ts = CType(GetType(Form1).GetProperty(strip, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Main), ToolStrip)
+        Assert.Equal(expected, OpenedBy(Function()
+                                            ClickItem(ts, item)
+                                            Return True
+                                        End Function))
     End Sub
 End Class
 
