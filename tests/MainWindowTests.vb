@@ -408,6 +408,22 @@ Partial Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub M12_DayPointedInTheDiaryListIsShown()
+        Menu(Main.mnHensyu, "mnToHome")
+        Dim d = Today.AddDays(-2)
+        Dim i = Main.RichTextBox1.Text.IndexOf(d.ToString("yyyy/MM/dd"))
+        Cursor.Position = Main.RichTextBox1.PointToScreen(Main.RichTextBox1.GetPositionFromCharIndex(i + 2))
+        PhotoKit.Raise(Main.RichTextBox1, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+        Pump(200)
+        Main.ContextMenuStrip12.Close()
+        Assert.True(Main.csDate12.Enabled)
+        PhotoKit.ClickItem(Main.csDate12)
+        Pump(200)
+        Assert.Equal(d, CurDate.Date)
+        Menu(Main.mnHensyu, "mnToHome")
+    End Sub
+
+    <Fact>
     Public Sub M13_BoardPageSavedWhenLeavingTheTab()
         Main.TabControl3.SelectedTab = Main.TabPage_TZBoard
         Pump(300)
