@@ -635,6 +635,22 @@ Partial Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub M9_AnniversaryMarkedInTheCalendar()
+        Menu(Main.mnHensyu, "mnToHome")
+        Dim cell = Main.Calendar1.Rows.Cast(Of DataGridViewRow)().Skip(1).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell)()).First(Function(c) Not CStr(c.Value).StartsWith("*"))
+        Dim d = CDate(cell.Tag)
+        If xmlKiDoc.DocumentElement Is Nothing Then xmlKiDoc.LoadXml("<記念日Root></記念日Root>")
+        Dim el = xmlKiDoc.CreateElement("記念日")        'as 010 writes it
+        el.SetAttribute("date", d.ToString("MM/dd"))
+        el.InnerText = "創立記念日" & vbTab & "0"
+        xmlKiDoc.DocumentElement.AppendChild(el)
+        Main.CalendarReDrawSub()
+        Assert.Equal("*" & d.Day, CStr(cell.Value))
+        xmlKiDoc.DocumentElement.RemoveChild(el)
+        Main.CalendarReDrawSub()
+    End Sub
+
+    <Fact>
     Public Sub M6_TextCutPastedAndDateInsertedThroughTheContextMenu()
         Main.Body1.Text = "朝は雨、夜は晴れ"
         Main.Body1.Select(0, 3)

@@ -603,7 +603,7 @@ Partial Public Class Form1
         hizukeTmp = CDate(hizuke).ToString("MM/dd")
 
         '当日を強調　終わり
-        xmlKiNode = xmlKiDoc.SelectSingleNode("//記念日[@Date='" & hizukeTmp & "']")
+        xmlKiNode = xmlKiDoc.SelectSingleNode("//記念日[@date='" & hizukeTmp & "']")
         ' Anniversaries are keyed by MM/dd, so they recur every year. When one exists the holiday
         ' lookup is skipped, and either one adds a single "*".
         If Not (xmlKiNode Is Nothing) Then
