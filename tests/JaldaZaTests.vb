@@ -80,6 +80,7 @@ Public Class JaldaZaTests
         Assert.Contains("full bloom", dayText)
         Assert.Equal("Hanami", gridText)
         Assert.StartsWith("3/10", firstDay)
+        Assert.EndsWith(New TRZR_ClassLibrary.RokuyoClass(#2024/03/10#).RokuyoStringPro, firstDay)     'six-day name on, as the main program's setting says by default
         Assert.Equal("True a.jpg 満開の桜 True", photoPopup)
         AfterShown(Of frmNoteView)(Sub(f) firstDayAfter = CType(Fld(f, "Label1"), Label())(0).Text)
         v = New frmNoteView("2024/03/15", 0)

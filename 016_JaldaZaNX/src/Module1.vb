@@ -64,7 +64,7 @@ Public Module Module1
         BaseLightColor = Bc.BaseLightColorPro
         fontName1 = GetSetting("TorbeRa.NP", "StartUp", "fontName1", "ＭＳ Ｐゴシック")
         fontSize1 = GetSetting("TorbeRa.NP", "StartUp", "fontSize1", "10")
-        rokuyoFlag = GetSetting("TorbeRa.NP", "StartUp", "rokuyoFlag", "0")
+        rokuyoFlag = GetSetting("TorbeRa.NP", "design", "rokuyoFlag", "1")
         tab2PageSu = GetSetting("TorbeRa.NP", "StartUp", "tab2PageSu", "5")
         pageOrder = GetSetting("TorbeRa.NP", "StartUp", "pageOrder", "1,2,3,4,5,6,7,8").Split(","c)
         For i As Integer = 0 To 6
