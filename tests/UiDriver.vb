@@ -11,11 +11,7 @@ Public Module UiDriver
 
     ' A fresh data root for one test, set as the program's own setting.
     Public Function NewRoot() As String
-        MonoRtf.MonoRtfFix.RtfWriterFixSub()        'as the programs do at start
-        MonoRtf.MonoShellOpen.ShellOpenFixSub()
-        MonoRtf.MonoClipboard.ClipboardFixSub()
-        MonoRtf.MonoImagePath.ImagePathFixSub()
-        MonoRtf.MonoDropDown.DropDownFixSub()
+        MonoRtf.MonoStart.MonoFixSub()        'as the programs do at start
         Dim root = Path.Combine(Path.GetTempPath(), "trzr_" & Guid.NewGuid().ToString("N")) & "\"
         Directory.CreateDirectory(root)
         SaveSetting("TorbeRa.NP", "StartUp", "PATH", root)

@@ -1,7 +1,7 @@
 ' Stand-in: what Windows' clipboard does and Mono 6.8 lacks. On Windows Clipboard.GetDataObject() gives
 ' an empty data object when nothing is copied; Mono gives Nothing, and every menu that asks it what can
 ' be pasted (the text and photo context menus ...) fails. Nothing becomes an empty DataObject.
-' Each program of this product calls MonoClipboard.ClipboardFixSub() once at start (012, 004, the tests).
+' Set once at start through MonoStart.MonoFixSub() (012, 004, the tests).
 Public Module MonoClipboard
     Private done As Boolean = False
 

@@ -3,9 +3,10 @@
 ' to the item's own drop-down; a ContextMenuStrip given as DropDown (the date/time, word and face mark
 ' lists ...) never raised it, so a click on its items did nothing. The setter now makes the item the
 ' owner of the new drop-down's items, present and later.
-' Each program of this product calls MonoDropDown.DropDownFixSub() once at start (012, 004, the tests).
+' Set once at start through MonoStart.MonoFixSub() (012, 004, the tests).
 Public Module MonoDropDown
     Private done As Boolean = False
+    Private ReadOnly ownerItem As Reflection.FieldInfo = HarmonyLib.AccessTools.Field(GetType(ToolStripItem), "owner_item")
 
     Public Sub DropDownFixSub()
         If done OrElse Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
@@ -17,7 +18,6 @@ Public Module MonoDropDown
 
     Public Sub DropDownPostfix(ByVal __instance As ToolStripDropDownItem, ByVal value As ToolStripDropDown)
         If value Is Nothing Then Exit Sub
-        Dim ownerItem = HarmonyLib.AccessTools.Field(GetType(ToolStripItem), "owner_item")
         For Each it As ToolStripItem In value.Items
             ownerItem.SetValue(it, __instance)
         Next

@@ -2,7 +2,7 @@
 ' Image.Save, Image.FromFile and New Bitmap(file) to libgdiplus as it is, past MONO_IOMAP, so a path
 ' written with "\" (every path of this product) names one odd file in the root's parent folder instead
 ' of the file in its folder. The path gets "/" first.
-' Each program of this product calls MonoImagePath.ImagePathFixSub() once at start (012, 004, the tests).
+' Set once at start through MonoStart.MonoFixSub() (012, 004, the tests).
 Imports System.Reflection
 
 Public Module MonoImagePath

@@ -1,5 +1,5 @@
 ' Stand-in: what Windows' RichTextBox does and Mono's lacks — RTF text written with Unicode escapes.
-' Each program of this product calls MonoRtfFix.RtfWriterFixSub() once at start (012, 004, the tests).
+' Set once at start through MonoStart.MonoFixSub() (012, 004, the tests).
 Imports System.Text
 
 ''' <summary>

@@ -1,7 +1,7 @@
 ' Stand-in: what Windows' shell does for Process.Start(document) and Mono 6.8 lacks (it never runs an
 ' opener). A document, folder or address is handed to the desktop's opener `xdg-open` on PATH; a program
 ' path written with backslashes gets slashes, so that the program finds its own folder.
-' Each program of this product calls MonoShellOpen.ShellOpenFixSub() once at start (012, 004, the tests).
+' Set once at start through MonoStart.MonoFixSub() (012, 004, the tests).
 Imports System.IO
 
 Public Module MonoShellOpen

@@ -1,0 +1,11 @@
+' The one call each program of this product makes at start (012, 004, the tests): every Mono patch of
+' this folder, each set once.
+Public Module MonoStart
+    Public Sub MonoFixSub()
+        MonoRtfFix.RtfWriterFixSub()
+        MonoShellOpen.ShellOpenFixSub()
+        MonoClipboard.ClipboardFixSub()
+        MonoImagePath.ImagePathFixSub()
+        MonoDropDown.DropDownFixSub()
+    End Sub
+End Module
