@@ -720,17 +720,23 @@ Partial Public Class MainWindowTests
         Assert.True(Logged("TALNOREL_IDKeeper.NX.exe"))
     End Sub
 
+    ' Drops a new one-colour photo file on the control; the drop menu it opens is closed again, its items
+    ' stay as the drop set them. Returns the effect the drag entry accepted.
+    Private Function DropPhoto(target As Control, name As String, c As Color) As DragDropEffects
+        Dim jpg = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"), name)
+        PhotoKit.Picture(64, 48, c, jpg)
+        Dim drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {jpg}), 0, 5, 5, DragDropEffects.Copy, DragDropEffects.None)
+        PhotoKit.Raise(target, "OnDragEnter", drop)
+        PhotoKit.Raise(target, "OnDragDrop", drop)
+        Pump(200)
+        Main.ContextMenuStrip7.Close()
+        Return drop.Effect
+    End Function
+
     <Fact>
     Public Sub M16_DroppedPhotoAddedSavedEnlargedAndDeleted()
         Menu(Main.mnHensyu, "mnToHome")
-        Dim jpg = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"), "花.jpg")
-        PhotoKit.Picture(64, 48, Color.Red, jpg)
-        Dim drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {jpg}), 0, 5, 5, DragDropEffects.Copy, DragDropEffects.None)
-        PhotoKit.Raise(Main.Panel3, "OnDragEnter", drop)
-        Assert.Equal(DragDropEffects.Copy, drop.Effect)
-        PhotoKit.Raise(Main.Panel3, "OnDragDrop", drop)
-        Pump(200)
-        Main.ContextMenuStrip7.Close()
+        Assert.Equal(DragDropEffects.Copy, DropPhoto(Main.Panel3, "花.jpg", Color.Red))
         Main.csPhotoDragDropAdd.PerformClick()
         Pump(300)
         Assert.Equal(1, picKensu)
@@ -755,13 +761,7 @@ Partial Public Class MainWindowTests
         Pump(300)
         Dim before = Main.PfMaisuGet()
         For Each c In {Color.Red, Color.Blue}
-            Dim jpg = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"), "f.jpg")
-            PhotoKit.Picture(80, 60, c, jpg)
-            Dim drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {jpg}), 0, 5, 5, DragDropEffects.Copy, DragDropEffects.None)
-            PhotoKit.Raise(Main.Image5, "OnDragEnter", drop)
-            PhotoKit.Raise(Main.Image5, "OnDragDrop", drop)
-            Pump(200)
-            Main.ContextMenuStrip7.Close()
+            DropPhoto(Main.Image5, "f.jpg", c)
             Main.csPfDragDropAdd.PerformClick()
             Pump(300)
             Assert.True(File.Exists(PfPicPath(pfCurrent)))
