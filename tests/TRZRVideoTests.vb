@@ -1,28 +1,9 @@
 Imports System.IO
-Imports System.Reflection
 Imports Xunit
 Imports TRZR_Video.NX
 
 ' 014 TRZR_Video.NX (TALNOREL_Video.NX): videos of a day, video search, video link repair.
 Public Class TRZRVideoTests
-    ' Answers the next file dialog (Mono's managed one) with the given file.
-    Private Sub PickFile(file As String)
-        Dim tm As New Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
-                                    If f.GetType().Name <> "DialogForm" OrElse Not f.Visible Then Continue For
-                                    tm.Stop()
-                                    Dim fd = f.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.FlattenHierarchy).
-                                        Select(Function(x) x.GetValue(f)).OfType(Of FileDialog)().First()
-                                    Dim fl = GetType(FileDialog).GetFields(BindingFlags.NonPublic Or BindingFlags.Instance)
-                                    CType(fl.First(Function(x) x.Name = "fileNameComboBox").GetValue(fd), Control).Text = file
-                                    CType(fl.First(Function(x) x.Name = "openSaveButton").GetValue(fd), Button).PerformClick()
-                                    Exit For
-                                Next
-                            End Sub
-        tm.Start()
-    End Sub
-
     Private Sub AddVideo(f As frmVideoList, file As String, title As String, comment As String)
         PickFile(file)
         f.SelBtn.PerformClick()

@@ -5,30 +5,44 @@ Imports TorbeRaOther.NX
 
 ' 011 TorbeRaOther.NX: text templates, weather mark and temperatures, icon image panel, biorhythm, file links of a day.
 Public Class TorbeRaOtherTests
+    Implements IClassFixture(Of MainWindowFixture)
+
+    Private ReadOnly fx As MainWindowFixture         'the main window that opens these windows
+
+    Public Sub New(f As MainWindowFixture)
+        fx = f
+        Messages.Clear()
+        SaveSetting("TorbeRa.NP", "StartUp", "PATH", f.Root)      'its data root (some tests here take their own)
+        Failure = Nothing
+    End Sub
+
+    ' The main window's weather button on the day d.
+    Private Sub WeatherOf(d As Date)
+        TorbeRa.NX.CurDate = d
+        ClickItem(fx.Main.sbWeather)
+    End Sub
+
     <Fact>
     Public Sub TemplateIsInsertedWithTodaysDateAndNewOnesAreKept()     'O1
-        Dim root = NewRoot()
-        Dim folder = root & "strTemplateFolder\"
+        Dim folder = fx.Root & "strTemplateFolder\"
         Directory.CreateDirectory(folder)
         Using rtb As New RichTextBox With {.Text = "Today #YY/M/D# at #H:N#"}
             rtb.SaveFile(folder & "挨拶.rtf", RichTextBoxStreamType.RichText)
         End Using
         SaveSetting("TorbeRa.NP", "StrTemplate", "firstTab", "挨拶")
-        Using main As New MainWindowRole
-            main.Show()
-            Dim f As New frmStrTemplate(main, folder)       'as the main window's mnStrTemplateSub
-            f.Show(main)
-            Pump(300)
-            Assert.True(main.tsStrTemplate.Checked)
-            f.insertBtn.PerformClick()
-            Assert.StartsWith("Today " & Now.ToString("yyyy/M/d") & " at " & Now.ToString("HH:mm"), main.Body1.Text)
-            Assert.Equal("本文に挿入しました", f.ssLabel1.Text)
-            f.csTbAdd.PerformClick()
-            f.TreeView1.Nodes(0).LastNode.EndEdit(False)
-            Pump(200)
-            f.Close()
-            Assert.False(main.tsStrTemplate.Checked)
-        End Using
+        fx.Main.Body1.Text = ""
+        Raise(fx.Main.Body1, "Enter", EventArgs.Empty)
+        ClickItem(fx.Main.tsStrTemplate)                'the main window's button
+        Dim f = Opened(Of frmStrTemplate)()
+        Assert.True(fx.Main.tsStrTemplate.Checked)
+        f.insertBtn.PerformClick()
+        Assert.StartsWith("Today " & Now.ToString("yyyy/M/d") & " at " & Now.ToString("HH:mm"), fx.Main.Body1.Text)
+        Assert.Equal("本文に挿入しました", f.ssLabel1.Text)
+        f.csTbAdd.PerformClick()
+        f.TreeView1.Nodes(0).LastNode.EndEdit(False)
+        Pump(200)
+        f.Close()
+        Assert.False(fx.Main.tsStrTemplate.Checked)
         Assert.True(File.Exists(folder & "新しいテンプレート_1.rtf"))
         Assert.Equal({"挨拶", "新しいテンプレート_1"}, File.ReadAllLines(folder & "strOrderFile.txt", Text.Encoding.GetEncoding("shift_jis")))
     End Sub
@@ -44,85 +58,63 @@ Public Class TorbeRaOtherTests
 
     <Fact>
     Public Sub WeatherMarkAndTemperaturesAreSavedForTheDay()     'O2
-        Dim root = NewRoot()
         Dim folder = WeatherIcon(3)
         Dim tip As String = ""
-        Using main As New MainWindowRole
-            main.Show()
-            OnShown(Of frmWeather)(Sub(f)
-                                       tip = f.ToolTip1.GetToolTip(f.Picture1_3)
-                                       Raise(f.Picture1_3, "Click", EventArgs.Empty)
-                                       f.ComboBox1.Text = "5"
-                                       f.ComboBox2.Text = "15"
-                                       f.TextBox1.Text = "快晴"
-                                       ClickItem(f.TsSave)
-                                   End Sub)
-            Dim w As New frmWeather(main, New Point(0, 0), 0)    'as the main window's mnWeatherSub
-            w.CurDateLink = #5/3/2024#
-            w.ShowDialog(main)
-            w.Dispose()
-        End Using
+        OnShown(Of frmWeather)(Sub(f)
+                                   tip = f.ToolTip1.GetToolTip(f.Picture1_3)
+                                   Raise(f.Picture1_3, "Click", EventArgs.Empty)
+                                   f.ComboBox1.Text = "5"
+                                   f.ComboBox2.Text = "15"
+                                   f.TextBox1.Text = "快晴"
+                                   ClickItem(f.TsSave)
+                               End Sub)
+        WeatherOf(#5/3/2024#)
         Assert.Null(Failure)
-        Dim wt As New TRZR_ClassLibrary.Weather(root & "Weather.dat", folder)
-        wt.weatherDataRead(#5/3/2024#)
-        Assert.Equal(4, wt.WeatherMarkIdxPro)
-        Dim ki As New TRZR_ClassLibrary.KionInfo(root & "Kion.dat")
-        ki.KionDataRead("2024/05/03")
-        Assert.Equal({"5", "15", "快晴"}, {ki.KionLStrLink, ki.KionHStrLink, ki.CommentLink})
+        'the main window shows the day's saved mark (the 4th) and temperatures
+        Assert.True(fx.Main.Image11.Visible)
+        Assert.Equal(tip, fx.Main.ToolTip1.GetToolTip(fx.Main.Image11))
+        Assert.Equal({"最低:5℃", "最高:15℃", "快晴"}, {fx.Main.Label5.Text, fx.Main.Label4.Text, fx.Main.Label6.Text})
         'the mark's tooltip is its line in splWeatherTextFile.txt
         Dim line = File.ReadAllLines(folder & "splWeatherTextFile.txt", Text.Encoding.GetEncoding("shift_jis")).FirstOrDefault(Function(s) s.StartsWith("3" & vbTab))
-        If line IsNot Nothing Then Assert.Equal(line.Split(vbTab)(1).Trim, tip)
+        Assert.NotNull(line)
+        Assert.Equal(line.Split(vbTab)(1).Trim, tip)
     End Sub
 
     <Fact>
     Public Sub WeatherViewerOpensOnTheMonthAfterTheDayIsSaved()
-        Dim root = NewRoot()
         WeatherIcon(0)
-        Dim viewerText As String = Nothing
-        Using main As New MainWindowRole
-            main.Show()
-            OnShown(Of JaldaZa.NX.frmWeatherView)(Sub(v) viewerText = v.Text)
-            OnShown(Of frmWeather)(Sub(f)
-                                       f.TextBox1.Text = "雨"
-                                       ClickItem(f.TsWeatherList)
-                                   End Sub)
-            Dim w As New frmWeather(main, New Point(0, 0), 0)
-            w.CurDateLink = #6/9/2024#
-            w.ShowDialog(main)
-            w.Dispose()
-            Assert.Equal(1, main.WeatherEdits)          'the main window redraws the day's weather first
-        End Using
+        Dim viewerText As String = Nothing, shown As String = Nothing
+        OnShown(Of JaldaZa.NX.frmWeatherView)(Sub(v)
+                                                  viewerText = v.Text
+                                                  shown = fx.Main.Label6.Text      'the main window redraws the day's weather first
+                                              End Sub)
+        OnShown(Of frmWeather)(Sub(f)
+                                   f.TextBox1.Text = "雨"
+                                   ClickItem(f.TsWeatherList)
+                               End Sub)
+        WeatherOf(#6/9/2024#)
         Assert.Null(Failure)
         Assert.NotNull(viewerText)
-        Dim ki As New TRZR_ClassLibrary.KionInfo(root & "Kion.dat")
-        ki.KionDataRead("2024/06/09")
-        Assert.Equal("雨", ki.CommentLink)
+        Assert.Equal("雨", shown)
     End Sub
 
     <Fact>
     Public Sub TemperatureRangeSettingsRebuildTheListsOfTheSeason()
-        NewRoot()
         WeatherIcon(0)
         SaveSetting("TorbeRa.NP", "splWeather", "KionLHLimit", "-30/50/-30/50/-30/50/-30/50")
         Dim items As Integer, first As String = ""
-        Using main As New MainWindowRole
-            main.Show()
-            OnShown(Of frmKionToroku)(Sub(k)
-                                          k.KionL(0).Value = 0      'spring
-                                          k.KionH(0).Value = 20
-                                          k.OkBtn.PerformClick()
-                                      End Sub, True)
-            OnShown(Of frmWeather)(Sub(f)
-                                       ClickItem(f.TsTool)
-                                       items = f.ComboBox1.Items.Count
-                                       first = CStr(f.ComboBox2.Items(1))
-                                       ClickItem(f.TsClose)
-                                   End Sub, True)
-            Dim w As New frmWeather(main, New Point(0, 0), 0)
-            w.CurDateLink = #4/10/2024#
-            w.ShowDialog(main)
-            w.Dispose()
-        End Using
+        OnShown(Of frmKionToroku)(Sub(k)
+                                      k.KionL(0).Value = 0      'spring
+                                      k.KionH(0).Value = 20
+                                      k.OkBtn.PerformClick()
+                                  End Sub, True)
+        OnShown(Of frmWeather)(Sub(f)
+                                   ClickItem(f.TsTool)
+                                   items = f.ComboBox1.Items.Count
+                                   first = CStr(f.ComboBox2.Items(1))
+                                   ClickItem(f.TsClose)
+                               End Sub, True)
+        WeatherOf(#4/10/2024#)
         Assert.Null(Failure)
         Assert.Equal(22, items)               'blank + 0..20
         Assert.Equal("20", first)             'the high list runs from the top
@@ -131,8 +123,7 @@ Public Class TorbeRaOtherTests
 
     <Fact>
     Public Sub IconPanelDeletesAnIconAndKeepsTheRest()     'O3
-        Dim root = NewRoot()
-        Dim folder = root & "IconImageFolder\"
+        Dim folder = fx.Root & "IconImageFolder\"
         Directory.CreateDirectory(folder)
         For Each n In {"a.png", "b.png"}
             SavePng(folder & n)
@@ -140,18 +131,14 @@ Public Class TorbeRaOtherTests
         Dim xml = folder & "IconImageXmlFile.xml"
         File.WriteAllText(xml, "<?xml version='1.0' encoding='shift_jis'?><IconImageRoot><IconImageData><FileName>a.png</FileName><意味>笑</意味><表示>True</表示></IconImageData>" &
                           "<IconImageData><FileName>b.png</FileName><意味>泣</意味><表示>False</表示></IconImageData></IconImageRoot>", Text.Encoding.GetEncoding("shift_jis"))
-        Using main As New MainWindowRole
-            main.Show()
-            Dim f As New frmIconImageAdd(main, folder, xml)     'as the main window's mnIconImageSub
-            f.Show(main)
-            Pump(300)
-            Assert.True(main.tsIconImageAdd.Checked)
-            Assert.Equal(2, f.FlowLayoutPanel1.Controls.Count)
-            f.IconDeleteSub(0)
-            ClickItem(f.tsSave)
-            Pump(200)
-            Assert.False(main.tsIconImageAdd.Checked)
-        End Using
+        ClickItem(fx.Main.tsIconImageAdd)               'the main window's button
+        Dim f = Opened(Of frmIconImageAdd)()
+        Assert.True(fx.Main.tsIconImageAdd.Checked)
+        Assert.Equal(2, f.FlowLayoutPanel1.Controls.Count)
+        f.IconDeleteSub(0)
+        ClickItem(f.tsSave)
+        Pump(200)
+        Assert.False(fx.Main.tsIconImageAdd.Checked)
         Assert.False(File.Exists(folder & "a.png"))
         Assert.True(File.Exists(folder & "b.png"))
         Dim ii As New clsIconImage

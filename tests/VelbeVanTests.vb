@@ -4,27 +4,6 @@ Imports System.Xml
 Imports Xunit
 Imports VelbeVan.NX
 
-' In the role of the main window (012 Form1) for 011/013/014: the members those forms reach late-bound (issue 5 §3e).
-Public Class MainWindowRole
-    Inherits Form
-    Public ActiveCtl As RichTextBox
-    Public Body1 As New RichTextBox With {.Name = "Body1"}
-    Public tsStrTemplate As New ToolStripButton, tsIconImageAdd As New ToolStripButton, tsFaceMarkAdd As New ToolStripButton
-    Public tsWordStoreAdd As New ToolStripButton, mnWordStoreAdd As New ToolStripMenuItem
-    Public tsPhotoPaste As New ToolStripDropDownButton
-    Public ModeLessCalls As New List(Of Boolean), WeatherEdits As Integer
-    Public Sub New()
-        Controls.Add(Body1)
-        ActiveCtl = Body1
-    End Sub
-    Public Sub ModeLessCtrSub(ByVal bool As Boolean)
-        ModeLessCalls.Add(bool)
-    End Sub
-    Public Sub WeatherMarkAndKionEditSub_Form1()
-        WeatherEdits += 1
-    End Sub
-End Class
-
 Public Module Drive
     ' Raises a control's protected On<Event> (for handlers attached with AddHandler to Click/MouseClick).
     Public Sub Raise(c As Object, evName As String, e As EventArgs)
@@ -43,6 +22,28 @@ Public Module Drive
     Public Function LeftClick() As MouseEventArgs
         Return New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)
     End Function
+    ' Answers the next file dialog (Mono's managed one) with the given file.
+    Public Sub PickFile(file As String)
+        Dim tm As New Timer With {.Interval = 50}
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In Application.OpenForms
+                                    If f.GetType().Name <> "DialogForm" OrElse Not f.Visible Then Continue For
+                                    tm.Stop()
+                                    Dim fd = f.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.FlattenHierarchy).
+                                        Select(Function(x) x.GetValue(f)).OfType(Of FileDialog)().First()
+                                    Dim fl = GetType(FileDialog).GetFields(BindingFlags.NonPublic Or BindingFlags.Instance)
+                                    CType(fl.First(Function(x) x.Name = "fileNameComboBox").GetValue(fd), Control).Text = file
+                                    CType(fl.First(Function(x) x.Name = "openSaveButton").GetValue(fd), Button).PerformClick()
+                                    Exit For
+                                Next
+                            End Sub
+        tm.Start()
+    End Sub
+    ' The window of type T that a click has just shown (modeless).
+    Public Function Opened(Of T As Form)() As T
+        Pump(300)
+        Return Application.OpenForms.OfType(Of T)().Single()
+    End Function
     Public Function ReadXml(file As String) As XmlDocument
         Dim d As New XmlDocument
         Using sr As New StreamReader(file, Text.Encoding.GetEncoding("shift_jis"))
@@ -54,36 +55,43 @@ End Module
 
 ' 013 VelbeVan.NX: face mark panel, word store, one-touch fonts, photo paste, photo keywords.
 Public Class VelbeVanTests
+    Implements IClassFixture(Of MainWindowFixture)
+
+    Private ReadOnly fx As MainWindowFixture         'the main window that opens these panels
+
+    Public Sub New(f As MainWindowFixture)
+        fx = f
+        Messages.Clear()
+        Failure = Nothing
+    End Sub
+
     <Fact>
     Public Sub FaceMarkPanelAddsSavesAndInsertsMarks()      'O4
-        Dim root = NewRoot()
-        Dim xml = root & "faceXmlFile.xml"
+        Dim xml = fx.Root & "faceXmlFile.xml"
         File.WriteAllText(xml, "<?xml version='1.0' encoding='shift_jis'?><顔文字Root><faceData><顔文字>(^^)</顔文字><読み>えがお</読み><表示>True</表示><Color>255</Color></faceData>" &
                           "<faceData><顔文字>(;_;)</顔文字><読み>なき</読み><表示>False</表示><Color>0</Color></faceData></顔文字Root>", Text.Encoding.GetEncoding("shift_jis"))
-        Using main As New MainWindowRole
-            main.Show()
-            OnShown(Of frmFaceMarkInput)(Sub(i)
-                                             i.TextBox1.Text = "(*_*)"
-                                             i.TextBox2.Text = "びっくり"
-                                             i.OkBtn.PerformClick()
-                                         End Sub, True)
-            Dim f As New frmFaceMarkAdd(main, xml)
-            f.Show(main)
-            Pump(300)
-            Assert.True(main.tsFaceMarkAdd.Checked)
-            Assert.Equal(2, f.FlowLayoutPanel1.Controls.Count)
-            'a click on an enabled mark inserts it into the diary box in its colour
-            Raise(f.FlowLayoutPanel1.Controls(0).Controls(1), "Click", LeftClick())
-            Assert.Equal("(^^)", main.Body1.Text)
-            'the context menu's add item opens frmFaceMarkInput
-            ClickItem(f.ContextMenuStrip1.Items("FaceMarkAdd"))
-            Pump(300)
-            Assert.Equal(3, f.FlowLayoutPanel1.Controls.Count)
-            ClickItem(f.tsSave)
-            Pump(200)
-            Assert.Null(Failure)
-            Assert.False(main.tsFaceMarkAdd.Checked)
-        End Using
+        OnShown(Of frmFaceMarkInput)(Sub(i)
+                                         i.TextBox1.Text = "(*_*)"
+                                         i.TextBox2.Text = "びっくり"
+                                         i.OkBtn.PerformClick()
+                                     End Sub, True)
+        fx.Main.Body1.Text = ""
+        Raise(fx.Main.Body1, "Enter", EventArgs.Empty)
+        ClickItem(fx.Main.tsFaceMarkAdd)                'the main window's button
+        Dim f = Opened(Of frmFaceMarkAdd)()
+        Assert.True(fx.Main.tsFaceMarkAdd.Checked)
+        Assert.Equal(2, f.FlowLayoutPanel1.Controls.Count)
+        'a click on an enabled mark inserts it into the diary box in its colour
+        Raise(f.FlowLayoutPanel1.Controls(0).Controls(1), "Click", LeftClick())
+        Assert.Equal("(^^)", fx.Main.Body1.Text)
+        'the context menu's add item opens frmFaceMarkInput
+        ClickItem(f.ContextMenuStrip1.Items("FaceMarkAdd"))
+        Pump(300)
+        Assert.Equal(3, f.FlowLayoutPanel1.Controls.Count)
+        ClickItem(f.tsSave)
+        Pump(200)
+        Assert.Null(Failure)
+        Assert.False(fx.Main.tsFaceMarkAdd.Checked)
         Assert.Equal(3, ReadXml(xml).DocumentElement.ChildNodes.Count)
         Dim fc As New clsFaceMark          'the main window's menu shows the enabled marks only
         fc.FaceXmlFileRead(xml)
@@ -94,25 +102,20 @@ Public Class VelbeVanTests
 
     <Fact>
     Public Sub WordStoreReordersAndSavesWords()         'O5
-        Dim root = NewRoot()
-        Dim xml = root & "wordXmlFile.xml"
-        File.WriteAllText(xml, "<?xml version='1.0' encoding='shift_jis'?><単語ストアRoot><単語Data 位置=""1"">朝</単語Data><単語Data 位置=""2"">夜</単語Data></単語ストアRoot>", Text.Encoding.GetEncoding("shift_jis"))
-        Using main As New MainWindowRole
-            main.Show()
-            Dim f As New frmWordStore(main, xml)
-            f.Show(main)
-            Pump(300)
-            Assert.Equal(3, f.DataGridView1.RowCount)
-            Raise(f.DataGridView1, "CellContentClick", New DataGridViewCellEventArgs(0, 1))
-            ClickItem(f.tsUpBtn)
-            ClickItem(f.tsSave)
-            Pump(200)
-            Assert.Null(Failure)
-            Assert.False(f.Visible)
-        End Using
-        Dim ws As New clsWordStore
-        ws.WordXmlFileRead(xml)
-        Assert.Equal({"夜", "朝"}, ws.rWordString)
+        File.WriteAllText(fx.Root & "wordXmlFile.xml", "<?xml version='1.0' encoding='shift_jis'?><単語ストアRoot><単語Data 位置=""1"">朝</単語Data><単語Data 位置=""2"">夜</単語Data></単語ストアRoot>", Text.Encoding.GetEncoding("shift_jis"))
+        ClickItem(fx.Main.tsWordStoreAdd)
+        Dim f = Opened(Of frmWordStore)()
+        Assert.Equal(3, f.DataGridView1.RowCount)
+        Raise(f.DataGridView1, "CellContentClick", New DataGridViewCellEventArgs(0, 1))
+        ClickItem(f.tsUpBtn)
+        ClickItem(f.tsSave)
+        Pump(200)
+        Assert.Null(Failure)
+        Assert.False(f.Visible)
+        fx.Main.tsWordInsert.ShowDropDown()            'the main window's word list reads the new order
+        Pump(200)
+        Assert.Equal({"夜", "朝"}, fx.Main.tsWordInsert.DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text))
+        fx.Main.tsWordInsert.HideDropDown()
     End Sub
 
     <Fact>
@@ -134,41 +137,40 @@ Public Class VelbeVanTests
 
     <Fact>
     Public Sub PhotoPasteInsertsThePhotoAtTheChosenSize()   'O7
-        NewRoot()
-        Using main As New MainWindowRole, img As New Bitmap(400, 300)
-            main.Show()
-            Dim f As New frmPhotoRtbPaste(main, "Main", img)
-            f.Show(main)
-            Pump(300)
-            Assert.Equal(60, f.PictureBox1.Height)
-            Assert.Equal(80, f.PictureBox1.Width)
-            Assert.False(main.tsPhotoPaste.Enabled)
-            f.MiddleButton.PerformClick()
-            Pump(200)
-            Assert.Null(Failure)
-            Assert.True(f.IsDisposed)
-            Assert.Equal({False, True}, main.ModeLessCalls)
-            Assert.True(main.tsPhotoPaste.Enabled)
-        End Using
+        Dim f = PastePhoto(400, 300)
+        Assert.Equal(60, f.PictureBox1.Height)
+        Assert.Equal(80, f.PictureBox1.Width)
+        Assert.False(fx.Main.tsPhotoPaste.Enabled)
+        Assert.False(fx.Main.MenuStrip1.Enabled)         'the main window waits for the paste
+        f.MiddleButton.PerformClick()
+        Pump(200)
+        Assert.Null(Failure)
+        Assert.True(f.IsDisposed)
+        Assert.True(fx.Main.MenuStrip1.Enabled)
+        Assert.True(fx.Main.tsPhotoPaste.Enabled)
     End Sub
 
     <Fact>
     Public Sub TopicsRefuseAPhotoAndTheDialogStaysOpen()
-        NewRoot()
-        Using main As New MainWindowRole, img As New Bitmap(40, 80)
-            main.Show()
-            main.ActiveCtl = New RichTextBox With {.Name = "Topics1"}
-            Dim f As New frmPhotoRtbPaste(main, "Main", img)
-            f.Show(main)
-            Pump(300)
-            Assert.Equal(60, f.PictureBox1.Width)      'the shorter side gets the size
-            f.SmallButton.PerformClick()
-            Pump(200)
-            Assert.Contains("トピックスには貼り付けできません", Messages)
-            Assert.True(f.Visible)
-            f.Close()
-        End Using
+        Dim f = PastePhoto(40, 80)
+        Assert.Equal(60, f.PictureBox1.Width)      'the shorter side gets the size
+        Raise(fx.Main.Topics1, "Enter", EventArgs.Empty)
+        f.SmallButton.PerformClick()
+        Pump(200)
+        Assert.Contains("トピックスには貼り付けできません", Messages)
+        Assert.True(f.Visible)
+        f.Close()
     End Sub
+
+    ' The main window's photo paste button with a photo file of that size chosen in its file dialog, the diary box active.
+    Private Function PastePhoto(w As Integer, h As Integer) As frmPhotoRtbPaste
+        Dim file = fx.Root & Guid.NewGuid().ToString("N") & ".jpg"
+        PhotoKit.Picture(w, h, Color.Red, file)
+        Raise(fx.Main.Body1, "Enter", EventArgs.Empty)
+        PickFile(file)
+        fx.Main.tsPhotoPaste1.PerformClick()
+        Return Opened(Of frmPhotoRtbPaste)()
+    End Function
 
     <Fact>
     Public Sub KeywordsAddedInOneFormAreReadByTheOther()     'O8
