@@ -5,7 +5,7 @@ Imports VB = Microsoft.VisualBasic
 Imports System.Web
 
 Namespace TorbeRa.NX
-Public Class frmConfiguration
+Partial Public Class frmConfiguration
 
     Dim loadSw As Boolean = False
 

@@ -8,7 +8,7 @@ Imports CyriBex
 Imports Microsoft.Win32
 
 Namespace TorbeRaPopup.NX
-Public Class Form1
+Partial Public Class Form1
 #Region "変数定義..."
     Public WriteOnly Property argKubun As Integer
         Set(ByVal value As Integer)
