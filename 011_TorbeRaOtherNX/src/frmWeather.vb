@@ -31,7 +31,7 @@ Public Class frmWeather
     Private CloseBtnClick As Boolean
 
     ''' <summary>
-    ''' The constructor replaces this instance, and Oya must actually be a Form1 to fit this field.
+    ''' The main window that opened this form (set by the constructor); its members are called late-bound.
     ''' </summary>
     Dim OyaForm As Object
 

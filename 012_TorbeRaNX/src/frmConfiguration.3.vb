@@ -228,8 +228,8 @@ Partial Public Class frmConfiguration
 
             If fbd.ShowDialog() = DialogResult.OK Then
 
-                ' Requires the second character to be a colon. A UNC path such as \\server\share
-                ' fails this test and leaves folderName unchanged.
+                ' Requires the second character to be a colon, or a path from the root ("/..."). A UNC
+                ' path such as \\server\share fails this test and leaves folderName unchanged.
                 If Mid(fbd.SelectedPath, 2, 1) <> ":" AndAlso Not fbd.SelectedPath.StartsWith("/") Then
                     MsgBox("パスの先頭にドライブ文字が必要です。先頭2文字が「C:」といった形式でなければなりません", MsgBoxStyle.Exclamation, "徒然Diary.NX")
                     Exit Sub
@@ -247,7 +247,7 @@ Partial Public Class frmConfiguration
 
                 Me.ToolTip1.SetToolTip(Text1, folderName)    '' パス文字列のフルネームを表示
 
-                ' The apply button is enabled only after OK on a path with a drive letter.
+                ' The apply button is enabled only after OK on a path that passes that test.
                 ' Cancelling leaves the previous folder shown.
                 tekiBtn1.Enabled = True
 

@@ -949,7 +949,6 @@ NextDate:
                             ' count. The extra 1 covers the terminating null. For example,
                             ' "2016/02/29#3" gives 13.
                             cds.cbData = cds.lpData.Length + 1
-                            ' メッセージを送る
                             LinkDate = CDate(ClickDate).ToString("yyyy/MM/dd") : LinkPage = Combo2.SelectedIndex  '閉じた後に呼び出し元が DateLink/PageLink を読む
                         Case Else
                             CType(sender, ContextMenuStrip).Close()
@@ -965,10 +964,9 @@ NextDate:
                     cds.dwData = 0
                     cds.lpData = CDate(ClickDate).ToString("yyyy/MM/dd") & "#1"
                     cds.cbData = cds.lpData.Length + 1
-                    ' メッセージを送る
                     LinkDate = CDate(ClickDate).ToString("yyyy/MM/dd") : LinkPage = 1
                 End If
-                ' The window closes after either branch, including after the message.
+                ' The window closes after either branch; the caller then reads the date and page set here.
                 Me.Close()
             Case "cmFavorite1"
                 If Combo2.SelectedIndex > 0 Then
