@@ -8,5 +8,6 @@ Public Module MonoStart
         MonoImagePath.ImagePathFixSub()
         MonoDropDown.DropDownFixSub()
         MonoLineClip.LineClipFixSub()
+        MonoGridAutoSize.GridAutoSizeFixSub()
     End Sub
 End Module
