@@ -90,4 +90,37 @@ Public Class DalmeVoTests
         Assert.Null(Failure)
         Assert.Equal({"None ５件登録済みです", "None ドラッグ元、又は同じテキストがあります", "Copy "}, results)
     End Sub
+    <Fact>
+    Public Sub TheCalendarShowsItsDaysAndTheListItsEntries()
+        Dim root = NewRoot()
+        Dim xmlFile = root & "kinenbiXmlFile.xml"
+        File.WriteAllText(xmlFile, "<?xml version='1.0' encoding='shift_jis'?><記念日Root><記念日 date=""03/05"">結婚記念日" & vbTab & "0</記念日>" &
+                          "<記念日 date=""04/10"">誕生日" & vbTab & "0</記念日></記念日Root>", Text.Encoding.GetEncoding("Shift_JIS"))
+        Dim width = 0, ink = 0
+        OnShown(Of frmMain)(
+            Sub(f)
+                width = f.DataGridView1(0).Columns(6).Width          'AllCells: as wide as its days, not the 5 px minimum
+                f.AllListBtn.PerformClick()
+                Pump(300)
+                Dim list = Application.OpenForms.OfType(Of frmAllList)().Single().DataGridView1
+                'the list painted as on the screen (its CellPainting paints each cell): dark pixels of the first entry
+                Dim r = list.GetCellDisplayRectangle(1, 0, False)
+                Using bmp As New Bitmap(list.Width, list.Height), g = Graphics.FromImage(bmp)
+                    list.GetType().GetMethod("OnPaint", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {New PaintEventArgs(g, list.ClientRectangle)})
+                    For x = r.Left To r.Right - 1
+                        For y = r.Top To r.Bottom - 1
+                            If bmp.GetPixel(x, y).GetBrightness() < 0.35 Then ink += 1
+                        Next
+                    Next
+                End Using
+            End Sub)
+        Dim NextForm As New frmMain
+        NextForm.KinenbiXMLPath = xmlFile
+        NextForm.ShowDialog()
+        NextForm.Dispose()
+
+        Assert.Null(Failure)
+        Assert.InRange(width, 20, 30)
+        Assert.True(ink > 20, "entry text pixels: " & ink)
+    End Sub
 End Class

@@ -176,12 +176,18 @@ Public Class JaldaZaTests
         SaveSetting("TorbeRa.NP", "WeatherView", "DataHani", "0")
         Call New TRZR_ClassLibrary.Weather(root & "Weather.dat").weatherDataWrite("20240315", 3)
         Call New TRZR_ClassLibrary.KionInfo(root & "Kion.dat").KionDataWrite(#2024/03/15#, "5", "15", "晴れて暖か")
-        Dim cur = "", prev = "", prevAfter = "", kion = ""
+        Dim cur = "", prev = "", prevAfter = "", kion = "", ink = 0
         Dim csv = root.TrimEnd("\"c) & "/w.csv"             'ダイアログには / 区切りのパス
         AfterShown(Of frmWeatherView)(Sub(f)
                                        cur = f.Label8.Text
                                        prev = f.Label9.Text
                                        kion = String.Join("|", CType(Fld(f, "KionLabel"), Label()).Where(Function(l) l IsNot Nothing).Select(Function(l) l.Text))
+                                       '16 px のラベルでも（メイリオ 9 pt の行はそれより高い）文字が描かれる
+                                       Dim lbl = CType(Fld(f, "KionLabel"), Label()).First(Function(l) l IsNot Nothing AndAlso l.Text.Contains("℃"))
+                                       Using bmp As New Bitmap(lbl.Width, lbl.Height)
+                                           lbl.DrawToBitmap(bmp, New Rectangle(Point.Empty, bmp.Size))
+                                           ink = Enumerable.Range(0, bmp.Width * bmp.Height).Count(Function(i) bmp.GetPixel(i Mod bmp.Width, i \ bmp.Width).GetBrightness() < 0.35)
+                                       End Using
                                        PopupFavoriteTests.ClickItem(f.ToolStrip1.Items("TsDataHani"))
                                        prevAfter = f.Label9.Text
                                        AfterShown(Of FrmWeatherExport)(Sub(x)
@@ -199,6 +205,7 @@ Public Class JaldaZaTests
         Assert.Equal("2024/02（前月）", prev)
         Assert.Equal("2023/03（前年同月）", prevAfter)
         Assert.Contains("5℃/15℃", kion)
+        Assert.True(ink > 20, "temperature text pixels: " & ink)
         Dim lines = File.ReadAllLines(csv, Text.Encoding.GetEncoding("shift_jis"))
         Assert.Equal(2, lines.Length)
         Assert.StartsWith("2024/03/15,", lines(1))
