@@ -7,5 +7,7 @@ Public Module MonoStart
         MonoClipboard.ClipboardFixSub()
         MonoImagePath.ImagePathFixSub()
         MonoDropDown.DropDownFixSub()
+        MonoLineClip.LineClipFixSub()
+        MonoGridAutoSize.GridAutoSizeFixSub()
     End Sub
 End Module
