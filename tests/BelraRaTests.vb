@@ -47,6 +47,21 @@ Public Class BelraRaTests
     End Sub
 
     <Fact>
+    Public Sub ShowsTheExifLinesOfAPhoto()
+        Dim day = DayWithTwoPhotos()
+        PhotoKit.AddExif(GetSetting("TorbeRa.NP", "StartUp", "PATH").Replace("\", "/") & "IMAGE/20240406/b.jpg")
+        Dim lines As String = ""
+        OnShown(Of Viewer)(Sub(f)
+                               WaitDrawn(f)
+                               lines = String.Join(" ", f.tsLabel1.Text, f.tsLabel2.Text, f.tsLabel3.Text, f.tsLabel5.Text)
+                           End Sub)
+        Call New BelraRa.NX.PhotoEnlarge().PhotoEnlarge(day, 0)
+
+        Assert.Null(Failure)
+        Assert.Equal("撮影日時：2024/04/06 10:20 ｶﾒﾗ：EOS 5D 露出：1/125秒 ISO感度：200", lines)
+    End Sub
+
+    <Fact>
     Public Sub SlideshowAdvancesEveryCycle()
         Dim day = DayWithTwoPhotos()
         SaveSetting("TorbeRa.NP", "PhotoViewer", "dispCycle", "1")

@@ -49,6 +49,23 @@ Public Class DrabeMexTests
     End Sub
 
     <Fact>
+    Public Sub TheImportedAndStoredPhotoKeepsItsExif()
+        Dim src = PictureFolder("1")
+        PhotoKit.AddExif(src & "/trip/p1.jpg")
+        OnShown(Of frmPhotoAdd)(Sub(f)
+                                    SelectPhotos(f, 0, 1)
+                                    PhotoKit.ClickItem(f.tsSave)
+                                End Sub)
+        Dim add As New frmPhotoAdd(True, 5)
+        TorbeRa.NX.SavePictureSub(add.picImageArrayLink(0), src & "/stored.jpg")        'p1, as the main window stores it
+        Dim exif As New TRZR_ClassLibrary.ExifInfo
+        exif.GetExifInfo(Nothing, src & "/stored.jpg")
+
+        Assert.Null(Failure)
+        Assert.Equal("EOS 5D 2024:04:06 10:20:30 200", String.Join(" ", exif.CameraType, exif.DateTimeOriginal, exif.ISOSpeedRate))
+    End Sub
+
+    <Fact>
     Public Sub LeavingWithoutSavingReturnsNoUpdate()
         PictureFolder("0")
         Answer = DialogResult.Yes

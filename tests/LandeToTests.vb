@@ -18,6 +18,14 @@ Public NotInheritable Class PhotoKit
         Return bmp
     End Function
 
+    ' Puts a camera's EXIF segment into a JPEG file (big-endian, made by exiftool): Model "EOS 5D",
+    ' DateTimeOriginal 2024:04:06 10:20:30, ExposureTime 1/125, ISO 200.
+    Public Shared Sub AddExif(file As String)
+        Dim jpg = IO.File.ReadAllBytes(file)
+        IO.File.WriteAllBytes(file, jpg.Take(2).Concat(Convert.FromBase64String(
+            "/+EA7EV4aWYAAE1NACoAAAAIAAYBEAACAAAABwAAAFYBGgAFAAAAAQAAAF4BGwAFAAAAAQAAAGYBKAADAAAAAQACAAACEwADAAAAAQABAACHaQAEAAAAAQAAAG4AAAAARU9TIDVEAAAAAAABAAAAAQAAAAEAAAABAAeCmgAFAAAAAQAAAMiIJwADAAAAAQDIAACQAAAHAAAABDAyMzKQAwACAAAAFAAAANCRAQAHAAAABAECAwCgAAAHAAAABDAxMDCgAQADAAAAAf//AAAAAAAAAAAAAQAAAH0yMDI0OjA0OjA2IDEwOjIwOjMwAA==")).Concat(jpg.Skip(2)).ToArray())
+    End Sub
+
     ' Calls a control's protected On<Event> method, so its handlers run as for a real mouse/key event.
     Public Shared Sub Raise(target As Object, onName As String, args As EventArgs)
         Dim t = target.GetType()
