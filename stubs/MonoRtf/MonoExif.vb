@@ -61,6 +61,7 @@ Public Module MonoExif
                             __result.SetPropertyItem(p)
                         Next
                     End Using
+                Catch ex As Exception                           'a segment libgdiplus cannot read: the photo without EXIF
                 Finally
                     File.Delete(tmp)
                 End Try
