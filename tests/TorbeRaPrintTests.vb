@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Text.RegularExpressions
 Imports Xunit
 Imports TorbeRaPrint.NX
 
@@ -56,6 +57,7 @@ Public Class TorbeRaPrintTests
         OnShown(Of frmPrint)(Sub(f)
                                  f.DateTimePicker1.Value = #5/1/2024#
                                  f.DateTimePicker2.Value = #5/3/2024#
+                                 f.CheckBox2.Checked = True                 '印刷日
                                  ChooseFirstPhoto()
                                  f.PhotoBtn.PerformClick()
                                  chosen = f.Label4.Text
@@ -79,6 +81,8 @@ Public Class TorbeRaPrintTests
             Assert.Contains("Topics:Topic " & Chr(65 + i), printed)
         Next
         Assert.Contains("Cherry blossoms", printed)                'the photo page with its comment
+        Assert.Equal(4, Regex.Matches(printed, "Diary\.NX +- \d -").Count)        'footer and page number inside each page
+        Assert.Equal(4, Regex.Matches(printed, Today.ToString("yyyy/MM/dd")).Count)   'print date at the header's right
     End Sub
 
     <Fact>
