@@ -69,9 +69,12 @@ Public Class TormeVexTests
     <Fact>
     Public Sub PrintHandsTheCapturedWindowToThePrintDialog()
         Dim root = NewRoot()
-        Dim printed As Size
+        Dim panel, form As Color
         OnShown(Of frmMain)(Sub(f)
-                                OnShown(Of LandeTo.NX.frmSinglePrint)(Sub(p) printed = HardCopyImage.Size)
+                                OnShown(Of LandeTo.NX.frmSinglePrint)(Sub(p)
+                                                                          panel = HardCopyImage.GetPixel(f.Panel1.Left + 2, f.Panel1.Top + 2)
+                                                                          form = HardCopyImage.GetPixel(f.Panel1.Left + 2, f.Panel1.Bottom + 3)
+                                                                      End Sub)
                                 f.tsPrint.PerformClick()
                             End Sub)
         Dim NextForm As New TormeVex.NX.frmMain
@@ -79,6 +82,7 @@ Public Class TormeVexTests
         NextForm.ShowDialog()
         NextForm.Dispose()
         Assert.Null(Failure)
-        Assert.True(printed.Width > 0)
+        Assert.Equal(Color.White.ToArgb(), panel.ToArgb())            'the graph panel where it is in the window
+        Assert.Equal(NextForm.BackColor.ToArgb(), form.ToArgb())
     End Sub
 End Class

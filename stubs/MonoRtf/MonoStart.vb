@@ -7,6 +7,7 @@ Public Module MonoStart
         MonoClipboard.ClipboardFixSub()
         MonoImagePath.ImagePathFixSub()
         MonoDropDown.DropDownFixSub()
+        MonoHardCopy.HardCopyFixSub()
         MonoPrintText.PrintTextFixSub()
     End Sub
 End Module

@@ -8,9 +8,11 @@
  *   a new file is written in the ANSI code page of a Japanese system (CP932, CRLF lines), a file
  *   starting with a UTF-16LE byte order mark stays UTF-16LE. Paths may use backslashes.
  *   Plain and ...A names take UTF-8 strings (Mono's Ansi/Auto), ...W names take UTF-16.
- * user32 (SendMessage, FindWindow, SetWindowPos), winmm (mciSendString), gdi32 (BitBlt):
+ * user32 (SendMessage, FindWindow, SetWindowPos), winmm (mciSendString):
  *   plain stand-ins that return what lets the code go on: no other window is found, no sound
- *   is played, no screen is copied.
+ *   is played.
+ * gdi32 (BitBlt): hands the copy to the managed copier that stubs/MonoRtf MonoHardCopy sets with
+ *   SetBitBltCopier (the device contexts are Mono's Graphics); without one nothing is copied.
  */
 #include <ctype.h>
 #include <iconv.h>
@@ -406,6 +408,12 @@ int mciSendString(const char *cmd, char *ret, int size, intptr_t cb) { return mc
 int mciSendStringA(const char *cmd, char *ret, int size, intptr_t cb) { return mci(ret, size, 1); }
 int mciSendStringW(const uint16_t *cmd, uint16_t *ret, int size, intptr_t cb) { return mci(ret, size, 2); }
 
-/* ---------- gdi32: no screen to copy from ---------- */
+/* ---------- gdi32: the copy is made by the managed copier, if one is set ---------- */
 
-int BitBlt(intptr_t dst, int x, int y, int w, int h, intptr_t src, int sx, int sy, int rop) { return 1; }
+typedef int (*bitblt_fn)(intptr_t dst, int x, int y, int w, int h, intptr_t src, int sx, int sy, int rop);
+static bitblt_fn copier;
+void SetBitBltCopier(bitblt_fn f) { copier = f; }
+int BitBlt(intptr_t dst, int x, int y, int w, int h, intptr_t src, int sx, int sy, int rop)
+{
+    return copier ? copier(dst, x, y, w, h, src, sx, sy, rop) : 1;
+}
