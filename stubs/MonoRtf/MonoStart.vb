@@ -10,5 +10,7 @@ Public Module MonoStart
         MonoLineClip.LineClipFixSub()
         MonoGridAutoSize.GridAutoSizeFixSub()
         MonoExif.ExifFixSub()
+        MonoHardCopy.HardCopyFixSub()
+        MonoPrintText.PrintTextFixSub()
     End Sub
 End Module
