@@ -720,6 +720,20 @@ Partial Public Class MainWindowTests
         Assert.True(Logged("TALNOREL_IDKeeper.NX.exe"))
     End Sub
 
+    <Fact>
+    Public Sub MyScheduleTimesShownInTheMemorialTabAtFourSlotsAnHour()
+        Dim day = CurDate.ToString("yyyyMMdd")
+        Dim b = Text.Encoding.GetEncoding(932).GetBytes("##title" & vbCrLf & "会議" & vbCrLf & "##time" & vbCrLf & "41" & vbCrLf)
+        Directory.CreateDirectory(MySchedulePath & "\" & day.Substring(0, 6))
+        File.WriteAllBytes(MySchedulePath & "\" & day.Substring(0, 6) & "\" & day & ".dat", b.Select(Function(x) CByte(x Xor &HFF)).ToArray())
+        ScheduleSoft = 1
+        Main.TabControl3.SelectedTab = Main.TabPage_TZBoard
+        Main.TabControl3.SelectedTab = Main.TabPage_Memorial
+        Pump(300)
+        ScheduleSoft = 0
+        Assert.Contains("会議（am10:15～）", Main.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
+    End Sub
+
     ' Drops a new one-colour photo file on the control; the drop menu it opens is closed again, its items
     ' stay as the drop set them. Returns the effect the drag entry accepted.
     Private Function DropPhoto(target As Control, name As String, c As Color) As DragDropEffects

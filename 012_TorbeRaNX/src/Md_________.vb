@@ -103,7 +103,7 @@ Module Mdスケジュール復号化 'Form1, frmScheduleQuick
     Private Function TimeHensyuFunction(ByVal RowPos As Integer) As String
         Try
             ' RowPos counts four slots per hour, so the hour is RowPos / 4 rounded down.
-            Dim ampm As String = "" : Dim hour As Integer = Int(RowPos / 4) : Dim Min As Integer = RowPos Mod 4 * 15
+            Dim ampm As String = "" : Dim hour As Integer = Int(RowPos / 4) : Dim Min As Integer = (RowPos Mod 4) * 15
             ' Both statements after Then belong to the pm branch. For example, slot 52 gives hour
             ' 13, which becomes pm 1.
             If hour >= 12 Then ampm = "pm" : hour -= 12 Else ampm = "am"
