@@ -98,8 +98,9 @@ Public Class CyriBexTests
         Dim newDir = root.Replace("\", "/") & "New"
         Directory.CreateDirectory(newDir & "/Sub")
         File.WriteAllText(newDir & "/a.txt", "a")
+        File.WriteAllText(newDir & "/Sub/深い.txt", "b")
         WriteLinks(root, "20240101", "file" & vbTab & "メモ" & vbTab & oldDir & "/a.txt", "diary" & vbTab & "前の日" & vbTab & "2023/12/31")
-        WriteLinks(root, "20240102", "folder" & vbTab & "下" & vbTab & oldDir & "/Sub")
+        WriteLinks(root, "20240102", "folder" & vbTab & "下" & vbTab & oldDir & "/Sub", "file" & vbTab & "深い" & vbTab & oldDir & "/Sub/深い.txt")
         UiDriver.Answer = DialogResult.Yes
 
         OnShown(Of frmDirectory)(Sub(d)
@@ -107,7 +108,7 @@ Public Class CyriBexTests
                                      d.OkBtn.PerformClick()
                                  End Sub, True)
         OnSearched(Sub(f)
-                                      Assert.Equal(2, f.DataGridView1.RowCount)
+                                      Assert.Equal(3, f.DataGridView1.RowCount)
                                       f.RadioButton1.Checked = True
                                       ClickRow(f, 0)
                                       Assert.Equal(oldDir, f.Label1.Text)
@@ -119,7 +120,7 @@ Public Class CyriBexTests
         Assert.Null(Failure)
         Assert.Equal("file" & vbTab & "メモ" & vbTab & newDir & "/a.txt" & vbCrLf & "diary" & vbTab & "前の日" & vbTab & "2023/12/31",
                      ReadLinks(root, "20240101"))
-        Assert.Equal("folder" & vbTab & "下" & vbTab & newDir & "/Sub", ReadLinks(root, "20240102"))
+        Assert.Equal("folder" & vbTab & "下" & vbTab & newDir & "/Sub" & vbCrLf & "file" & vbTab & "深い" & vbTab & newDir & "/Sub/深い.txt", ReadLinks(root, "20240102"))
         Assert.Contains(UiDriver.Messages, Function(m) m.Contains("修復が必要なリンク情報は存在しません"))
     End Sub
 

@@ -305,10 +305,10 @@ Public Class frmLinkRepair
                                 readFlag = True
                             End If
                             ' The test reads as (Len(fp) = Len(Label1.Text)) = False, so it runs
-                            ' only when the lengths differ; it then requires a "\" right after the
-                            ' prefix, so "D:\Old" does not match "D:\Older".
+                            ' only when the lengths differ; it then requires a "\" or "/" right after
+                            ' the prefix, so "D:\Old" does not match "D:\Older".
                             If Len(fp) = Len(Label1.Text) = False Then '文字数が同じ場合は「\」でケツを止めない
-                                If Mid(fp, j + 1, 1) <> "\" Then
+                                If Mid(fp, j + 1, 1) <> "\" AndAlso Mid(fp, j + 1, 1) <> "/" Then
                                     readFlag = True
                                 End If
                             End If
