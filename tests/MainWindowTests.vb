@@ -734,6 +734,22 @@ Partial Public Class MainWindowTests
         Assert.Contains("会議（am10:15～）", Main.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
     End Sub
 
+    <Fact>
+    Public Sub AnniversaryEnteredIsInTheTickerWhenItsWindowCloses()
+        OnShown(Of DalmeVo.NX.frmMain)(Sub(f)
+                                           OnShown(Of DalmeVo.NX.frmInput)(Sub(i)
+                                                                               i.Controls.OfType(Of TextBox)().First().Text = "開校記念日"
+                                                                               i.okBtn.PerformClick()
+                                                                           End Sub)
+                                           Dim g = f.DataGridView1(CurDate.Month - 1)
+                                           g.CurrentCell = g((CurDate.Day - 1) Mod 7, (CurDate.Day - 1) \ 7)
+                                           PhotoKit.Raise(g, "OnCellClick", New DataGridViewCellEventArgs(g.CurrentCell.ColumnIndex, g.CurrentCell.RowIndex))
+                                       End Sub)
+        Menu(Main.mnSupport, "mnMemorial")
+        Assert.Null(UiDriver.Failure)
+        Assert.Contains("開校記念日", Main.ssLabel8.Text & Main.KinenbiLabel.Text)
+    End Sub
+
     ' Drops a new one-colour photo file on the control; the drop menu it opens is closed again, its items
     ' stay as the drop set them. Returns the effect the drag entry accepted.
     Private Function DropPhoto(target As Control, name As String, c As Color) As DragDropEffects

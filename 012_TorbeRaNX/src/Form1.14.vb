@@ -414,6 +414,8 @@ Partial Public Class Form1
         ' returns and before Dispose.
         xmlKiDoc = NextForm.xmlDocLink
         NextForm.Dispose()
+        ' The file is written as the dialog closes, which the watcher may see only after it is stopped.
+        FileSystemWatcher3_Changed(Nothing, Nothing)
 
     End Sub
 
