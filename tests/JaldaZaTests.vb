@@ -171,6 +171,19 @@ Public Class JaldaZaTests
     End Sub
 
     <Fact>
+    Public Sub BatchViewShowsTheMonthChosenInAnotherYear()
+        NewRoot()
+        Dim shown = ""
+        AfterShown(Of frmBatchView)(Sub(f)
+                                     f.tsYYYYMM.SelectedItem = "2025/12"          'the list was built around 2026
+                                     shown = f.Label1.Text & " " & f.tsYYYYMM.Text & " " & CStr(f.DataGridViewEx1(0, 0).Tag)
+                                 End Sub)
+        Dim v As New frmBatchView("2026/12")
+        Assert.Null(Failure)
+        Assert.Equal("2025年12月 2025/12 2025/12/01", shown)
+    End Sub
+
+    <Fact>
     Public Sub WeatherViewShowsTheMonthAndExportsItsDays()
         Dim root = NewRoot()
         SaveSetting("TorbeRa.NP", "WeatherView", "DataHani", "0")
