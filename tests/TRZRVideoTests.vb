@@ -133,4 +133,18 @@ Public Class TRZRVideoTests
         Assert.True(File.Exists(vp))
         Assert.EndsWith("a.mp4", vp)
     End Sub
+
+    <Fact>
+    Public Sub ClosingTheMainWindowUnderTheVideoListIsRefusedWithoutAnException()
+        Using fx As New MainWindowFixture()
+            OnShown(Of frmVideoList)(Sub(f)
+                                         f.Close()                   'as a shutdown closes the windows, the list first
+                                         fx.Main.Close()
+                                     End Sub, keepOpen:=True)
+            PopupFavoriteTests.ClickItem(fx.Main.sbVideoInput)
+            Assert.Null(Failure)
+            Assert.False(fx.Main.IsDisposed)
+            Assert.Contains(Messages, Function(m) m.Contains("開いているウィンドウを閉じてから"))
+        End Using
+    End Sub
 End Class
