@@ -12,5 +12,6 @@ Public Module MonoStart
         MonoExif.ExifFixSub()
         MonoHardCopy.HardCopyFixSub()
         MonoPrintText.PrintTextFixSub()
+        MonoModalForm.ModalFormFixSub()
     End Sub
 End Module
