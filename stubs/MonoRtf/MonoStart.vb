@@ -9,5 +9,6 @@ Public Module MonoStart
         MonoDropDown.DropDownFixSub()
         MonoLineClip.LineClipFixSub()
         MonoGridAutoSize.GridAutoSizeFixSub()
+        MonoCellWidth.CellWidthFixSub()
     End Sub
 End Module
