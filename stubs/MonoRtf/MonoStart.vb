@@ -10,5 +10,6 @@ Public Module MonoStart
         MonoLineClip.LineClipFixSub()
         MonoGridAutoSize.GridAutoSizeFixSub()
         MonoCellWidth.CellWidthFixSub()
+        MonoNewRowValue.NewRowValueFixSub()
     End Sub
 End Module
