@@ -96,10 +96,13 @@ Public Class DalmeVoTests
         Dim xmlFile = root & "kinenbiXmlFile.xml"
         File.WriteAllText(xmlFile, "<?xml version='1.0' encoding='shift_jis'?><記念日Root><記念日 date=""03/05"">結婚記念日" & vbTab & "0</記念日>" &
                           "<記念日 date=""04/10"">誕生日" & vbTab & "0</記念日></記念日Root>", Text.Encoding.GetEncoding("Shift_JIS"))
-        Dim width = 0, ink = 0
+        Dim width = 0, gridWidth = 0, ink = 0, day31 = ""
         OnShown(Of frmMain)(
             Sub(f)
-                width = f.DataGridView1(0).Columns(6).Width          'AllCells: as wide as its days, not the 5 px minimum
+                Dim jan = f.DataGridView1(0)
+                width = jan.Columns.Cast(Of DataGridViewColumn)().Sum(Function(c) c.Width) 'AllCells: as wide as their days, all 7 in the grid
+                gridWidth = jan.ClientSize.Width
+                day31 = jan(2, 4).FormattedValue                     'the 5th row is the grid's new row: its days show
                 f.AllListBtn.PerformClick()
                 Pump(300)
                 Dim list = Application.OpenForms.OfType(Of frmAllList)().Single().DataGridView1
@@ -120,7 +123,8 @@ Public Class DalmeVoTests
         NextForm.Dispose()
 
         Assert.Null(Failure)
-        Assert.InRange(width, 20, 30)
+        Assert.InRange(width, 7 * 20, gridWidth)
+        Assert.Equal("31", day31)
         Assert.True(ink > 20, "entry text pixels: " & ink)
     End Sub
 End Class
