@@ -13,5 +13,7 @@ Public Module MonoStart
         MonoHardCopy.HardCopyFixSub()
         MonoPrintText.PrintTextFixSub()
         MonoModalForm.ModalFormFixSub()
+        MonoCellWidth.CellWidthFixSub()
+        MonoNewRowValue.NewRowValueFixSub()
     End Sub
 End Module
