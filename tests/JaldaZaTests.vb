@@ -258,7 +258,7 @@ Public Class JaldaZaTests
     Public Sub ExportWritesOneFileOrAFilePerDay()
         Dim root = NewRoot()
         PopupFavoriteTests.WriteDay(root, #2024/03/15#, "", "Cherry trees in full bloom.")
-        PopupFavoriteTests.WriteDay(root, #2024/03/17#, "", "A rainy day.")
+        PopupFavoriteTests.WriteDay(root, #2024/03/17#, "", "雨の一日。")
         Dim one = root.TrimEnd("\"c) & "/all.txt", dir = root.TrimEnd("\"c) & "/days"
         Directory.CreateDirectory(dir)
         AfterShown(Of frmExport)(Sub(f)
@@ -274,11 +274,14 @@ Public Class JaldaZaTests
                               End Sub)
         Dim v As New frmExport
         Assert.Null(Failure)
-        Dim all = File.ReadAllText(one)
+        Dim sjis = Text.Encoding.GetEncoding(932)
+        Dim all = File.ReadAllText(one, sjis)
         Assert.Contains("full bloom", all)
-        Assert.Contains("rainy day", all)
+        Assert.Contains("雨の一日。", all)                        'Shift_JIS, as on a Japanese Windows
+        Assert.StartsWith("■2024/03/15 (", all)                   'every day's date line, the first too
+        Assert.Contains(vbCrLf & "■2024/03/17 (", all)
         Assert.Contains(Messages, Function(m) m.Contains("2 日分のデータを出力しました"))
         Assert.Equal({"20240315.txt", "20240317.txt"}, Directory.GetFiles(dir).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(n) n).ToArray())
-        Assert.Contains("rainy day", File.ReadAllText(dir & "\20240317.txt"))
+        Assert.Contains("雨の一日。", File.ReadAllText(dir & "\20240317.txt", sjis))
     End Sub
 End Class

@@ -7,5 +7,7 @@ Public Module MonoStart
         MonoClipboard.ClipboardFixSub()
         MonoImagePath.ImagePathFixSub()
         MonoDropDown.DropDownFixSub()
+        MonoPlainText.PlainTextFixSub()
+        MonoRtfEmpty.RtfEmptyFixSub()
     End Sub
 End Module
