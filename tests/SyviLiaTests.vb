@@ -347,4 +347,16 @@ Public Class SyviLiaTests
                     Assert.Equal(1, Memo.Module1.GridFlag)
                 End Sub)
     End Sub
+    <Fact>
+    Public Sub LineEndTabAndSpaceMarksAreDrawnWithoutAMessage()
+        Dim root = NewMemoRoot()
+        SaveSetting("TorbeRa.NP", "Memo", "memoCtrlChar", "True")          '改行・タブ・スペースの記号を表示する
+        WriteMemo(root & "MemoFolder/a.dat", "一行目 と" & vbTab & "タブ" & vbLf & "最後の行　です")
+        RunMemo(Sub(f)
+                    ClickNode(f, FindNode(f.TreeView1.Nodes, "a"))
+                    f.Panel2_Paint(f.Panel2, Nothing)
+                    Pump(300)
+                End Sub)
+        Assert.DoesNotContain(Messages, Function(m) m.Contains("制御文字の描画に失敗しました"))
+    End Sub
 End Class

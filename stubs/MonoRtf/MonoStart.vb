@@ -8,6 +8,7 @@ Public Module MonoStart
         MonoImagePath.ImagePathFixSub()
         MonoDropDown.DropDownFixSub()
         MonoPlainText.PlainTextFixSub()
+        MonoCharPosition.CharPositionFixSub()
         MonoRtfEmpty.RtfEmptyFixSub()
     End Sub
 End Module
