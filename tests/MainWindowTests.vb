@@ -452,6 +452,37 @@ Partial Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub X6_MyPhraseReaderShowsAndStepsThePhrasesAfterSettingsAndThePhraseWindow()
+        Dim sheet = fx.Root & "MyPhraseFolderNP/sheet_ことば/"
+        Directory.CreateDirectory(sheet)
+        For Each p In {"001継続は力なり。" & vbLf & "毎日少しずつ。", "002急がば回れ" & vbLf & vbLf}
+            Using r As New RichTextBox With {.Text = p.Substring(3)}
+                r.SaveFile(sheet & p.Substring(0, 3) & ".rtf", RichTextBoxStreamType.RichText)
+            End Using
+        Next
+        File.WriteAllText(sheet & "ReaderMark.txt", "1/" & vbCrLf & "2/" & vbCrLf)
+        Main.TabControl2.SelectedTab = Main.MyPhrasePage
+        OnShown(Of frmConfiguration4)(Sub(c)
+                                          c.ComboOrder.SelectedIndex = 0
+                                          c.CheckPos.Checked = True          'default: centred, measured in the work box
+                                          c.CheckFade.Checked = True
+                                          c.tsSave.Enabled = True
+                                          c.tsSave.PerformClick()
+                                      End Sub, keepOpen:=True)
+        ClickItem(Main.ToolStrip9, "TsTool9")
+        Pump(1500)
+        Assert.Contains("継続は力なり。" & vbLf & "毎日少しずつ。", Main.RichTextBox2.Text)
+        Assert.True(Main.TsNext9.Enabled)                      'not kept disabled from the modal settings window
+        ClickItem(Main.ToolStrip9, "TsNext9")
+        Pump(2500)
+        Assert.Contains("急がば回れ", Main.RichTextBox2.Text)
+        OnShown(Of WelroZo.NX.Form1)(Sub(w) w.Close(), keepOpen:=True)
+        ClickItem(Main.ToolStrip9, "TsMyPhraseOpen9")          'the phrase window opened and closed: the reader loads again
+        Pump(1500)
+        Assert.Contains("毎日少しずつ。", Main.RichTextBox2.Text)
+    End Sub
+
+    <Fact>
     Public Sub X6_MyPhraseReaderSettingsSaved()
         Main.TabControl2.SelectedTab = Main.MyPhrasePage
         Pump(300)

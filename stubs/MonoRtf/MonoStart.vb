@@ -9,6 +9,8 @@ Public Module MonoStart
         MonoDropDown.DropDownFixSub()
         MonoPlainText.PlainTextFixSub()
         MonoCharPosition.CharPositionFixSub()
-        MonoRtfEmpty.RtfEmptyFixSub()
+        MonoModalEnabled.ModalEnabledFixSub()
+        MonoLoadCaret.LoadCaretFixSub()
+        MonoCaretTag.CaretTagFixSub()
     End Sub
 End Module
