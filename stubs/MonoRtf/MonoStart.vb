@@ -15,5 +15,10 @@ Public Module MonoStart
         MonoModalForm.ModalFormFixSub()
         MonoCellWidth.CellWidthFixSub()
         MonoNewRowValue.NewRowValueFixSub()
+        MonoPlainText.PlainTextFixSub()
+        MonoCharPosition.CharPositionFixSub()
+        MonoModalEnabled.ModalEnabledFixSub()
+        MonoLoadCaret.LoadCaretFixSub()
+        MonoCaretTag.CaretTagFixSub()
     End Sub
 End Module
