@@ -452,6 +452,25 @@ Partial Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub TabMenuMovesTheTabsOfTheHeaderRightClicked()
+        For Each t In {Main.TabControl2, Main.TabControl3}
+            PhotoKit.Raise(t, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+            Pump(200)
+            Main.ContextMenuStrip10.Close()
+            Main.csTabBottom2.PerformClick()
+            Assert.Equal(TabAlignment.Bottom, t.Alignment)
+        Next
+        Assert.Equal("1", GetSetting("TorbeRa.NP", "form1", "tab3Position"))     'TabControl2's own key
+        Assert.Equal("1", GetSetting("TorbeRa.NP", "form1", "tab1Position"))
+        For Each t In {Main.TabControl2, Main.TabControl3}
+            PhotoKit.Raise(t, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+            Main.ContextMenuStrip10.Close()
+            Main.csTabTop2.PerformClick()
+        Next
+        Assert.Equal(TabAlignment.Top, Main.TabControl2.Alignment)
+    End Sub
+
+    <Fact>
     Public Sub X6_MyPhraseReaderSettingsSaved()
         Main.TabControl2.SelectedTab = Main.MyPhrasePage
         Pump(300)

@@ -43,6 +43,9 @@ Public Module Drive
     Public Function LeftClick() As MouseEventArgs
         Return New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)
     End Function
+    Public Function RightClick() As MouseEventArgs
+        Return New MouseEventArgs(MouseButtons.Right, 1, 2, 2, 0)
+    End Function
     Public Function ReadXml(file As String) As XmlDocument
         Dim d As New XmlDocument
         Using sr As New StreamReader(file, Text.Encoding.GetEncoding("shift_jis"))
@@ -75,7 +78,9 @@ Public Class VelbeVanTests
             'a click on an enabled mark inserts it into the diary box in its colour
             Raise(f.FlowLayoutPanel1.Controls(0).Controls(1), "Click", LeftClick())
             Assert.Equal("(^^)", main.Body1.Text)
-            'the context menu's add item opens frmFaceMarkInput
+            'a right click on the panel offers adding, whose item opens frmFaceMarkInput
+            Raise(f.FlowLayoutPanel1, "MouseUp", RightClick())
+            Assert.True(f.FaceMarkAdd.Enabled)
             ClickItem(f.ContextMenuStrip1.Items("FaceMarkAdd"))
             Pump(300)
             Assert.Equal(3, f.FlowLayoutPanel1.Controls.Count)
@@ -90,6 +95,36 @@ Public Class VelbeVanTests
         Assert.Equal({"(^^)", "(*_*)"}, fc.FaceMarkString)
         Assert.Equal({"えがお", "びっくり"}, fc.FaceMarkYomi)
         Assert.Equal(Color.Red.ToArgb, fc.FaceMarkColor(0).ToArgb)
+    End Sub
+
+    <Fact>
+    Public Sub FaceMarkEditedAndDeletedFromItsRightClickMenu()
+        Dim root = NewRoot()
+        Dim xml = root & "faceXmlFile.xml"
+        File.WriteAllText(xml, "<?xml version='1.0' encoding='shift_jis'?><顔文字Root><faceData><顔文字>(^^)</顔文字><読み>えがお</読み><表示>True</表示><Color>0</Color></faceData>" &
+                          "<faceData><顔文字>(;_;)</顔文字><読み>なき</読み><表示>True</表示><Color>0</Color></faceData></顔文字Root>", Text.Encoding.GetEncoding("shift_jis"))
+        Using main As New MainWindowRole
+            main.Show()
+            Dim f As New frmFaceMarkAdd(main, xml)
+            f.Show(main)
+            Pump(300)
+            OnShown(Of frmFaceMarkInput)(Sub(i)
+                                             i.TextBox1.Text = "(^o^)"
+                                             i.OkBtn.PerformClick()
+                                         End Sub, True)
+            Raise(f.FlowLayoutPanel1.Controls(0).Controls(1), "MouseUp", RightClick())
+            ClickItem(f.ContextMenuStrip1.Items("FaceMarkMainte"))
+            Pump(300)
+            Answer = DialogResult.Yes
+            Raise(f.FlowLayoutPanel1.Controls(1).Controls(1), "MouseUp", RightClick())
+            ClickItem(f.ContextMenuStrip1.Items("FaceMarkDelete"))
+            ClickItem(f.tsSave)
+            Pump(200)
+            Assert.Null(Failure)
+        End Using
+        Dim d = ReadXml(xml)
+        Assert.Equal(1, d.DocumentElement.ChildNodes.Count)
+        Assert.Equal("(^o^)", d.DocumentElement.FirstChild.FirstChild.InnerText)
     End Sub
 
     <Fact>
@@ -181,7 +216,15 @@ Public Class VelbeVanTests
                                              i.OkBtn.PerformClick()
                                          End Sub, True)
         OnShown(Of frmPhotoKeyWordAdd)(Sub(f)
+                                           Raise(f.FlowLayoutPanel1, "MouseUp", RightClick())     'a right click on the panel: add
                                            ClickItem(f.ContextMenuStrip1.Items("KeyWordAdd"))
+                                           Pump(300)
+                                           OnShown(Of frmPhotoKeyWordInput)(Sub(i)
+                                                                                i.TextBox1.Text = "山"
+                                                                                i.OkBtn.PerformClick()
+                                                                            End Sub, True)
+                                           Raise(f.FlowLayoutPanel1.Controls(0), "MouseUp", RightClick())   'on a keyword: edit
+                                           ClickItem(f.ContextMenuStrip1.Items("KeyWordMainte"))
                                            Pump(300)
                                            ClickItem(f.tsSave)
                                        End Sub, True)
@@ -190,7 +233,7 @@ Public Class VelbeVanTests
         p.Dispose()
         Assert.Null(Failure)
         Dim d = ReadXml(xml)
-        Assert.Equal("海", d.DocumentElement.FirstChild.InnerText)
+        Assert.Equal("山", d.DocumentElement.FirstChild.InnerText)
         Assert.Equal("1", CType(d.DocumentElement.FirstChild, XmlElement).GetAttribute("位置"))
         Dim rows As Integer = 0
         OnShown(Of frmPhotoKeyword)(Sub(k) rows = k.DataGridView1.RowCount)

@@ -7,5 +7,6 @@ Public Module MonoStart
         MonoClipboard.ClipboardFixSub()
         MonoImagePath.ImagePathFixSub()
         MonoDropDown.DropDownFixSub()
+        MonoMenuSource.MenuSourceFixSub()
     End Sub
 End Module
