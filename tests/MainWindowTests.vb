@@ -471,6 +471,18 @@ Partial Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub RestartQuestionShowsAndAnswers()
+        OnShown(Of frmRestart)(Sub(r)
+                                   Pump(300)                      'painted in its rounded outline
+                                   r.Button2.PerformClick()
+                               End Sub, keepOpen:=True)
+        Dim q As New frmRestart(False, 2)                     'as 適用 asks it after a layout change
+        Assert.Null(UiDriver.Failure)
+        Assert.True(q.ArgResult)
+        Assert.StartsWith("アソートエリアの設定が変更されました", q.Label1.Text)
+    End Sub
+
+    <Fact>
     Public Sub X6_MyPhraseReaderSettingsSaved()
         Main.TabControl2.SelectedTab = Main.MyPhrasePage
         Pump(300)

@@ -8,5 +8,6 @@ Public Module MonoStart
         MonoImagePath.ImagePathFixSub()
         MonoDropDown.DropDownFixSub()
         MonoMenuSource.MenuSourceFixSub()
+        MonoRegionCopy.RegionCopyFixSub()
     End Sub
 End Module
