@@ -188,6 +188,27 @@ Public Class VelbeVanTests
     End Sub
 
     <Fact>
+    Public Sub JpegTurnsOnceAPressAlsoAfterBrightness()
+        Dim root = NewRoot()
+        PhotoKit.Picture(400, 300, Color.Red, root & "p.jpg")
+        Using main As New MainWindowRole, fs As New FileStream(root & "p.jpg", FileMode.Open), img = Image.FromStream(fs, True, True)   'as ファイルから reads it
+            main.Show()
+            Dim f As New frmPhotoRtbPaste(main, "Main", img)
+            f.Show(main)
+            Pump(300)
+            ClickItem(f.TsTo90)                  'the drawn JPEG turns (libgdiplus ended the program)
+            Pump(200)
+            Assert.Equal(60, f.PictureBox1.Width)
+            OnShown(Of BrineDor.NX.frmBrightDark)(Sub(b) b.TsSave.PerformClick(), True)
+            ClickItem(f.TsBrightDark)
+            Pump(200)
+            Assert.Null(Failure)
+            Assert.Equal(60, f.PictureBox1.Width)     'and does not turn again
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TopicsRefuseAPhotoAndTheDialogStaysOpen()
         NewRoot()
         Using main As New MainWindowRole, img As New Bitmap(40, 80)

@@ -284,11 +284,11 @@ Public Class frmPhotoRtbPaste
 
     Private Sub PhotoDrawSub()
         tmpImgData = photoImage
-        ' RotateFlip turns the image in place, so tmpImgData and photoImage are one object. Every
-        ' call while kakudo is 90 turns it another quarter; only revert and Shown set kakudo back
-        ' to 0.
+        ' RotateFlip turns the image in place, so tmpImgData and photoImage are one object. kakudo
+        ' goes back to 0 after the turn, so only a press of TsTo90 turns it another quarter.
         If kakudo = 90 Then
             tmpImgData.RotateFlip(RotateFlipType.Rotate90FlipNone)
+            kakudo = 0
         End If
         photoImage = tmpImgData
         ' Hiding the panel keeps the boxes from being drawn at each intermediate size and

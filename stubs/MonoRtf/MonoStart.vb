@@ -9,5 +9,6 @@ Public Module MonoStart
         MonoDropDown.DropDownFixSub()
         MonoMenuSource.MenuSourceFixSub()
         MonoRegionCopy.RegionCopyFixSub()
+        MonoRotateFlip.RotateFlipFixSub()
     End Sub
 End Module
