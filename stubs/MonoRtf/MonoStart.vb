@@ -20,5 +20,8 @@ Public Module MonoStart
         MonoModalEnabled.ModalEnabledFixSub()
         MonoLoadCaret.LoadCaretFixSub()
         MonoCaretTag.CaretTagFixSub()
+        MonoMenuSource.MenuSourceFixSub()
+        MonoRegionCopy.RegionCopyFixSub()
+        MonoRotateFlip.RotateFlipFixSub()
     End Sub
 End Module
