@@ -3,6 +3,7 @@
 Public Module MonoStart
     Public Sub MonoFixSub()
         MonoRtfFix.RtfWriterFixSub()
+        MonoRtfParagraph.ParagraphFixSub()
         MonoShellOpen.ShellOpenFixSub()
         MonoClipboard.ClipboardFixSub()
         MonoImagePath.ImagePathFixSub()
