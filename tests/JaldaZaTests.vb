@@ -213,21 +213,15 @@ Public Class JaldaZaTests
                                   f.Combo1.Text = word
                                   f.SearchBtn.PerformClick()
                                   hits.Add(f.RichTextBox1.Text)
-                                  If word = "bloom" Then
-                                      'ヒットした日をお気に入りへ（先頭ページ）
-                                      f.GetType().GetField("ClickDate", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, "2024/03/15")
-                                      f.Combo2.SelectedIndex = 1
-                                      AfterShown(Of TorbeRaPopup.NX.frmFavorite)(Sub(fv) hits.Add(fv.Label1.Text & "#" & fv.Label3.Text))
-                                      PopupFavoriteTests.ClickItem(f.cmFavorite1)
-                                  End If
                                   If jump Then
-                                      Dim pos = f.RichTextBox1.Text.IndexOf(word)
-                                      Dim pt = f.RichTextBox1.GetPositionFromCharIndex(pos)
+                                      '最初のヒットの語を右クリック（日付はその上の「□」の日付行から）
+                                      Dim pt = f.RichTextBox1.GetPositionFromCharIndex(f.RichTextBox1.Text.IndexOf(word))
                                       f.Combo2.SelectedIndex = 1
                                       Handler(f, "RichTextBox1_MouseUp", f.RichTextBox1, New MouseEventArgs(MouseButtons.Right, 1, pt.X + 1, pt.Y + 1, 0))
                                       f.ContextMenuStrip1.Close()
-                                      '結果の「□」は RTF を通るが Mono の RichTextBox は非ASCII文字の RTF を正しく書けないので、右クリックが拾う日付をここで与える
-                                      If CStr(Fld(f, "ClickDate")) = "" Then f.GetType().GetField("ClickDate", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, "2024/03/15")
+                                      'ヒットした日をお気に入りへ（先頭ページ）
+                                      AfterShown(Of TorbeRaPopup.NX.frmFavorite)(Sub(fv) hits.Add(fv.Label1.Text & "#" & fv.Label3.Text))
+                                      PopupFavoriteTests.ClickItem(f.cmFavorite1)
                                       PopupFavoriteTests.ClickItem(f.cmJumpToInput)
                                   End If
                               End Sub)
@@ -240,12 +234,14 @@ Public Class JaldaZaTests
     Public Sub FullTextSearchFindsAWordAndReturnsItsDateAndPage()
         Dim root = NewRoot()
         PopupFavoriteTests.WriteDay(root, #2024/03/15#, "", "Cherry trees in full bloom.")
+        PopupFavoriteTests.WriteDay(root, #2024/03/20#, "", "Roses in bloom.")
         PopupFavoriteTests.WriteDay(root, #2024/04/01#, "", "New fiscal year.")
         Dim hits As New List(Of String)
         Dim s = Search("bloom", True, hits)
         Assert.Null(Failure)
         Assert.Contains("2024/03/15", hits(0))
         Assert.DoesNotContain("2024/04/01", hits(0))
+        Assert.Contains("full bloom." & vbLf & vbLf & "□ 2024/03/20", hits(0))       '日付行は前のヒットの後の空行の次から
         Assert.Equal("2024/03/15#1", hits(1))                    'お気に入りの画面に日付とページ
         Assert.Equal("2024/03/15", s.DateLink)                   'メイン画面はこの日付とページへ戻る
         Assert.Equal(1, s.PageLink)
@@ -268,7 +264,11 @@ Public Class JaldaZaTests
                                   f.Radio3.Checked = True
                                   AnswerFileDialog(one)
                                   f.StartBtn.PerformClick()
+                                  f.Radio4.Checked = True
+                                  AnswerFileDialog(one & ".rtf")
+                                  f.StartBtn.PerformClick()
                                   f.Radio2.Checked = True
+                                  f.Radio3.Checked = True
                                   AnswerFileDialog(dir)
                                   f.StartBtn.PerformClick()
                               End Sub)
@@ -277,6 +277,10 @@ Public Class JaldaZaTests
         Dim all = File.ReadAllText(one)
         Assert.Contains("full bloom", all)
         Assert.Contains("rainy day", all)
+        Using rtb As New RichTextBox
+            rtb.LoadFile(one & ".rtf", RichTextBoxStreamType.RichText)
+            Assert.Equal(2, rtb.Lines.Count(Function(l) l.StartsWith("■2024/03/")))     '日付行はそれぞれ行頭から
+        End Using
         Assert.Contains(Messages, Function(m) m.Contains("2 日分のデータを出力しました"))
         Assert.Equal({"20240315.txt", "20240317.txt"}, Directory.GetFiles(dir).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(n) n).ToArray())
         Assert.Contains("rainy day", File.ReadAllText(dir & "\20240317.txt"))

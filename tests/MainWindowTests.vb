@@ -134,7 +134,8 @@ Partial Public Class MainWindowTests
     <Fact>
     Public Sub M3_M4_DayWrittenSavedLeftAndReloaded()
         Menu(Main.mnHensyu, "mnToHome")
-        Main.Body1.Text = "今日は晴れ"
+        Main.Topics1.Text = "晴れの日"
+        Main.Body1.Text = "今日は晴れ" & vbLf & "Second line"
         OnShown(Of frmSave)(Sub(s) s.OkBtn.PerformClick(), keepOpen:=True)
         Menu(Main.mnFile, "mnSave")
         Dim day = Today.ToString("yyyyMMdd")
@@ -145,7 +146,40 @@ Partial Public Class MainWindowTests
         Assert.Equal("", Main.Body1.Text)
         Menu(Main.mnHensyu, "mnBackDay")
         Assert.Equal(Today, CurDate.Date)
-        Assert.Equal("今日は晴れ", Main.Body1.Text.TrimEnd())
+        Assert.Equal("晴れの日", Main.Topics1.Text)
+        Assert.Equal("今日は晴れ" & vbLf & "Second line", Main.Body1.Text)
+        Assert.DoesNotContain(Messages, Function(m) m.Contains("正常に表示されなかった"))
+    End Sub
+
+    ' Which characters of the box are red, e.g. "...RRR..".
+    Private Shared Function RedMarks(rtb As RichTextBox) As String
+        Dim s = ""
+        For i = 0 To rtb.TextLength - 1
+            rtb.Select(i, 1)
+            s &= If(rtb.SelectionColor.ToArgb() = Color.Red.ToArgb(), "R", ".")
+        Next
+        Return s
+    End Function
+
+    <Fact>
+    Public Sub M3_RedOnJapaneseTextCoversTheSameCharactersAfterReloadAndInTheRtfEditorFile()
+        Menu(Main.mnHensyu, "mnToHome")
+        Main.Body1.Text = "今日は青い空の下"
+        Main.Body1.Select(3, 3)
+        Main.Body1.SelectionColor = Color.Red
+        OnShown(Of frmSave)(Sub(s) s.OkBtn.PerformClick(), keepOpen:=True)
+        Menu(Main.mnFile, "mnSave")
+        Menu(Main.mnHensyu, "mnNextDay")
+        Menu(Main.mnHensyu, "mnBackDay")
+        Assert.Equal("...RRR..", RedMarks(Main.Body1))
+        RightClickMenu(Main.ContextMenuStrip1, Main.Body1)
+        Main.csRtfEditor.PerformClick()
+        Assert.True(Logged(".rtf"))
+        Dim rtfFile = File.ReadAllLines(OpenedLog).Last(Function(l) l.EndsWith(".rtf")).Substring("xdg-open ".Length)
+        Using rtb As New RichTextBox
+            rtb.LoadFile(rtfFile, RichTextBoxStreamType.RichText)
+            Assert.Equal("...RRR..", RedMarks(rtb))
+        End Using
     End Sub
 
     <Fact>

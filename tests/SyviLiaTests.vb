@@ -159,10 +159,11 @@ Public Class SyviLiaTests
     <Fact>
     Public Sub WordAndFaceMarkAreInsertedAtTheCaret()
         Dim root = NewMemoRoot()
-        WriteMemo(root & "MemoFolder/m.dat", "")
+        WriteMemo(root & "MemoFolder/m.dat", "朝" & vbLf & "昼")
         IO.File.WriteAllText(root & "faceXmlFile.xml", "<?xml version=""1.0"" encoding=""shift_jis""?><顔文字Root>" &
             "<faceData><顔文字>(^_^)</顔文字><読み>えがお</読み><表示>True</表示></faceData>" &
             "<faceData><顔文字>(T_T)</顔文字><読み>なみだ</読み><表示>False</表示></faceData></顔文字Root>", Encoding.GetEncoding("Shift_JIS"))
+        Dim shown = ""
         IO.File.WriteAllText(root & "wordXmlFile.xml", "<?xml version=""1.0"" encoding=""shift_jis""?><WordRoot><Word>Hello</Word></WordRoot>", Encoding.GetEncoding("Shift_JIS"))
         RunMemo(Sub(f)
                     ClickNode(f, FindNode(f.TreeView1.Nodes, "m"))
@@ -175,8 +176,10 @@ Public Class SyviLiaTests
                     Assert.Equal(1, f.tsFaceMark.DropDownItems.Count)       'the hidden face is left out
                     f.tsFaceMark.DropDownItems(0).PerformClick()
                     Assert.Contains("(^_^)", f.RichTextBox1.Text)
+                    shown = f.RichTextBox1.Text
                 End Sub)
-        Assert.Contains("Hello", ReadMemo(root & "MemoFolder/m.dat"))
+        Assert.Equal("朝" & vbLf & "昼Hello(^_^)", shown)
+        Assert.Equal(shown, ReadMemo(root & "MemoFolder/m.dat"))      'reopened with the line breaks it showed
     End Sub
 
     ' The picture items open only for one picture file on the clipboard, and a paste returns (Mono's

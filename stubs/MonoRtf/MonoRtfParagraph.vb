@@ -8,6 +8,11 @@
 ' box whose last line ending was deleted wrote no closing \par. Its reader also gave a run of one
 ' character (each \uN? character is one run) the format of the run before it when the run was
 ' appended at the end of a line, so a colour set on Japanese text ended one character late.
+' A SelectAll selection covers the last paragraph mark, as on Windows, so SelectedRtf over it (the
+' memo program's load) adds no line; Select(0, 1) on an empty box selects nothing, as on Windows.
+' SelectedRtf of a selection without a line break ends without \par (Mono wrote one, so a copied word
+' pasted a line break), LoadFile of RTF reads as .Rtf does, and SelectAll selects the text also when
+' the caret is on the last, empty line (Mono then selected nothing).
 ' Set once at start through MonoStart.MonoFixSub() (012, 004, the tests).
 Imports System.Reflection
 Imports System.Text.RegularExpressions
@@ -61,6 +66,8 @@ Public Module MonoRtfParagraph
         Dim me1 = GetType(MonoRtfParagraph)
         h.Patch(AccessTools.PropertyGetter(rtb, "Rtf"), postfix:=New HarmonyMethod(me1.GetMethod("RtfGetPostfix")))
         h.Patch(AccessTools.PropertySetter(rtb, "Rtf"), postfix:=New HarmonyMethod(me1.GetMethod("RtfSetPostfix")))
+        h.Patch(AccessTools.Method(rtb, "LoadFile", New Type() {GetType(IO.Stream), GetType(RichTextBoxStreamType)}), postfix:=New HarmonyMethod(me1.GetMethod("LoadFilePostfix")))
+        h.Patch(AccessTools.PropertyGetter(rtb, "SelectedRtf"), postfix:=New HarmonyMethod(me1.GetMethod("SelectedRtfGetPostfix")))
         h.Patch(AccessTools.PropertySetter(rtb, "SelectedRtf"), prefix:=New HarmonyMethod(me1.GetMethod("SelectedRtfSetPrefix")))
         h.Patch(AccessTools.Method(GetType(TextBoxBase), "Select", New Type() {GetType(Integer), GetType(Integer)}), prefix:=New HarmonyMethod(me1.GetMethod("SelectPrefix")))
         h.Patch(AccessTools.Method(GetType(TextBoxBase), "SelectAll"), postfix:=New HarmonyMethod(me1.GetMethod("SelectAllPostfix")))
@@ -77,9 +84,19 @@ Public Module MonoRtfParagraph
         __result = __result.Insert(close, "\par" & Environment.NewLine)
     End Sub
 
+    ' SelectedRtf：段落記号を含まない選択（行の途中まで）の RTF は \par で終わらない（コピーして貼り付けても改行は増えない）
+    Public Sub SelectedRtfGetPostfix(ByVal __instance As RichTextBox, ByRef __result As String)
+        If __instance.SelectedText.EndsWith(vbLf) Then Exit Sub
+        __result = lastPar.Replace(__result, "", 1)
+    End Sub
+
     ''' <summary>
-    ''' .Rtf = ...：読み込んだ段落の後に残った元の空の最後の行を、その前の行とつなぐ（余分な改行を消す）。
+    ''' .Rtf = ... と LoadFile（RTF）：読み込んだ段落の後に残った元の空の最後の行を、その前の行とつなぐ（余分な改行を消す）。
     ''' </summary>
+    Public Sub LoadFilePostfix(ByVal __instance As RichTextBox, ByVal fileType As RichTextBoxStreamType)
+        If fileType = RichTextBoxStreamType.RichText Then RtfSetPostfix(__instance)
+    End Sub
+
     Public Sub RtfSetPostfix(ByVal __instance As RichTextBox)
         Dim doc = fDocument.GetValue(__instance)
         Dim n = CInt(pLines.GetValue(doc, Nothing))
@@ -99,7 +116,7 @@ Public Module MonoRtfParagraph
     Public Function SelectedRtfSetPrefix(ByVal __instance As RichTextBox, ByVal value As String) As Boolean
         If String.IsNullOrEmpty(value) Then Return True
         ' SelectAll の選択は最後の段落記号まで含む：RTF の最後の \par がそれに代わる（改行は増えない）
-        Dim whole = allSelected.Remove(__instance) AndAlso __instance.SelectionStart = 0 AndAlso __instance.SelectionLength = __instance.TextLength
+        Dim whole = allSelected.Remove(__instance) AndAlso __instance.SelectionStart = 0 AndAlso __instance.SelectionLength >= __instance.TextLength
         If __instance.SelectionLength > 0 Then __instance.SelectedText = ""
         Dim start = __instance.SelectionStart
         Dim before = __instance.TextLength
@@ -135,7 +152,9 @@ Public Module MonoRtfParagraph
         If TypeOf __instance Is RichTextBox AndAlso __instance.TextLength = 0 Then length = 0
     End Sub
 
+    ' Mono の SelectAll はキャレットが最後の空の行にあると何も選ばない（入れた RTF の後のキャレット）
     Public Sub SelectAllPostfix(ByVal __instance As TextBoxBase)
+        If __instance.TextLength > 0 AndAlso __instance.SelectionLength = 0 Then __instance.Select(0, __instance.TextLength)
         allSelected.Remove(__instance)
         If TypeOf __instance Is RichTextBox Then allSelected.Add(__instance, Nothing)
     End Sub
