@@ -149,6 +149,8 @@ Partial Public Class MainWindowTests
         Assert.Equal("晴れの日", Main.Topics1.Text)
         Assert.Equal("今日は晴れ" & vbLf & "Second line", Main.Body1.Text)
         Assert.DoesNotContain(Messages, Function(m) m.Contains("正常に表示されなかった"))
+        Main.Body1.AppendText("!")                            'typing on the reloaded day makes it savable again
+        Assert.True(Main.tsSave.Enabled)
     End Sub
 
     ' Which characters of the box are red, e.g. "...RRR..".
@@ -514,6 +516,10 @@ Partial Public Class MainWindowTests
         ClickItem(Main.ToolStrip9, "TsMyPhraseOpen9")          'the phrase window opened and closed: the reader loads again
         Pump(1500)
         Assert.Contains("毎日少しずつ。", Main.RichTextBox2.Text)
+        Using r As New RichTextBox                             'the phrase window saved the file without an added empty line
+            r.LoadFile(sheet & "001.rtf")
+            Assert.Equal("継続は力なり。" & vbLf & "毎日少しずつ。", r.Text)
+        End Using
     End Sub
 
     <Fact>
