@@ -545,6 +545,8 @@ Partial Public Class MainWindowTests
         Assert.Null(UiDriver.Failure)
         Assert.True(q.ArgResult)
         Assert.StartsWith("アソートエリアの設定が変更されました", q.Label1.Text)
+        OnShown(Of frmRestart)(Sub(r) r.Button2.PerformClick(), keepOpen:=True)
+        Assert.StartsWith("ライトモードから疑似ダークモードへ", New frmRestart(True, 1).Label1.Text)   'dark mode checked in a light window
     End Sub
 
     <Fact>

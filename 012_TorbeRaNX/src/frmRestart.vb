@@ -86,7 +86,7 @@ Public Class frmRestart
             ' shows only the instructions below.
             Case 1
                 '色モードの場合
-                If DarkMode = True Then
+                If CurDarkMode = True Then
                     Label1.Text = "ライトモードから疑似ダークモードへの切り替えが選択されましたので、操作を続ける場合は再起動が必要です。" & vbNewLine
                 Else
                     Label1.Text = "疑似ダークモードからライトモードへの切り替えが選択されましたので、操作を続ける場合は再起動が必要です。" & vbNewLine
