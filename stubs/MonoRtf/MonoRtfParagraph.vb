@@ -13,6 +13,11 @@
 ' SelectedRtf of a selection without a line break ends without \par (Mono wrote one, so a copied word
 ' pasted a line break), LoadFile of RTF reads as .Rtf does, and SelectAll selects the text also when
 ' the caret is on the last, empty line (Mono then selected nothing).
+' After LoadFile, and after .Rtf set to no text, the caret and selection are at the start, as on
+' Windows: Mono left them on the lines it threw away, so the next AppendText was lost (016's .txt
+' export set RtfBuffer1.Rtf = "" and lost the first day's date line), and in a box that had a
+' selection before the load, Select(i, 1) on a line end selected nothing, so 012's phrase reader
+' looped for good removing the phrase's trailing empty lines.
 ' Set once at start through MonoStart.MonoFixSub() (012, 004, the tests).
 Imports System.Reflection
 Imports System.Text.RegularExpressions
@@ -92,12 +97,15 @@ Public Module MonoRtfParagraph
 
     ''' <summary>
     ''' .Rtf = ... と LoadFile（RTF）：読み込んだ段落の後に残った元の空の最後の行を、その前の行とつなぐ（余分な改行を消す）。
+    ''' キャレットと選択は、LoadFile の後と空の .Rtf の後は先頭に置く。
     ''' </summary>
     Public Sub LoadFilePostfix(ByVal __instance As RichTextBox, ByVal fileType As RichTextBoxStreamType)
         If fileType = RichTextBoxStreamType.RichText Then RtfSetPostfix(__instance)
+        __instance.Select(0, 0)
     End Sub
 
     Public Sub RtfSetPostfix(ByVal __instance As RichTextBox)
+        If __instance.TextLength = 0 Then __instance.Select(0, 0)
         Dim doc = fDocument.GetValue(__instance)
         Dim n = CInt(pLines.GetValue(doc, Nothing))
         If n < 2 Then Exit Sub

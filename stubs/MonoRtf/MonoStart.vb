@@ -19,7 +19,6 @@ Public Module MonoStart
         MonoPlainText.PlainTextFixSub()
         MonoCharPosition.CharPositionFixSub()
         MonoModalEnabled.ModalEnabledFixSub()
-        MonoLoadCaret.LoadCaretFixSub()
         MonoCaretTag.CaretTagFixSub()
         MonoMenuSource.MenuSourceFixSub()
         MonoRegionCopy.RegionCopyFixSub()
