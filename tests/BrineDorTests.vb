@@ -6,8 +6,8 @@ Imports BrineDor.NX
 ' 007: editing a day's photos (frmPhotoList and its edit windows) and the photo frame (frmPhotoFrame, frmPhotoFrame2).
 Public Class BrineDorTests
     ' Opens frmPhotoList as the main window does (Form1.15 mnPhotoDisplaySub) with photos a, b, c of 2024/04/06.
-    Private Function OpenList(act As Action(Of frmPhotoList)) As frmPhotoList
-        Dim img = {PhotoKit.Picture(400, 300, Color.Red), PhotoKit.Picture(300, 400, Color.Green), PhotoKit.Picture(200, 200, Color.Blue)}
+    Private Function OpenList(act As Action(Of frmPhotoList), Optional first As Image = Nothing) As frmPhotoList
+        Dim img = {If(first, PhotoKit.Picture(400, 300, Color.Red)), PhotoKit.Picture(300, 400, Color.Green), PhotoKit.Picture(200, 200, Color.Blue)}
         OnShown(Of frmPhotoList)(Sub(f)
                                      Pump(300)
                                      act(f)
@@ -75,15 +75,22 @@ Public Class BrineDorTests
 
     <Fact>
     Public Sub ResizeAndRotateFromTheList()
-        NewRoot()
+        Dim jpg = NewRoot().Replace("\", "/") & "p.jpg"
+        PhotoKit.Picture(400, 300, Color.Red, jpg)
+        PhotoKit.AddExif(jpg)
+        Dim src = Image.FromStream(New MemoryStream(File.ReadAllBytes(jpg))), photo As Image = New Bitmap(src, 400, 300)   'as 003 frmPhotoAdd imports it
+        Call New TRZR_ClassLibrary.ExifInfo().SetAllExifInfo(src, photo)
         OnShown(Of frmSizeChange)(Sub(s)
                                       PhotoKit.ClickItem(s.tsRight90)
                                       PhotoKit.ClickItem(s.tsSave)
                                   End Sub, keepOpen:=True)
-        Dim list = OpenList(Sub(f) Menu(f, 0, f.csPhotoSize))
+        Dim list = OpenList(Sub(f) Menu(f, 0, f.csPhotoSize), photo)
+        Dim exif As New TRZR_ClassLibrary.ExifInfo
+        exif.GetExifInfo(list.ImageArrayLink(0))
         Assert.Null(Failure)
         Assert.True(list.ImageUpdateFlagArrayLink(0))
         Assert.Equal(New Size(300, 400), list.ImageArrayLink(0).Size)
+        Assert.Equal("EOS 5D 2024:04:06 10:20:30 200", String.Join(" ", exif.CameraType, exif.DateTimeOriginal, exif.ISOSpeedRate))
         list.Dispose()
     End Sub
 

@@ -1,11 +1,11 @@
 ' Stand-in: what Windows' GDI+ does with a photo's EXIF and Mono 6.8 (libgdiplus) lacks. On Windows a JPEG
 ' read from a stream has its EXIF as property items, SetPropertyItem takes them on any bitmap (also the
-' in-memory copy New Bitmap(photo, w, h)), and the JPEG encoder writes them into the file. libgdiplus reads
-' EXIF only from a file name, refuses SetPropertyItem on an in-memory bitmap ("Property not supported") and
-' writes no EXIF. So: a JPEG from a stream gets the items libgdiplus reads from the same bytes in a file; an
-' item refused by an in-memory bitmap is kept beside it and shown by PropertyIdList/PropertyItems/
-' GetPropertyItem; a JPEG saved to a file gets an EXIF segment of the items (main and EXIF directory; GPS
-' and the thumbnail are not written).
+' in-memory copy New Bitmap(photo, w, h)), Clone keeps them, and the JPEG encoder writes them into the file.
+' libgdiplus reads EXIF only from a file name, refuses SetPropertyItem on an in-memory bitmap ("Property not
+' supported") and writes no EXIF. So: a JPEG from a stream gets the items libgdiplus reads from the same bytes
+' in a file; an item refused by an in-memory bitmap is kept beside it, goes with its Clone and is shown by
+' PropertyIdList/PropertyItems/GetPropertyItem; a JPEG saved to a file gets an EXIF segment of the items
+' (main and EXIF directory; GPS and the thumbnail are not written).
 ' Set once at start through MonoStart.MonoFixSub() (012, 004, the tests).
 Imports System.Drawing.Imaging
 Imports System.IO
@@ -24,6 +24,7 @@ Public Module MonoExif
         h.Patch(AccessTools.Method(GetType(Image), "LoadFromStream"), prefix:=m("LoadPrefix"), postfix:=m("LoadPostfix"))
         h.Patch(AccessTools.Method(GetType(Image), "SetPropertyItem"), finalizer:=m("SetFinalizer"))
         h.Patch(AccessTools.Method(GetType(Image), "GetPropertyItem"), prefix:=m("GetPrefix"))
+        h.Patch(AccessTools.Method(GetType(Image), "Clone", Type.EmptyTypes), postfix:=m("ClonePostfix"))
         h.Patch(AccessTools.PropertyGetter(GetType(Image), "PropertyIdList"), postfix:=m("IdListPostfix"))
         h.Patch(AccessTools.PropertyGetter(GetType(Image), "PropertyItems"), postfix:=m("ItemsPostfix"))
         h.Patch(AccessTools.Method(GetType(Image), "Save", {GetType(String), GetType(ImageCodecInfo), GetType(EncoderParameters)}), postfix:=m("SavePostfix"))
@@ -83,6 +84,12 @@ Public Module MonoExif
         __result = d(__0)
         Return False
     End Function
+
+    ' The edit windows of the day's photos (turn, brightness, trim) start from a Clone of the photo.
+    Public Sub ClonePostfix(__instance As Image, __result As Object)
+        Dim d As Dictionary(Of Integer, PropertyItem) = Nothing
+        If kept.TryGetValue(__instance, d) Then kept.Add(CType(__result, Image), New Dictionary(Of Integer, PropertyItem)(d))
+    End Sub
 
     Public Sub IdListPostfix(__instance As Image, ByRef __result As Integer())
         Dim d As Dictionary(Of Integer, PropertyItem) = Nothing
