@@ -99,7 +99,7 @@ Public Class BrineDorTests
                                     PhotoKit.Raise(pb, "OnMouseMove", PhotoKit.Mouse(CInt(ox + 300 * r), CInt(oy + 250 * r)))
                                     PhotoKit.Raise(pb, "OnMouseUp", PhotoKit.Mouse(CInt(ox + 300 * r), CInt(oy + 250 * r)))
                                     t.TsTrimming.PerformClick()
-                                    t.TsSave.PerformClick()
+                                    PhotoKit.ClickWhereDrawn(t.TsSave)
                                 End Sub, keepOpen:=True)
         Dim w As New frmTrimming(0, 0, PhotoKit.Picture(400, 300, Color.Red), False)
         Assert.Null(Failure)
@@ -135,7 +135,7 @@ Public Class BrineDorTests
         NewRoot()
         OnShown(Of frmBrightDark)(Sub(b)
                                       b.TrackBar1.Value = 50
-                                      b.TsSave.PerformClick()
+                                      PhotoKit.ClickWhereDrawn(b.TsSave)
                                   End Sub, keepOpen:=True)
         Dim w As New frmBrightDark(PhotoKit.Picture(100, 80, Color.FromArgb(100, 100, 100)))
         Assert.Null(Failure)

@@ -44,6 +44,14 @@ Public NotInheritable Class PhotoKit
         Raise(item.Owner, "OnItemClicked", New ToolStripItemClickedEventArgs(item))
     End Sub
 
+    ' A left click of the mouse in the middle of where the item is drawn on its strip: the strip finds the item there.
+    Public Shared Sub ClickWhereDrawn(item As ToolStripItem)
+        Dim p = Mouse(item.Bounds.X + item.Width \ 2, item.Bounds.Y + item.Height \ 2)
+        For Each ev In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
+            Raise(item.Owner, ev, p)
+        Next
+    End Sub
+
     Public Shared Function Mouse(x As Integer, y As Integer, Optional delta As Integer = 0) As MouseEventArgs
         Return New MouseEventArgs(MouseButtons.Left, 1, x, y, delta)
     End Function

@@ -52,7 +52,6 @@ Public Class frmBrightDark
         Me.StartPosition = FormStartPosition.CenterScreen
         Me.KeyPreview = True
         Me.ShowInTaskbar = False
-        ToolStrip1.Items.AddRange(New ToolStripItem() {TsExit, TsSave, TsOriginal, TsOnePoint})
         PictureBox1.Dock = DockStyle.Fill
         PictureBox1.SizeMode = PictureBoxSizeMode.Zoom
         PictureBox1.BackColor = Color.Black
@@ -74,6 +73,8 @@ Public Class frmBrightDark
         Me.Controls.Add(PictureBox1)
         Me.Controls.Add(Panel1)
         Me.Controls.Add(ToolStrip1)
+        'ボタンはツールバーをフォームに載せてから並べる（Mono では、ShowInTaskbar がハンドルを作り直したフォームに載せる前に並べたボタンは位置が崩れ、描かれた所でクリックできない）
+        ToolStrip1.Items.AddRange(New ToolStripItem() {TsExit, TsSave, TsOriginal, TsOnePoint})
 
         ShowDialog()
     End Sub

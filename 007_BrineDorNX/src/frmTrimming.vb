@@ -53,7 +53,6 @@ Public Class frmTrimming
         Me.StartPosition = FormStartPosition.CenterScreen
         Me.KeyPreview = True
         Me.ShowInTaskbar = False
-        ToolStrip1.Items.AddRange(New ToolStripItem() {TsExit, TsSave, TsTrimming, TsOriginal, TsOnePoint})
         PictureBox1.Dock = DockStyle.Fill
         PictureBox1.SizeMode = PictureBoxSizeMode.Zoom
         PictureBox1.BackColor = Color.Black
@@ -61,6 +60,8 @@ Public Class frmTrimming
         StatusStrip1.Items.Add(ssLabel1)
         Me.Controls.Add(PictureBox1)
         Me.Controls.Add(ToolStrip1)
+        'ボタンはツールバーをフォームに載せてから並べる（Mono では、ShowInTaskbar がハンドルを作り直したフォームに載せる前に並べたボタンは位置が崩れ、描かれた所でクリックできない）
+        ToolStrip1.Items.AddRange(New ToolStripItem() {TsExit, TsSave, TsTrimming, TsOriginal, TsOnePoint})
         Me.Controls.Add(StatusStrip1)
 
         ShowDialog()
