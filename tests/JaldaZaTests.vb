@@ -88,6 +88,26 @@ Public Class JaldaZaTests
     End Sub
 
     <Fact>
+    Public Sub NoteViewMonthDrawsNothingForADayWithoutWeather()
+        NewRoot()
+        Dim cell As Rectangle, red = -1
+        AfterShown(Of frmNoteView)(Sub(f)
+                                    cell = f.DataGridView1.GetCellDisplayRectangle(1, 0, False)       '3/1 の天気の欄（天気の記録なし）
+                                    Using bmp As New Bitmap(f.DataGridView1.Width, f.DataGridView1.Height)
+                                        f.DataGridView1.DrawToBitmap(bmp, New Rectangle(Point.Empty, bmp.Size))
+                                        red = Enumerable.Range(0, cell.Width * cell.Height).Count(Function(i)
+                                                                                                      Dim c = bmp.GetPixel(cell.X + i Mod cell.Width, cell.Y + i \ cell.Width)
+                                                                                                      Return c.R > 150 AndAlso c.G < 100 AndAlso c.B < 100
+                                                                                                  End Function)
+                                    End Using
+                                End Sub)
+        Dim v As New frmNoteView("2024/03/15", 0)
+        Assert.Null(Failure)
+        Assert.True(cell.Height > 0)
+        Assert.Equal(0, red)
+    End Sub
+
+    <Fact>
     Public Sub MultiViewShowsTheSameDaysOfSeveralYears()
         Dim root = NewRoot()
         SaveSetting("TorbeRa.NP", "MultiView", "MultiViewRows", "1")

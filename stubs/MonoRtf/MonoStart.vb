@@ -23,5 +23,6 @@ Public Module MonoStart
         MonoMenuSource.MenuSourceFixSub()
         MonoRegionCopy.RegionCopyFixSub()
         MonoRotateFlip.RotateFlipFixSub()
+        MonoNullImage.NullImageFixSub()
     End Sub
 End Module
