@@ -839,6 +839,36 @@ Partial Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub DoneMyScheduleEntryIsStruckOutInTheMemorialTab()
+        Dim day = CurDate.ToString("yyyyMMdd")
+        Dim b = Text.Encoding.GetEncoding(932).GetBytes("##title" & vbCrLf & "会議の準備" & vbCrLf & "##kanr" & vbCrLf & "1" & vbCrLf)
+        Directory.CreateDirectory(MySchedulePath & "\" & day.Substring(0, 6))
+        File.WriteAllBytes(MySchedulePath & "\" & day.Substring(0, 6) & "\" & day & ".dat", b.Select(Function(x) CByte(x Xor &HFF)).ToArray())
+        ScheduleSoft = 1
+        Main.TabControl3.SelectedTab = Main.TabPage_TZBoard
+        Main.TabControl3.SelectedTab = Main.TabPage_Memorial
+        Pump(300)
+        ScheduleSoft = 0
+        Dim g = Main.DataGridView1
+        Dim cell = g.GetCellDisplayRectangle(1, g.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(1).Value) = "会議の準備").Index, False)
+        Dim longest = 0                                 'the longest run of ink along one pixel row of the cell
+        Using bmp As New Bitmap(g.Width, g.Height)
+            Using gr = Graphics.FromImage(bmp)
+                PhotoKit.Raise(g, "OnPaint", New PaintEventArgs(gr, New Rectangle(Point.Empty, bmp.Size)))      'the grid's own painting
+            End Using
+            Dim back = bmp.GetPixel(cell.Right - 3, cell.Y + 3).GetBrightness()
+            For y = cell.Top + 1 To cell.Bottom - 2
+                Dim run = 0
+                For x = cell.Left + 1 To cell.Right - 2
+                    run = If(Math.Abs(bmp.GetPixel(x, y).GetBrightness() - back) > 0.3, run + 1, 0)
+                    longest = Math.Max(longest, run)
+                Next
+            Next
+        End Using
+        Assert.True(longest > 2 * g.RowsDefaultCellStyle.Font.Height, "longest run " & longest)       'a line through the text, longer than two characters
+    End Sub
+
+    <Fact>
     Public Sub AnniversaryEnteredIsInTheTickerWhenItsWindowCloses()
         OnShown(Of DalmeVo.NX.frmMain)(Sub(f)
                                            OnShown(Of DalmeVo.NX.frmInput)(Sub(i)

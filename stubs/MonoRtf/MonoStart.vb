@@ -24,5 +24,6 @@ Public Module MonoStart
         MonoRegionCopy.RegionCopyFixSub()
         MonoRotateFlip.RotateFlipFixSub()
         MonoNullImage.NullImageFixSub()
+        MonoStrikeout.StrikeoutFixSub()
     End Sub
 End Module
