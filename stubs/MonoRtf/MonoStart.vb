@@ -23,5 +23,7 @@ Public Module MonoStart
         MonoMenuSource.MenuSourceFixSub()
         MonoRegionCopy.RegionCopyFixSub()
         MonoRotateFlip.RotateFlipFixSub()
+        MonoNullImage.NullImageFixSub()
+        MonoStrikeout.StrikeoutFixSub()
     End Sub
 End Module
