@@ -739,6 +739,17 @@ Partial Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub CalendarYearAndMonthAreShownInFull()
+        Menu(Main.mnHensyu, "mnToHome")
+        For Each box As NumericUpDown In {Main.NumericUpDown2, Main.NumericUpDown3}
+            Dim text = box.Controls.OfType(Of TextBox)().Single()
+            Dim buttons = box.Controls.Cast(Of Control)().Single(Function(c) c IsNot text)
+            Assert.InRange(text.Right, 0, buttons.Left)             'the value is not under the up/down buttons
+            Assert.InRange(TextRenderer.MeasureText(box.Text, box.Font, Size.Empty, TextFormatFlags.NoPadding).Width, 1, text.Width)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub M9_AnniversaryMarkedInTheCalendar()
         Menu(Main.mnHensyu, "mnToHome")
         Dim cell = Main.Calendar1.Rows.Cast(Of DataGridViewRow)().Skip(1).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell)()).First(Function(c) Not CStr(c.Value).StartsWith("*"))
