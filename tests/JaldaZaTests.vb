@@ -271,6 +271,36 @@ Public Class JaldaZaTests
     End Sub
 
     <Fact>
+    Public Sub SearchResultsPreviewPrintsToThePdfPrinter()
+        Dim root = NewRoot()
+        PopupFavoriteTests.WriteDay(root, #2024/03/15#, "", "Cherry trees in full bloom.")
+        Dim before = PhotoKit.PdfFiles()
+        Dim owner As New Form
+        owner.Show()
+        AfterShown(Of frmSearch)(Sub(f)
+                                  f.CheckBox2.Checked = True
+                                  f.Combo1.Text = "bloom"
+                                  f.SearchBtn.PerformClick()
+                                  OnShown(Of PrintPreviewDialog)(Sub(d)
+                                                                     Pump(1000)
+                                                                     Dim bar = d.Controls.OfType(Of ToolBar)().Single()
+                                                                     PhotoKit.Raise(bar, "OnButtonClick", New ToolBarButtonClickEventArgs(bar.Buttons(0)))    '印刷
+                                                                 End Sub)
+                                  PopupFavoriteTests.ClickItem(f.tsPreview)
+                              End Sub)
+        Dim s As New frmSearch(owner, "", New ToolStripButton)
+        owner.Close()
+        Assert.Null(Failure)
+        Dim sw = Stopwatch.StartNew()
+        While PhotoKit.PdfFiles().Length = before.Length AndAlso sw.ElapsedMilliseconds < 60000
+            Threading.Thread.Sleep(500)
+        End While
+        Dim pdf = PhotoKit.PdfFiles().Except(before).Single()
+        Threading.Thread.Sleep(1000)                                 'cups-pdf finishes writing it
+        Assert.Contains("full bloom", TorbeRaPrintTests.PdfText(pdf))
+    End Sub
+
+    <Fact>
     Public Sub ExportWritesOneFileOrAFilePerDay()
         Dim root = NewRoot()
         PopupFavoriteTests.WriteDay(root, #2024/03/15#, "", "Cherry trees in full bloom.")

@@ -32,7 +32,7 @@ Public Class TorbeRaPrintTests
     End Sub
 
     ' The text of a PDF (Ghostscript, which cups-pdf brings).
-    Private Function PdfText(file As String) As String
+    Friend Shared Function PdfText(file As String) As String
         Dim psi As New ProcessStartInfo("gs", "-q -dNOPAUSE -dBATCH -sDEVICE=txtwrite -sOutputFile=- """ & file & """") With {
             .UseShellExecute = False, .RedirectStandardOutput = True}
         Using p = Process.Start(psi)

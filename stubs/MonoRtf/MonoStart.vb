@@ -23,6 +23,7 @@ Public Module MonoStart
         MonoMenuSource.MenuSourceFixSub()
         MonoRegionCopy.RegionCopyFixSub()
         MonoRotateFlip.RotateFlipFixSub()
+        MonoPreviewPrint.PreviewPrintFixSub()
         MonoUpDownText.UpDownTextFixSub()
     End Sub
 End Module
