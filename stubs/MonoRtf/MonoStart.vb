@@ -25,5 +25,7 @@ Public Module MonoStart
         MonoRotateFlip.RotateFlipFixSub()
         MonoNullImage.NullImageFixSub()
         MonoStrikeout.StrikeoutFixSub()
+        MonoPreviewPrint.PreviewPrintFixSub()
+        MonoUpDownText.UpDownTextFixSub()
     End Sub
 End Module
