@@ -88,6 +88,21 @@ Public Class JaldaZaTests
     End Sub
 
     <Fact>
+    Public Sub NoteViewMonthListClickShowsThatWeek()
+        NewRoot()
+        SaveSetting("TorbeRa.NP", "NoteView", "noteViewYobi", "0")
+        Dim firstDay = ""
+        AfterShown(Of frmNoteView)(Sub(f)
+                                    f.DataGridView1.CurrentCell = f.DataGridView1(0, 13)          '「14（木）」
+                                    PhotoKit.Raise(f.DataGridView1, "OnCellClick", New DataGridViewCellEventArgs(0, 13))
+                                    firstDay = CType(Fld(f, "Label1"), Label())(0).Text
+                                End Sub)
+        Dim v As New frmNoteView("2024/03/01", 0)
+        Assert.Null(Failure)
+        Assert.StartsWith("3/10", firstDay)
+    End Sub
+
+    <Fact>
     Public Sub MultiViewShowsTheSameDaysOfSeveralYears()
         Dim root = NewRoot()
         SaveSetting("TorbeRa.NP", "MultiView", "MultiViewRows", "1")

@@ -111,7 +111,7 @@ Partial Public Class frmNoteView
         End If
         ' togetu must hold everything of a date before the day, so that appending "/" and the day
         ' number gives a string CDate can parse.
-        currDate = CDate(CType(togetu & "/", String) & DataGridView1.CurrentRow.Cells(0).Value)
+        currDate = CDate(CType(togetu & "/", String) & Val(DataGridView1.CurrentRow.Cells(0).Value))
         Disp7Sub()
 
         Dim sDate1 As Date
