@@ -4,8 +4,8 @@ Namespace TorbeRa.NX
 ''' </summary>
 Module MdSettingKey
     'AHGPN_CXEUYTQ_MNYTR / XZPUTEABV.NP に保存する値の名前
-    Public Const SETTINGKEY_YMD As String = "SetupYmd"      '使用開始日
-    Public Const SETTINGKEY_FLAG As String = "SetupFlag"    'ライセンスキーを書き込むかどうか
+    Public Const SETTINGKEY_YMD As String = "QELVUDNO"      '使用開始日
+    Public Const SETTINGKEY_FLAG As String = "WOKRJAYS"
 End Module
 
 ''' <summary>
