@@ -103,6 +103,26 @@ Public Class JaldaZaTests
     End Sub
 
     <Fact>
+    Public Sub NoteViewSettingsStayOpenWhenCloseIsAnsweredNo()
+        NewRoot()
+        SaveSetting("TorbeRa.NP", "NoteView", "noteViewYobi", "0")
+        Dim stillOpen = ""
+        AfterShown(Of frmNoteView)(Sub(f)
+                                    OnShown(Of frmTool2)(Sub(t)
+                                                          t.Radio1_1.PerformClick()
+                                                          Answer = DialogResult.No
+                                                          t.closeBtn.PerformClick()
+                                                          AfterShown(Of frmTool2)(Sub(t2) stillOpen = t2.Visible & " " & t2.Radio1_1.Checked & " " & t2.tekiyoBtn.Enabled)
+                                                      End Sub, keepOpen:=True)
+                                    PopupFavoriteTests.ClickItem(f.tsTool)
+                                End Sub)
+        Dim v As New frmNoteView("2024/03/15", 0)
+        Assert.Null(Failure)
+        Assert.Contains("更新されていない設定があります", String.Join("", Messages))
+        Assert.Equal("True True True", stillOpen)
+    End Sub
+
+    <Fact>
     Public Sub MultiViewShowsTheSameDaysOfSeveralYears()
         Dim root = NewRoot()
         SaveSetting("TorbeRa.NP", "MultiView", "MultiViewRows", "1")

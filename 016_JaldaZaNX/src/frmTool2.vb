@@ -70,6 +70,7 @@ Public Class frmTool2
         If Me.tekiyoBtn.Enabled = True AndAlso _
             MsgBox("更新されていない設定があります。終了しても良いですか？", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "徒然Diary.NX") = MsgBoxResult.No Then
 
+            Me.DialogResult = DialogResult.None
             Exit Sub
         End If
 

@@ -23,5 +23,6 @@ Public Module MonoStart
         MonoMenuSource.MenuSourceFixSub()
         MonoRegionCopy.RegionCopyFixSub()
         MonoRotateFlip.RotateFlipFixSub()
+        MonoDialogResult.DialogResultFixSub()
     End Sub
 End Module
