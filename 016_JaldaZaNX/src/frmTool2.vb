@@ -6,6 +6,8 @@ Public Class frmTool2
         ' Places the form above and left of the cursor, with a 30-unit gap scaled by perDPIY. For
         ' example, cursor (800, 600), a 260x211 form and perDPIY 1 give (540, 359).
         Me.Location = New System.Drawing.Point(System.Windows.Forms.Cursor.Position.X - Me.Width, System.Windows.Forms.Cursor.Position.Y - Me.Height - (30 * perDPIY))
+        ' 閉じる closes by its Click (Me.Close), so that No at its question keeps the window open.
+        Me.closeBtn.DialogResult = DialogResult.None
 
         With Me
             Call CornerRoundSub(Me)
@@ -70,7 +72,6 @@ Public Class frmTool2
         If Me.tekiyoBtn.Enabled = True AndAlso _
             MsgBox("更新されていない設定があります。終了しても良いですか？", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "徒然Diary.NX") = MsgBoxResult.No Then
 
-            Me.DialogResult = DialogResult.None
             Exit Sub
         End If
 

@@ -23,6 +23,5 @@ Public Module MonoStart
         MonoMenuSource.MenuSourceFixSub()
         MonoRegionCopy.RegionCopyFixSub()
         MonoRotateFlip.RotateFlipFixSub()
-        MonoDialogResult.DialogResultFixSub()
     End Sub
 End Module
