@@ -108,6 +108,41 @@ Public Class JaldaZaTests
     End Sub
 
     <Fact>
+    Public Sub NoteViewMonthListClickShowsThatWeek()
+        NewRoot()
+        SaveSetting("TorbeRa.NP", "NoteView", "noteViewYobi", "0")
+        Dim firstDay = ""
+        AfterShown(Of frmNoteView)(Sub(f)
+                                    f.DataGridView1.CurrentCell = f.DataGridView1(0, 13)          '「14（木）」
+                                    PhotoKit.Raise(f.DataGridView1, "OnCellClick", New DataGridViewCellEventArgs(0, 13))
+                                    firstDay = CType(Fld(f, "Label1"), Label())(0).Text
+                                End Sub)
+        Dim v As New frmNoteView("2024/03/01", 0)
+        Assert.Null(Failure)
+        Assert.StartsWith("3/10", firstDay)
+    End Sub
+
+    <Fact>
+    Public Sub NoteViewSettingsStayOpenWhenCloseIsAnsweredNo()
+        NewRoot()
+        SaveSetting("TorbeRa.NP", "NoteView", "noteViewYobi", "0")
+        Dim stillOpen = ""
+        AfterShown(Of frmNoteView)(Sub(f)
+                                    OnShown(Of frmTool2)(Sub(t)
+                                                          t.Radio1_1.PerformClick()
+                                                          Answer = DialogResult.No
+                                                          t.closeBtn.PerformClick()
+                                                          AfterShown(Of frmTool2)(Sub(t2) stillOpen = t2.Visible & " " & t2.Radio1_1.Checked & " " & t2.tekiyoBtn.Enabled)
+                                                      End Sub, keepOpen:=True)
+                                    PopupFavoriteTests.ClickItem(f.tsTool)
+                                End Sub)
+        Dim v As New frmNoteView("2024/03/15", 0)
+        Assert.Null(Failure)
+        Assert.Contains("更新されていない設定があります", String.Join("", Messages))
+        Assert.Equal("True True True", stillOpen)
+    End Sub
+
+    <Fact>
     Public Sub MultiViewShowsTheSameDaysOfSeveralYears()
         Dim root = NewRoot()
         SaveSetting("TorbeRa.NP", "MultiView", "MultiViewRows", "1")
