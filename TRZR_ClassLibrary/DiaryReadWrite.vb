@@ -60,7 +60,7 @@ Public Class DiaryReadWrite
     End Function
 
     ''' <summary>
-    ''' 読み込んだ日記（RTB）を見出し（RtfTopics）と８ページ（RtfBuffer(0～7)）、ページ名（TabName(0～6)、
+    ''' 読み込んだ日記（RTB）を見出し（RtfTopics、見出し行の改行まで）と８ページ（RtfBuffer(0～7)）、ページ名（TabName(0～6)、
     ''' ページ2～8の名前）、タブ数（TabSu、記録がなければ0）に分ける。空のページは fontName・fontSize の書式で空にする
     ''' </summary>
     Public Sub DiarySplit(ByVal RTB As RichTextBox, ByVal RtfTopics As RichTextBox, ByVal RtfBuffer() As RichTextBox,
@@ -83,9 +83,9 @@ Public Class DiaryReadWrite
         Dim pos As Integer = 0
         If txt.StartsWith("Topics:") Then
             Dim eol As Integer = txt.IndexOf(vbLf, 7)
-            If eol < 0 OrElse eol > firstMark Then eol = firstMark
-            CopyPartSub(RTB, 7, eol, RtfTopics)
-            pos = If(eol < firstMark, eol + 1, eol)
+            If eol < 0 OrElse eol > firstMark Then eol = firstMark Else eol += 1
+            CopyPartSub(RTB, 7, eol, RtfTopics, True)
+            pos = eol
         End If
         CopyPartSub(RTB, pos, firstMark, RtfBuffer(0))
 
@@ -110,14 +110,15 @@ Public Class DiaryReadWrite
         Next
     End Sub
 
-    ' RTB の [st, en) の部分を書式ごと dest に写す（末尾の改行１つは区切りの一部なので含めない）
-    Private Sub CopyPartSub(ByVal RTB As RichTextBox, ByVal st As Integer, ByVal en As Integer, ByVal dest As RichTextBox)
+    ' RTB の [st, en) の部分を書式ごと dest に写す（末尾の改行１つは区切りの一部なので含めない。lineEnd＝True の
+    ' 見出しは行の改行まで写す：読む側はそれで終わることを前提に取り除く）。挿入は最後の \par の改行も入れる
+    Private Sub CopyPartSub(ByVal RTB As RichTextBox, ByVal st As Integer, ByVal en As Integer, ByVal dest As RichTextBox, Optional ByVal lineEnd As Boolean = False)
         Dim txt As String = RTB.Text
-        If en > st AndAlso txt(en - 1) = vbLf Then en -= 1
-        If en > st AndAlso txt(en - 1) = vbCr Then en -= 1
+        If Not lineEnd AndAlso en > st AndAlso txt(en - 1) = vbLf Then en -= 1
+        If Not lineEnd AndAlso en > st AndAlso txt(en - 1) = vbCr Then en -= 1
         If en <= st Then Exit Sub
         RTB.Select(st, en - st)
-        dest.Rtf = RTB.SelectedRtf
+        dest.SelectedRtf = RTB.SelectedRtf
         RTB.Select(0, 0)
         ' RTFの最後の段落記号が改行として付いた場合は取り除く
         Do While dest.TextLength > en - st AndAlso dest.Text.EndsWith(vbLf)

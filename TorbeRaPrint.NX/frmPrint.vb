@@ -88,7 +88,7 @@ Public Class frmPrint
                 printRtb.AppendText(curDate.ToString("yyyy/MM/dd (ddd)"))
                 For i As Integer = 0 To CheckedListBox1.Items.Count - 1
                     If CheckedListBox1.GetItemChecked(i) = False Then Continue For
-                    If i = 0 AndAlso RtfTopics.Text <> "" Then printRtb.AppendText(vbLf & "Topics:" & RtfTopics.Text)
+                    If i = 0 AndAlso RtfTopics.Text <> "" Then printRtb.AppendText(vbLf & "Topics:" & RtfTopics.Text.TrimEnd(CChar(vbLf)))
                     Dim page As RichTextBox = RtfBuffer(CInt(pageOrder(i)) - 1)
                     If page.Text = "" Then Continue For
                     printRtb.AppendText(vbLf & IIf(i = 0, "", "【" & CheckedListBox1.Items(i) & "】" & vbLf))

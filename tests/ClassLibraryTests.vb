@@ -19,7 +19,7 @@ Public Class ClassLibraryTests
         Dim topics As New RichTextBox, pages(7) As RichTextBox, names(6) As String, tabSu As Integer
         For i = 0 To 7 : pages(i) = New RichTextBox : Next
         rw.DiarySplit(loaded, topics, pages, "Sans", 10, names, tabSu)
-        Assert.Equal("海へ旅行", topics.Text)
+        Assert.Equal("海へ旅行" & vbLf, topics.Text)                'the topics line with its line break, as its readers take it
         Assert.Equal("一ページ目", pages(0).Text)
         Assert.Equal("", pages(1).Text)
         Assert.Equal("Third page", pages(2).Text)

@@ -78,7 +78,7 @@ Public Class JaldaZaTests
         Assert.Null(Failure)
         Assert.Contains("Hanami", dayText)
         Assert.Contains("full bloom", dayText)
-        Assert.Equal("Hanami", gridText)
+        Assert.Equal("Hanami" & vbLf, gridText)                  'the topics line as the maker's reader takes it, with its line break
         Assert.StartsWith("3/10", firstDay)
         Assert.EndsWith(New TRZR_ClassLibrary.RokuyoClass(#2024/03/10#).RokuyoStringPro, firstDay)     'six-day name on, as the main program's setting says by default
         Assert.Equal("True a.jpg 満開の桜 True", photoPopup)
@@ -273,8 +273,8 @@ Public Class JaldaZaTests
     <Fact>
     Public Sub ExportWritesOneFileOrAFilePerDay()
         Dim root = NewRoot()
-        PopupFavoriteTests.WriteDay(root, #2024/03/15#, "", "Cherry trees in full bloom.")
-        PopupFavoriteTests.WriteDay(root, #2024/03/17#, "", "雨の一日。")
+        PopupFavoriteTests.WriteDay(root, #2024/03/15#, "晴れの日", "Cherry trees in full bloom.")
+        PopupFavoriteTests.WriteDay(root, #2024/03/17#, "雨の日", "雨の一日。")
         Dim one = root.TrimEnd("\"c) & "/all.txt", dir = root.TrimEnd("\"c) & "/days"
         Directory.CreateDirectory(dir)
         AfterShown(Of frmExport)(Sub(f)
@@ -300,12 +300,14 @@ Public Class JaldaZaTests
         Assert.Contains("雨の一日。", all)                        'Shift_JIS, as on a Japanese Windows
         Assert.StartsWith("■2024/03/15 (", all)                   'every day's date line, the first too
         Assert.Contains(vbCrLf & "■2024/03/17 (", all)
+        Assert.Contains(vbCrLf & "Topics:晴れの日" & vbCrLf & "Cherry", all)        '見出しは欠けずに一行で
         Using rtb As New RichTextBox
             rtb.LoadFile(one & ".rtf", RichTextBoxStreamType.RichText)
             Assert.Equal(2, rtb.Lines.Count(Function(l) l.StartsWith("■2024/03/")))     '日付行はそれぞれ行頭から
+            Assert.Contains("Topics:雨の日", rtb.Lines)
         End Using
         Assert.Contains(Messages, Function(m) m.Contains("2 日分のデータを出力しました"))
         Assert.Equal({"20240315.txt", "20240317.txt"}, Directory.GetFiles(dir).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(n) n).ToArray())
-        Assert.Contains("雨の一日。", File.ReadAllText(dir & "\20240317.txt", sjis))
+        Assert.StartsWith("Topics:雨の日" & vbCrLf & "雨の一日。", File.ReadAllText(dir & "\20240317.txt", sjis))
     End Sub
 End Class

@@ -135,7 +135,7 @@ Partial Public Class MainWindowTests
     Public Sub M3_M4_DayWrittenSavedLeftAndReloaded()
         Menu(Main.mnHensyu, "mnToHome")
         Main.Topics1.Text = "晴れの日"
-        Main.Body1.Text = "今日は晴れ" & vbLf & "Second line"
+        Main.Body1.Text = "今日は晴れ" & vbLf & "Second line" & vbLf         'a page ending with a line break keeps it
         OnShown(Of frmSave)(Sub(s) s.OkBtn.PerformClick(), keepOpen:=True)
         Menu(Main.mnFile, "mnSave")
         Dim day = Today.ToString("yyyyMMdd")
@@ -147,8 +147,9 @@ Partial Public Class MainWindowTests
         Menu(Main.mnHensyu, "mnBackDay")
         Assert.Equal(Today, CurDate.Date)
         Assert.Equal("晴れの日", Main.Topics1.Text)
-        Assert.Equal("今日は晴れ" & vbLf & "Second line", Main.Body1.Text)
+        Assert.Equal("今日は晴れ" & vbLf & "Second line" & vbLf, Main.Body1.Text)
         Assert.DoesNotContain(Messages, Function(m) m.Contains("正常に表示されなかった"))
+        Assert.False(Main.tsSave.Enabled)                     'the load itself changes nothing
         Main.Body1.AppendText("!")                            'typing on the reloaded day makes it savable again
         Assert.True(Main.tsSave.Enabled)
     End Sub
@@ -602,6 +603,7 @@ Partial Public Class MainWindowTests
     Public Sub M19_PastDiaryCopiedIntoToday()
         Menu(Main.mnHensyu, "mnToHome")
         Menu(Main.mnHensyu, "mnBackDay")
+        Main.Topics1.Text = "昨日の見出し"
         Main.Body1.Text = "昨日の出来事"
         Menu(Main.mnHensyu, "mnNextDay")
         Assert.Equal(Today, CurDate.Date)
@@ -613,6 +615,15 @@ Partial Public Class MainWindowTests
         Assert.Null(UiDriver.Failure)
         Assert.Contains("昨日の出来事", Main.Topics1.Text & Main.Body1.Text)     'at the caret of the box in use
         Assert.True(textUpdateFlag1)
+        Dim shown = ""
+        OnShown(Of frmDiaryCopy)(Sub(d)
+                                     d.DateTimePicker1.Value = Today.AddDays(-1)
+                                     d.ComboBox1.SelectedIndex = 0          '見出し
+                                     shown = d.RichTextBox1.Text
+                                     d.CloseBtn.PerformClick()
+                                 End Sub, keepOpen:=True)
+        Menu(Main.mnInput, "mnDiaryCopy")
+        Assert.Equal("昨日の見出し", shown)                                  'the topics without its line's line break
     End Sub
 
     <Fact>

@@ -53,7 +53,7 @@ Public Class TorbeRaPrintTests
         File.WriteAllText(root & "IMAGE\20240502\20240502.txt", "[記念写真コメント]" & vbCrLf & "p1.jpg=Cherry blossoms" & vbCrLf,
                           Text.Encoding.GetEncoding("shift_jis"))
         Dim before = PhotoKit.PdfFiles()
-        Dim chosen As String = Nothing
+        Dim chosen As String = Nothing, book As RichTextBox = Nothing
         OnShown(Of frmPrint)(Sub(f)
                                  f.DateTimePicker1.Value = #5/1/2024#
                                  f.DateTimePicker2.Value = #5/3/2024#
@@ -63,12 +63,14 @@ Public Class TorbeRaPrintTests
                                  chosen = f.Label4.Text
                                  PhotoKit.AnswerPrintDialog()
                                  f.PrintBtn.PerformClick()
+                                 book = CType(GetType(frmPrint).GetField("printRtb", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), RichTextBox)
                              End Sub)
         Dim frmPrint As New frmPrint
         frmPrint.Dispose()
 
         Assert.Null(Failure)
         Assert.Equal("1枚の写真を選択しました", chosen)
+        Assert.Contains(vbLf & "Topics:Topic A" & vbLf & "Walked in the park", book.Text)        'the topics on its own line, the page right below
         Dim sw = Stopwatch.StartNew()
         While PhotoKit.PdfFiles().Length = before.Length AndAlso sw.ElapsedMilliseconds < 60000
             Threading.Thread.Sleep(500)

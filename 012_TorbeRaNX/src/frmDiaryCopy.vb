@@ -80,6 +80,7 @@ Public Class frmDiaryCopy
             Dim diaryRW As New TRZR_ClassLibrary.DiaryReadWrite
             diaryRW.diaryLoad(work, rtfFile, datFile)
             diaryRW.DiarySplit(work, RtfTopicsW, RtfBufferW, fontName1, fontSize1, TitleW, TabSuW)
+            DeleteEndLfSub(RtfTopicsW)
         End Using
         ComboBox1.Items.Add("見出し")
         ComboBox1.Items.Add(Form1.TabControl1.TabPages(0).Text)

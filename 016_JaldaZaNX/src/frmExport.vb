@@ -316,8 +316,8 @@ Public Class frmExport
                 RtfBuffer2.SelectionStart = 0                             ' 配列の最後に復元
                 RtfBuffer2.SelectAll()                                  ' テキストの全範囲を選択して書式詳細即解除
                 RtfBuffer2.SelectionFont = New Font(fontName1, CType(fontSize1, Single))
-                ' This removes the last character of the "Topics:" text, whatever it is. The
-                ' first-page branch below does not do this.
+                ' This removes the last character of the "Topics:" text: the line break that
+                ' DiarySplit leaves at the end of the topics. The first-page branch below keeps it.
                 RtfBuffer2.SelectionStart = RtfBuffer2.TextLength - 1
                 RtfBuffer2.SelectionLength = 1
                 RtfBuffer2.SelectedText = ""
