@@ -782,6 +782,15 @@ Partial Public Class MainWindowTests
         Main.csDateAdd.DropDownItems(0).PerformClick()
         Pump(200)
         Assert.Equal("、夜は晴れ朝は雨" & Today.ToString("yyyy/MM/dd"), Main.Body1.Text.TrimEnd())
+        Main.Body1.Text = "一行目あいう" & vbLf & "二行目かきく" & vbLf & "三行目さしす"
+        Main.Body1.Select(7, 7)                               'a whole line with its line break
+        RightClickMenu(Main.ContextMenuStrip1, Main.Body1)
+        Main.csCut.PerformClick()
+        Main.Body1.Select(0, 0)
+        RightClickMenu(Main.ContextMenuStrip1, Main.Body1)
+        Main.csPaste.PerformClick()
+        Pump(200)
+        Assert.Equal("二行目かきく" & vbLf & "一行目あいう" & vbLf & "三行目さしす", Main.Body1.Text)
     End Sub
 
     <Fact>

@@ -11,8 +11,11 @@
 ' A SelectAll selection covers the last paragraph mark, as on Windows, so SelectedRtf over it (the
 ' memo program's load) adds no line; Select(0, 1) on an empty box selects nothing, as on Windows.
 ' SelectedRtf of a selection without a line break ends without \par (Mono wrote one, so a copied word
-' pasted a line break), LoadFile of RTF reads as .Rtf does, and SelectAll selects the text also when
-' the caret is on the last, empty line (Mono then selected nothing).
+' pasted a line break), that of a selection reaching past the text into the last paragraph mark has no
+' \par for that mark, which does not travel with a selection on Windows (Mono wrote one: a whole line
+' cut and pasted through 012's scratch boxes, SelectAll and Copy, gained a line break each time),
+' LoadFile of RTF reads as .Rtf does, and SelectAll selects the text also when the caret is on the
+' last, empty line (Mono then selected nothing).
 ' After LoadFile, and after .Rtf set to no text, the caret and selection are at the start, as on
 ' Windows: Mono left them on the lines it threw away, so the next AppendText was lost (016's .txt
 ' export set RtfBuffer1.Rtf = "" and lost the first day's date line), and in a box that had a
@@ -89,9 +92,10 @@ Public Module MonoRtfParagraph
         __result = __result.Insert(close, "\par" & Environment.NewLine)
     End Sub
 
-    ' SelectedRtf：段落記号を含まない選択（行の途中まで）の RTF は \par で終わらない（コピーして貼り付けても改行は増えない）
+    ' SelectedRtf：段落記号を含まない選択（行の途中まで）の RTF は \par で終わらない（コピーして貼り付けても改行は増えない）。
+    ' 文字の後の最後の段落記号まで届く選択（SelectAll）でも、その段落記号の \par は付かない
     Public Sub SelectedRtfGetPostfix(ByVal __instance As RichTextBox, ByRef __result As String)
-        If __instance.SelectedText.EndsWith(vbLf) Then Exit Sub
+        If __instance.SelectedText.EndsWith(vbLf) AndAlso __instance.SelectionStart + __instance.SelectionLength <= __instance.TextLength Then Exit Sub
         __result = lastPar.Replace(__result, "", 1)
     End Sub
 
