@@ -855,10 +855,10 @@ Partial Public Class MainWindowTests
         Assert.True(Logged("TALNOREL_IDKeeper.NX.exe"))
     End Sub
 
-    <Fact>
-    Public Sub MyScheduleTimesShownInTheMemorialTabAtFourSlotsAnHour()
+    ' Today's MySchedule file (its lines XOR &HFF, as MySchedule writes them), shown in the memorial tab
+    Private Sub ShowMySchedule(lines As String)
         Dim day = CurDate.ToString("yyyyMMdd")
-        Dim b = Text.Encoding.GetEncoding(932).GetBytes("##title" & vbCrLf & "会議" & vbCrLf & "##time" & vbCrLf & "41" & vbCrLf)
+        Dim b = Text.Encoding.GetEncoding(932).GetBytes(lines)
         Directory.CreateDirectory(MySchedulePath & "\" & day.Substring(0, 6))
         File.WriteAllBytes(MySchedulePath & "\" & day.Substring(0, 6) & "\" & day & ".dat", b.Select(Function(x) CByte(x Xor &HFF)).ToArray())
         ScheduleSoft = 1
@@ -866,20 +866,17 @@ Partial Public Class MainWindowTests
         Main.TabControl3.SelectedTab = Main.TabPage_Memorial
         Pump(300)
         ScheduleSoft = 0
+    End Sub
+
+    <Fact>
+    Public Sub MyScheduleTimesShownInTheMemorialTabAtFourSlotsAnHour()
+        ShowMySchedule("##title" & vbCrLf & "会議" & vbCrLf & "##time" & vbCrLf & "41" & vbCrLf)
         Assert.Contains("会議（am10:15～）", Main.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
     End Sub
 
     <Fact>
     Public Sub DoneMyScheduleEntryIsStruckOutInTheMemorialTab()
-        Dim day = CurDate.ToString("yyyyMMdd")
-        Dim b = Text.Encoding.GetEncoding(932).GetBytes("##title" & vbCrLf & "会議の準備" & vbCrLf & "##kanr" & vbCrLf & "1" & vbCrLf)
-        Directory.CreateDirectory(MySchedulePath & "\" & day.Substring(0, 6))
-        File.WriteAllBytes(MySchedulePath & "\" & day.Substring(0, 6) & "\" & day & ".dat", b.Select(Function(x) CByte(x Xor &HFF)).ToArray())
-        ScheduleSoft = 1
-        Main.TabControl3.SelectedTab = Main.TabPage_TZBoard
-        Main.TabControl3.SelectedTab = Main.TabPage_Memorial
-        Pump(300)
-        ScheduleSoft = 0
+        ShowMySchedule("##title" & vbCrLf & "会議の準備" & vbCrLf & "##kanr" & vbCrLf & "1" & vbCrLf)
         Dim g = Main.DataGridView1
         Dim cell = g.GetCellDisplayRectangle(1, g.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(1).Value) = "会議の準備").Index, False)
         Dim longest = 0                                 'the longest run of ink along one pixel row of the cell
