@@ -915,11 +915,12 @@ Partial Public Class MainWindowTests
         Assert.Contains("開校記念日", Main.ssLabel8.Text & Main.KinenbiLabel.Text)
     End Sub
 
-    ' Drops a new one-colour photo file on the control; the drop menu it opens is closed again, its items
-    ' stay as the drop set them. Returns the effect the drag entry accepted.
-    Private Function DropPhoto(target As Control, name As String, c As Color) As DragDropEffects
+    ' Drops a new one-colour photo file (with a camera's EXIF if asked) on the control; the drop menu it opens
+    ' is closed again, its items stay as the drop set them. Returns the effect the drag entry accepted.
+    Private Function DropPhoto(target As Control, name As String, c As Color, Optional exif As Boolean = False) As DragDropEffects
         Dim jpg = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"), name)
         PhotoKit.Picture(64, 48, c, jpg)
+        If exif Then PhotoKit.AddExif(jpg)
         Dim drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {jpg}), 0, 5, 5, DragDropEffects.Copy, DragDropEffects.None)
         PhotoKit.Raise(target, "OnDragEnter", drop)
         PhotoKit.Raise(target, "OnDragDrop", drop)
@@ -931,7 +932,7 @@ Partial Public Class MainWindowTests
     <Fact>
     Public Sub M16_DroppedPhotoAddedSavedEnlargedAndDeleted()
         Menu(Main.mnHensyu, "mnToHome")
-        Assert.Equal(DragDropEffects.Copy, DropPhoto(Main.Panel3, "花.jpg", Color.Red))
+        Assert.Equal(DragDropEffects.Copy, DropPhoto(Main.Panel3, "花.jpg", Color.Red, exif:=True))
         Main.csPhotoDragDropAdd.PerformClick()
         Pump(300)
         Assert.Equal(1, picKensu)
@@ -939,6 +940,9 @@ Partial Public Class MainWindowTests
         Menu(Main.mnFile, "mnSave")
         Dim dir = fx.Root & "IMAGE\" & Today.ToString("yyyyMMdd")
         Assert.True(File.Exists(dir & "\花.jpg"))
+        Dim exif As New TRZR_ClassLibrary.ExifInfo
+        exif.GetExifInfo(Nothing, dir & "\花.jpg")
+        Assert.Equal("EOS 5D 200", exif.CameraType & " " & exif.ISOSpeedRate)
         Assert.Equal("BelraRa.NX.Form1", OpenedBy("mnViewer", "mnPhotoDisplayMain"))
         PhotoKit.Raise(Main.Image1(0), "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
         Pump(200)

@@ -1,9 +1,11 @@
 ' Stand-in: what Windows' GDI+ does with a photo's EXIF and Mono 6.8 (libgdiplus) lacks. On Windows a JPEG
-' read from a stream has its EXIF as property items, SetPropertyItem takes them on any bitmap (also the
-' in-memory copy New Bitmap(photo, w, h)), Clone keeps them, and the JPEG encoder writes them into the file.
-' libgdiplus reads EXIF only from a file name, refuses SetPropertyItem on an in-memory bitmap ("Property not
-' supported") and writes no EXIF. So: a JPEG from a stream gets the items libgdiplus reads from the same bytes
-' in a file; an item refused by an in-memory bitmap is kept beside it, goes with its Clone and is shown by
+' read from a stream has its EXIF as property items, also one opened by file name has their numbers in the
+' machine's order, SetPropertyItem takes them on any bitmap (also the in-memory copy New Bitmap(photo, w, h)),
+' Clone keeps them, and the JPEG encoder writes them into the file. libgdiplus reads EXIF only from a file
+' name, leaves the numbers of a big-endian ("MM") segment big-endian, refuses SetPropertyItem on an in-memory
+' bitmap ("Property not supported") and writes no EXIF. So: a JPEG opened by file name (Image.FromFile,
+' New Bitmap(file)) gets its numbers little-endian; a JPEG from a stream gets the items so read from the same
+' bytes in a file; an item refused by an in-memory bitmap is kept beside it, goes with its Clone and is shown by
 ' PropertyIdList/PropertyItems/GetPropertyItem; a JPEG saved to a file gets an EXIF segment of the items
 ' (main and EXIF directory; GPS and the thumbnail are not written).
 ' Set once at start through MonoStart.MonoFixSub() (012, 004, the tests).
@@ -22,6 +24,8 @@ Public Module MonoExif
         Dim h As New Harmony("MonoExif")
         Dim m = Function(n As String) New HarmonyMethod(GetType(MonoExif).GetMethod(n))
         h.Patch(AccessTools.Method(GetType(Image), "LoadFromStream"), prefix:=m("LoadPrefix"), postfix:=m("LoadPostfix"))
+        h.Patch(AccessTools.Method(GetType(Image), "FromFile", {GetType(String), GetType(Boolean)}), postfix:=m("FromFilePostfix"))
+        h.Patch(AccessTools.Constructor(GetType(Bitmap), {GetType(String), GetType(Boolean)}), postfix:=m("BitmapPostfix"))
         h.Patch(AccessTools.Method(GetType(Image), "SetPropertyItem"), finalizer:=m("SetFinalizer"))
         h.Patch(AccessTools.Method(GetType(Image), "GetPropertyItem"), prefix:=m("GetPrefix"))
         h.Patch(AccessTools.Method(GetType(Image), "Clone", Type.EmptyTypes), postfix:=m("ClonePostfix"))
@@ -34,42 +38,64 @@ Public Module MonoExif
         __state = If(__0 IsNot Nothing AndAlso __0.CanSeek, __0.Position, -1)
     End Sub
 
-    ' The stream's APP1 "Exif" segment, put into a 1x1 JPEG file that libgdiplus reads the items from. Of a
-    ' big-endian ("MM") segment libgdiplus leaves the numbers big-endian; they become little-endian as in GDI+.
+    ' The stream's APP1 "Exif" segment, put into a 1x1 JPEG file that libgdiplus reads the items from.
     Public Sub LoadPostfix(__0 As Stream, __state As Long, __result As Image)
         If __state < 0 OrElse Not __result.RawFormat.Equals(ImageFormat.Jpeg) OrElse __result.PropertyIdList.Length > 0 Then Exit Sub
         Dim ms As New MemoryStream
         __0.Position = __state
         __0.CopyTo(ms)
-        Dim b = ms.ToArray(), i As Integer = 2
+        Dim b = ms.ToArray(), i As Integer = ExifAt(b)
+        If i < 0 Then Exit Sub
+        Dim tiny As New MemoryStream, tmp As String = Path.GetTempFileName()
+        Using bmp As New Bitmap(1, 1)
+            bmp.Save(tiny, ImageFormat.Jpeg)
+        End Using
+        File.WriteAllBytes(tmp, b.Take(2).Concat(b.Skip(i).Take(b(i + 2) * 256 + b(i + 3) + 2)).Concat(tiny.ToArray().Skip(2)).ToArray())
+        Try
+            Using img = Image.FromFile(tmp)                     'its numbers in the machine's order (FromFilePostfix)
+                For Each p In img.PropertyItems
+                    __result.SetPropertyItem(p)
+                Next
+            End Using
+        Catch ex As Exception                                   'a segment libgdiplus cannot read: the photo without EXIF
+        Finally
+            File.Delete(tmp)
+        End Try
+    End Sub
+
+    ' Where a JPEG's APP1 "Exif" segment starts in its bytes, or -1.
+    Private Function ExifAt(b As Byte()) As Integer
+        Dim i As Integer = 2
         While i + 10 <= b.Length AndAlso b(i) = &HFF AndAlso b(i + 1) <> &HDA
-            Dim n As Integer = b(i + 2) * 256 + b(i + 3)
-            If b(i + 1) = &HE1 AndAlso Text.Encoding.ASCII.GetString(b, i + 4, 4) = "Exif" Then
-                Dim tiny As New MemoryStream, tmp As String = Path.GetTempFileName()
-                Using bmp As New Bitmap(1, 1)
-                    bmp.Save(tiny, ImageFormat.Jpeg)
-                End Using
-                File.WriteAllBytes(tmp, b.Take(2).Concat(b.Skip(i).Take(n + 2)).Concat(tiny.ToArray().Skip(2)).ToArray())
-                Try
-                    Using img = Image.FromFile(tmp)
-                        For Each p In img.PropertyItems
-                            Dim u As Integer = If(p.Type = 3 OrElse p.Type = 8, 2, If(p.Type = 4 OrElse p.Type = 5 OrElse p.Type = 9 OrElse p.Type = 10, 4, 0))
-                            If b(i + 10) = &H4D AndAlso u > 0 Then
-                                For k As Integer = 0 To p.Len - u Step u
-                                    Array.Reverse(p.Value, k, u)
-                                Next
-                            End If
-                            __result.SetPropertyItem(p)
-                        Next
-                    End Using
-                Catch ex As Exception                           'a segment libgdiplus cannot read: the photo without EXIF
-                Finally
-                    File.Delete(tmp)
-                End Try
-                Exit While
-            End If
-            i += n + 2
+            If b(i + 1) = &HE1 AndAlso Text.Encoding.ASCII.GetString(b, i + 4, 4) = "Exif" Then Return i
+            i += b(i + 2) * 256 + b(i + 3) + 2
         End While
+        Return -1
+    End Function
+
+    Public Sub FromFilePostfix(__0 As String, __result As Image)
+        FileOrderSub(__result, __0)
+    End Sub
+
+    Public Sub BitmapPostfix(__instance As Image, __0 As String)
+        FileOrderSub(__instance, __0)
+    End Sub
+
+    ' A JPEG opened by file name: of a big-endian ("MM") segment libgdiplus leaves the numbers big-endian;
+    ' they become little-endian as in GDI+.
+    Private Sub FileOrderSub(img As Image, file As String)
+        If Not img.RawFormat.Equals(ImageFormat.Jpeg) OrElse img.PropertyIdList.Length = 0 Then Exit Sub
+        Dim b = IO.File.ReadAllBytes(file), i As Integer = ExifAt(b)
+        If i < 0 OrElse b(i + 10) <> &H4D Then Exit Sub
+        For Each p In img.PropertyItems
+            Dim u As Integer = If(p.Type = 3 OrElse p.Type = 8, 2, If(p.Type = 4 OrElse p.Type = 5 OrElse p.Type = 9 OrElse p.Type = 10, 4, 0))
+            If u > 0 Then
+                For k As Integer = 0 To p.Len - u Step u
+                    Array.Reverse(p.Value, k, u)
+                Next
+                img.SetPropertyItem(p)
+            End If
+        Next
     End Sub
 
     Public Function SetFinalizer(__instance As Image, __0 As PropertyItem, __exception As Exception) As Exception
