@@ -85,7 +85,12 @@ Public Module MonoExif
     ' they become little-endian as in GDI+.
     Private Sub FileOrderSub(img As Image, file As String)
         If Not img.RawFormat.Equals(ImageFormat.Jpeg) OrElse img.PropertyIdList.Length = 0 Then Exit Sub
-        Dim b = IO.File.ReadAllBytes(file), i As Integer = ExifAt(b)
+        Dim b As Byte()
+        Using fs = IO.File.OpenRead(file)                       'the segments before the picture data: APP0 and APP1 take at most 128 KB
+            b = New Byte(CInt(Math.Min(fs.Length, 131072)) - 1) {}
+            fs.Read(b, 0, b.Length)
+        End Using
+        Dim i As Integer = ExifAt(b)
         If i < 0 OrElse b(i + 10) <> &H4D Then Exit Sub
         For Each p In img.PropertyItems
             Dim u As Integer = If(p.Type = 3 OrElse p.Type = 8, 2, If(p.Type = 4 OrElse p.Type = 5 OrElse p.Type = 9 OrElse p.Type = 10, 4, 0))
