@@ -627,6 +627,27 @@ Partial Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub M19_PastTopicsCopiedIntoTopicsStaysOneLine()
+        Menu(Main.mnHensyu, "mnToHome")
+        Menu(Main.mnHensyu, "mnBackYear")
+        Main.Topics1.Text = "去年の見出し ASCII"
+        Menu(Main.mnHensyu, "mnToHome")
+        Main.Topics1.Text = "今日:"
+        Main.Topics1.Select(3, 0)
+        Main.Topics1_Body1_TZBoardRTB_Enter(Main.Topics1, EventArgs.Empty)      'the caret in Topics1
+        OnShown(Of frmDiaryCopy)(Sub(d)
+                                     d.ComboBox1.SelectedIndex = 0          '見出し of the day a year before
+                                     d.CopyBtn.PerformClick()
+                                 End Sub, keepOpen:=True)
+        Menu(Main.mnInput, "mnDiaryCopy")
+        Assert.Null(UiDriver.Failure)
+        Assert.Equal("今日:去年の見出し ASCII", Main.Topics1.Text)
+        Menu(Main.mnHensyu, "mnNextDay")
+        Menu(Main.mnHensyu, "mnBackDay")
+        Assert.Equal("今日:去年の見出し ASCII", Main.Topics1.Text)
+    End Sub
+
+    <Fact>
     Public Sub M22_MemoProgramStartedBesideTheExe()
         Menu(Main.mnOption, "mnMemo")
         Dim p = CType(GetType(Form1).GetProperty("pr_Memo", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Main), Process)

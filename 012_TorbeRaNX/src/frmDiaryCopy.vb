@@ -111,7 +111,7 @@ Public Class frmDiaryCopy
     Private Sub CopyBtn_Click(sender As Object, e As EventArgs) Handles CopyBtn.Click
         If SelectedRtb.Text = "" Then Exit Sub
         Dim target As RichTextBox = IIf(Form1.ActiveCtl Is Form1.Topics1, Form1.Topics1, Form1.Body1)
-        target.SelectedRtf = SelectedRtb.Rtf
+        If target Is Form1.Topics1 Then target.SelectedText = Replace(Replace(SelectedRtb.Text, vbLf, ""), vbTab, "") Else target.SelectedRtf = SelectedRtb.Rtf     '見出しへは改行とタブのない文字だけ（定型文の挿入と同じ）
         SaveFlagSetSub(True)
         Me.Close()
     End Sub
