@@ -760,6 +760,22 @@ Partial Public Class MainWindowTests
         Next
     End Sub
 
+    ' A left click on the down arrow of the month box, then of the year box, as their window gets it.
+    <Fact>
+    Public Sub M4_CalendarMovedByTheDownArrowsOfTheYearAndMonthBoxes()
+        Menu(Main.mnHensyu, "mnToHome")
+        Main.NumericUpDown2.Value = 2026
+        Main.NumericUpDown3.Value = 12
+        For Each box As NumericUpDown In {Main.NumericUpDown3, Main.NumericUpDown2}
+            Dim buttons = box.Controls.Cast(Of Control)().Single(Function(c) Not TypeOf c Is TextBox)
+            For Each msg In {&H201, &H202}       'WM_LBUTTONDOWN, WM_LBUTTONUP
+                GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(buttons, {Message.Create(buttons.Handle, msg, New IntPtr(1), New IntPtr((buttons.Height - 3) << 16 Or 3))})
+            Next
+        Next
+        Assert.Equal("2025/11", CDate(Main.Calendar1(3, 3).Tag).ToString("yyyy/MM"))
+        Menu(Main.mnHensyu, "mnToHome")
+    End Sub
+
     <Fact>
     Public Sub M9_AnniversaryMarkedInTheCalendar()
         Menu(Main.mnHensyu, "mnToHome")

@@ -27,5 +27,6 @@ Public Module MonoStart
         MonoStrikeout.StrikeoutFixSub()
         MonoPreviewPrint.PreviewPrintFixSub()
         MonoUpDownText.UpDownTextFixSub()
+        MonoUpDownClick.UpDownClickFixSub()
     End Sub
 End Module
