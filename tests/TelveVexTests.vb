@@ -68,13 +68,16 @@ Public Class TelveVexTests
                 f.KazeBox(0).SelectedItem = "北"
                 f.KionBox(0).Text = "3.5"
                 f.CommentBox.Text = "霜"
-                Raise(f.KionBox(6), "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
-                Pump(300)
-                Dim fk = Application.OpenForms.OfType(Of FrmKionSelect)().Single()
-                Assert.False(f.ToolStrip1.Enabled)
-                ' winter range -5..20, highest first: the second cell is 19.9
-                Raise(fk.DataGridView1, "OnCellMouseClick", New DataGridViewCellMouseEventArgs(1, 0, 2, 2, New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)))
-                Assert.Equal("19.9", f.KionBox(6).Text)
+                ' winter range -5..20, the high highest first: its second cell is 19.9; the low lowest first: -4.8
+                For Each pick In {6, 7}
+                    Raise(f.KionBox(pick), "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
+                    Pump(300)
+                    Dim grid = Application.OpenForms.OfType(Of FrmKionSelect)().Single().DataGridView1
+                    Assert.False(f.ToolStrip1.Enabled)
+                    Dim cell = grid.GetCellDisplayRectangle(pick - 5, 0, False)
+                    Raise(grid, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, cell.X + 2, cell.Y + 2, 0))   'closes the picker
+                Next
+                Assert.Equal("19.9/-4.8", f.KionBox(6).Text & "/" & f.KionBox(7).Text)
                 Assert.True(f.ToolStrip1.Enabled)
                 f.tsSave.PerformClick()
             End Sub)
@@ -84,7 +87,7 @@ Public Class TelveVexTests
         frmWeatherInput.Dispose()
 
         Assert.Null(Failure)
-        Assert.Equal({"06" & vbTab & "晴れ" & vbTab & "北" & vbTab & "3.5", "MAX" & vbTab & "19.9", "COMMENT" & vbTab & "霜"},
+        Assert.Equal({"06" & vbTab & "晴れ" & vbTab & "北" & vbTab & "3.5", "MAX" & vbTab & "19.9", "MIN" & vbTab & "-4.8", "COMMENT" & vbTab & "霜"},
                      File.ReadAllLines(root & "cWeatherFolder\20261201.txt", Encoding.GetEncoding("Shift_JIS")))
     End Sub
     <Fact>

@@ -27,5 +27,6 @@ Public Module MonoStart
         MonoStrikeout.StrikeoutFixSub()
         MonoPreviewPrint.PreviewPrintFixSub()
         MonoUpDownText.UpDownTextFixSub()
+        MonoGridClose.GridCloseFixSub()
     End Sub
 End Module
