@@ -28,5 +28,6 @@ Public Module MonoStart
         MonoPreviewPrint.PreviewPrintFixSub()
         MonoUpDownText.UpDownTextFixSub()
         MonoUpDownClick.UpDownClickFixSub()
+        MonoGridClose.GridCloseFixSub()
     End Sub
 End Module
