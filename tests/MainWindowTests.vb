@@ -993,4 +993,17 @@ Partial Public Class MainWindowTests
         Assert.False(Directory.Exists(dir), "deleted")
         Assert.False(Main.Image2(0).Visible)
     End Sub
+
+    ' 編集 › クイックジャンプ: the quick jump is never disposed; finalized (Dispose(False)) after it closed,
+    ' it leaves its owner, the main window, alone as on Windows (Mono's layout of a closed main window crashed).
+    <Fact>
+    Public Sub QuickJumpFinalizedWithoutDisposeLeavesTheMainWindowAlone()
+        Dim qj As frmQuickJump = Nothing
+        OnShown(Of frmQuickJump)(Sub(f) qj = f)
+        Menu(Main.mnHensyu, "mnQuickJump")
+        ' Mono's ShowDialog takes as owner the window with the X input focus: the main window, clicked.
+        GetType(Form).GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(qj, Main)
+        GetType(Form).GetMethod("Dispose", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(Boolean)}, Nothing).Invoke(qj, {False})
+        Assert.Same(Main, qj.Owner)
+    End Sub
 End Class

@@ -27,5 +27,6 @@ Public Module MonoStart
         MonoStrikeout.StrikeoutFixSub()
         MonoPreviewPrint.PreviewPrintFixSub()
         MonoUpDownText.UpDownTextFixSub()
+        MonoFinalizedForm.FinalizedFormFixSub()
     End Sub
 End Module
