@@ -29,5 +29,6 @@ Public Module MonoStart
         MonoUpDownText.UpDownTextFixSub()
         MonoUpDownClick.UpDownClickFixSub()
         MonoGridClose.GridCloseFixSub()
+        MonoFinalizedForm.FinalizedFormFixSub()
     End Sub
 End Module
