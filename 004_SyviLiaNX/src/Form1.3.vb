@@ -231,6 +231,7 @@ Partial Public Class Form1
 
     '---------------------------------------------------------------
     Private Sub doEditorSub()
+        If pr_TextRtf IsNot Nothing AndAlso pr_TextRtf.EnableRaisingEvents Then Exit Sub
         ' 0 writes plain text. Any other value writes RTF.
         Select Case memoEditor
             Case 0
@@ -246,6 +247,10 @@ Partial Public Class Form1
         End Select
 
         pr_TextRtf = Process.Start(DataFile)
+        If pr_TextRtf Is Nothing Then
+            File.Delete(TempFile)
+            Exit Sub
+        End If
         ' Exited is raised only with this set. SynchronizingObject below makes the handler run on
         ' the form's thread.
         pr_TextRtf.EnableRaisingEvents = True   'ProcessExitedイベントを処理
@@ -255,6 +260,7 @@ Partial Public Class Form1
 
     Private Sub pr_TextRtf_Exited(sender As Object, e As EventArgs) Handles pr_TextRtf.Exited
         pr_TextRtf.Close()
+        pr_TextRtf = Nothing
         ' Both the empty .tmp file and the exported .txt/.rtf copy are removed.
         File.Delete(TempFile)
         File.Delete(DataFile)
@@ -477,6 +483,12 @@ Partial Public Class Form1
             If e.Node.Tag = "Fold" Then
                 ' Rename moves the whole directory, including its memos and subfolders.
                 Rename(nFromFileName, nToFileName)          'フォルダーの変更（中にメモがあっても処理）
+                If currentMemoPath IsNot Nothing AndAlso currentMemoPath.StartsWith(nFromFileName & "\") Then
+                    currentMemoPath = nToFileName & currentMemoPath.Substring(nFromFileName.Length)
+                End If
+                If memoOpenKey IsNot Nothing AndAlso memoOpenKey.StartsWith(nFromFileName & "\") Then
+                    memoOpenKey = nToFileName & memoOpenKey.Substring(nFromFileName.Length)
+                End If
             Else
                 File.Move(nFromFileName, nToFileName)       'ファイル名を変更
                 ' After a memo rename, currentMemoPath points to the new file name.
