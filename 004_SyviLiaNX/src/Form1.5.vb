@@ -616,7 +616,7 @@ Partial Public Class Form1
         If xmlWordRoot.ChildNodes.Count > 0 Then
             'XmlNodeの一覧を取得
             Me.tsWordInsert.DropDownItems.Clear()
-            For Each xnode As XmlElement In xmlWordRoot.ChildNodes
+            For Each xnode As XmlElement In xmlWordRoot.SelectNodes("*")
                 Dim WordImportStr As String = xnode.InnerText
                 ' Elements with empty text are not listed.
                 If WordImportStr <> "" Then
@@ -648,9 +648,10 @@ Partial Public Class Form1
 
                 ' Loading through a reader decodes the file as Shift_JIS, whatever its XML
                 ' declaration says.
-                Dim XmlFileReader = New System.IO.StreamReader(wordXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-                xmlWordDoc.Load(XmlFileReader)
-                XmlFileReader.Close()
+                Using XmlFileReader = New System.IO.StreamReader(wordXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+                    xmlWordDoc.Load(XmlFileReader)
+                    XmlFileReader.Close()
+                End Using
                 retBool = True
 
             Catch ex As Exception
@@ -730,7 +731,9 @@ Partial Public Class Form1
 
         If ctl IsNot Nothing Then
             ' Width 0 inserts the clicked image at its original size.
-            InsertImageIntoRtb(DirectCast(ctl, RichTextBox), New Bitmap(e.ClickedItem.Image), 0)
+            Using iconBmp As New Bitmap(e.ClickedItem.Image)
+                InsertImageIntoRtb(DirectCast(ctl, RichTextBox), iconBmp, 0)
+            End Using
             ctl.Parent.Refresh()
 
         Else
