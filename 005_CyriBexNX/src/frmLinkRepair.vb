@@ -227,6 +227,8 @@ Public Class frmLinkRepair
             GuideLabel.Text = ""
             DataGridView1.RowCount = DataGridView1.Height / DataGridView1.RowTemplate.Height
             MsgBox("修復が必要なリンク情報は存在しません", MsgBoxStyle.Information, "徒然Diary.NX")
+            SelResetBtn.Enabled = False
+            RepairBtn.Enabled = False
             ' Repairs and deletions call SearchSub again, so fixing the last broken link also
             ' closes the window.
             Me.Close()
