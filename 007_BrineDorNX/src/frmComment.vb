@@ -269,9 +269,9 @@ Public Class frmComment
 
         Try
             'XMLの読み込み
-            Dim sw As New System.IO.StreamReader(PhotoKeywordXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-            xmlPhotoKeywordDoc.Load(sw)
-            sw.Close()
+            Using sw As New System.IO.StreamReader(PhotoKeywordXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+                xmlPhotoKeywordDoc.Load(sw)
+            End Using
             'Mainタグの取得
             xmlPhotoKeywordRoot = xmlPhotoKeywordDoc.DocumentElement
 
@@ -290,6 +290,11 @@ Public Class frmComment
 
         FlowLayoutPanel1.SuspendLayout()    '表示させるコントロールの追加前に呼ぶ
         ' Clearing the panel first means a reload replaces the links instead of adding to them.
+        Do While FlowLayoutPanel1.Controls.Count > 0
+            Dim oldFont As Font = FlowLayoutPanel1.Controls(0).Font
+            FlowLayoutPanel1.Controls(0).Dispose()
+            If oldFont IsNot FlowLayoutPanel1.Font Then oldFont.Dispose()
+        Loop
         FlowLayoutPanel1.Controls.Clear()   'コントロールをすべて削除する
         FlowLayoutPanel1.AutoScroll = True
 
