@@ -327,7 +327,9 @@ Public Class frmPhotoFrame
                                                        IO.FileAccess.Read)
                         ' PhotoEditAndSetSub sets the box size and position, so it runs before the
                         ' caption is placed from PicBox.Bottom.
-                        PhotoEditAndSetSub(Image.FromStream(FileStream, True, True), ii)
+                        Using srcImg As Image = Image.FromStream(FileStream, True, True)
+                            PhotoEditAndSetSub(New Bitmap(srcImg), ii)
+                        End Using
                     End Using
 
                     PicBox(ii).BorderStyle = BorderStyle.None
@@ -377,6 +379,16 @@ Public Class frmPhotoFrame
 
     Private Sub frmPhotoFrame_KeyDown(sender As Object, e As KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Escape Then Me.Close()
+    End Sub
+
+    Private Sub frmPhotoFrame_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        For ii = 0 To PicBox.GetUpperBound(0)
+            If PicBox(ii) IsNot Nothing AndAlso PicBox(ii).Image IsNot Nothing Then
+                Dim oldImg As Image = PicBox(ii).Image
+                PicBox(ii).Image = Nothing
+                oldImg.Dispose()
+            End If
+        Next
     End Sub
 
     '=================================================================
@@ -651,7 +663,9 @@ Public Class frmPhotoFrame
                     ' Restores the full box size, so the centring below gives an offset of zero.
                     PicBox(ii).Size = New Point(IniWidth, IniHeight)
                     PicBoxLocationSetSub2(ii)
+                    Dim oldImg As Image = PicBox(ii).Image
                     PicBox(ii).Image = Nothing                              '写真ボックスに写真を消去
+                    If oldImg IsNot Nothing Then oldImg.Dispose()
                     Label1(ii).Text = (ii + 1).ToString
                     Label1(ii).Location = New Point((PicBox(ii).Width - Label1(ii).Width) \ 2,
                                                    (PicBox(ii).Height - Label1(ii).Height) \ 2)
