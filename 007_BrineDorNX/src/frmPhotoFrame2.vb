@@ -4,7 +4,7 @@ Public Class frmPhotoFrame2
 
     Private pathSave(9) As String
     Private commentSave(9) As String
-    Private SelectedIdx As Integer
+    Private SelectedIdx As Integer = -1
     Dim ThumbsLeft As Integer
     Dim ThumbsTop1 As Integer
     Dim ThumbsTop2 As Integer
@@ -234,7 +234,10 @@ Public Class frmPhotoFrame2
 
                     Using fs As New IO.FileStream(pathSave(i), IO.FileMode.Open, IO.FileAccess.Read)
 
-                        Dim pict As Image = Image.FromStream(fs, True, True)
+                        Dim ms As New IO.MemoryStream()
+                        fs.CopyTo(ms)
+                        ms.Position = 0
+                        Dim pict As Image = Image.FromStream(ms, True, True)
                         With New TALNOREL_ClassLibrary.PhotoSizeFit
                             .PhotoSizeFit(pict, PicBox(i), ThumbsWidth, ThumbsHeight)
                         End With
