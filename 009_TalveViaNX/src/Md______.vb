@@ -14,8 +14,11 @@ Module Md暗号化複合化
                 fs = New System.IO.FileStream( _
                     fName, System.IO.FileMode.Create, System.IO.FileAccess.Write)
 
-                fs.Write(data, 0, data.Length)
-                fs.Dispose()
+                Try
+                    fs.Write(data, 0, data.Length)
+                Finally
+                    fs.Dispose()
+                End Try
             Else
                 If System.IO.File.Exists(fName) Then
                     System.IO.File.Delete(fName)
@@ -41,9 +44,13 @@ Module Md暗号化複合化
 
                 Dim fs As New System.IO.FileStream( _
                     fName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-                Dim data As Byte() = New Byte(fs.Length - 1) {}
-                fs.Read(data, 0, data.Length)
-                fs.Close()
+                Dim data As Byte() = Nothing
+                Try
+                    data = New Byte(fs.Length - 1) {}
+                    fs.Read(data, 0, data.Length)
+                Finally
+                    fs.Close()
+                End Try
 
                 For i = 0 To data.Length - 1
                     data(i) = data(i) Xor &HFF
