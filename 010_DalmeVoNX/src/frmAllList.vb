@@ -175,11 +175,11 @@ Public Class frmAllList
                     ' The line under the date cell is drawn only when the next row starts a new
                     ' date, so a date with several entries looks like one merged cell.
                     If DataGridView1(0, e.RowIndex + 1).Value <> "" Then hLineDrawSub(e, currDate, nextDate)
-                    LeftLineDrawEngineSub(e, New System.Drawing.Pen(Color.Silver, 1))
+                    LeftLineDrawEngineSub(e, Pens.Silver)
                 Case 1
                     e.Paint(e.ClipBounds, DataGridViewPaintParts.ContentForeground Or DataGridViewPaintParts.Background Or DataGridViewPaintParts.SelectionBackground)
                     hLineDrawSub(e, currDate, nextDate)
-                    RightLineDrawEngineSub(e, New System.Drawing.Pen(Color.Silver, 1))
+                    RightLineDrawEngineSub(e, Pens.Silver)
             End Select
             ' Marks the cell as painted so the grid's own drawing does not cover these lines.
             e.Handled = True
@@ -190,15 +190,15 @@ Public Class frmAllList
         ' Only the first row gets a top line. Its bottom line is drawn only when the following row
         ' has a different date.
         If e.RowIndex = 0 Then
-            TopLineDrawEngineSub(e, New System.Drawing.Pen(Color.Silver, 1))
+            TopLineDrawEngineSub(e, Pens.Silver)
             If currDate <> nextDate Then
-                BottomLineDrawEngineSub(e, New System.Drawing.Pen(Color.Silver, 1))
+                BottomLineDrawEngineSub(e, Pens.Silver)
             End If
         Else
             If e.RowIndex = DataGridView1.RowCount - 1 Then
-                BottomLineDrawEngineSub(e, New System.Drawing.Pen(Color.Silver, 1))
+                BottomLineDrawEngineSub(e, Pens.Silver)
             Else
-                BottomLineDrawEngineSub(e, New System.Drawing.Pen(Color.Silver, 1))
+                BottomLineDrawEngineSub(e, Pens.Silver)
             End If
         End If
     End Sub
@@ -252,7 +252,7 @@ Public Class frmAllList
         doDragMoveSub(sender, e)
         ' The scroll position is kept so that AllListEditSub can restore it when the list is
         ' rebuilt.
-        TopRowPosition = DataGridView1.FirstDisplayedScrollingRowIndex
+        If DataGridView1.FirstDisplayedScrollingRowIndex >= 0 Then TopRowPosition = DataGridView1.FirstDisplayedScrollingRowIndex
     End Sub
 
     Public Sub doDragMoveSub(DGView As DataGridView, e As MouseEventArgs)
@@ -279,7 +279,8 @@ Public Class frmAllList
 
     'ToolTipのサイズを拡大(Familyはtooltip用に別に用意済み(Formのプロパティ))
     Private Sub ToolTip1_Popup(ByVal sender As Object, ByVal e As System.Windows.Forms.PopupEventArgs) Handles ToolTip1.Popup
-        Dim popFont As Font = New Font("メイリオ", 30)
-        e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), popFont)
+        Using popFont As Font = New Font("メイリオ", 30)
+            e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), popFont)
+        End Using
     End Sub
 End Class
