@@ -148,7 +148,7 @@ Public Class frmMain
                     File.SetAttributes(kinenbiXmlFile, System.IO.FileAttributes.Archive)
                 End If
                 xmlDoc.Save(kinenbiXmlFile)
-            Catch xmlex As XmlException
+            Catch xmlex As Exception
                 MsgBox("XMLファイルの更新の際エラーが発生しました。" & vbCrLf & vbCrLf & xmlex.ToString,
                        vbCritical)
             End Try
@@ -501,6 +501,9 @@ Public Class frmMain
         Dim tempDataSave As String = TextSave & vbTab & ColorSave
         XmlWriteSub(MMDDSave, tempDataSave)
         AfterDrop_DragDataDeleteSub(dragData)
+        ColIdxSave = -1
+        RowIdxSave = -1
+        senderSave = Nothing
         DataGridViewEditSub()
         ' Assumes fmAllList is open; it is created only by AllListBtn.
         fmAllList.AllListEditSub()
