@@ -42,5 +42,7 @@ Module MdHardCopy
         'コンテキストの開放
         dispGrpC.ReleaseHdc(dispGrpD)
         memGrpC.ReleaseHdc(memGrpC_D)
+        memGrpC.Dispose()
+        dispGrpC.Dispose()
     End Sub
 End Module
