@@ -108,9 +108,9 @@ Module MdRichTextBox
     End Sub
 
     Public Function GetLineHeightFunction(fontName As String, fontSize As Single) As Integer
-        Using cbox As New RichTextBox
+        Using cbox As New RichTextBox, fnt As New Drawing.Font(fontName, fontSize)
             cbox.BorderStyle = BorderStyle.None
-            cbox.Font = New Drawing.Font(fontName, fontSize)
+            cbox.Font = fnt
             cbox.Text = "1" & ControlChars.Lf & "2" & ControlChars.Lf & "3"
             cbox.SelectAll()
             Call RTBLineSpaceSetSub(cbox, lineSpacing)
