@@ -37,7 +37,7 @@ Module Module1
     ''' </summary>
     Public Sub PicAlphaDispSub(ByRef PicBox As PictureBox, Alpha As Single, BgColor As Color)
         Try
-            Dim MyImage As Image = New Bitmap(PicBox.Image)
+            Using MyImage As Image = New Bitmap(PicBox.Image)
             Using g As Graphics = PicBox.CreateGraphics
                 Dim canvas As New Bitmap(CInt((MyImage.Width + 2) * perDpiX), CInt((MyImage.Height + 2) * perDpiY))
                 Using g2 As Graphics = Graphics.FromImage(canvas)
@@ -58,6 +58,7 @@ Module Module1
                 End Using
 
                 canvas.Dispose()
+            End Using
             End Using
         Catch EX As Exception
 
