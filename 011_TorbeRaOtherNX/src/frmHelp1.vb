@@ -129,7 +129,6 @@ Public Class frmHelp1
 
 
         p.Dispose()
-        g.Dispose()
     End Sub
     ''' <summary>
     ''' Label2 covers most of the body, so clicks on it must close the form too.
