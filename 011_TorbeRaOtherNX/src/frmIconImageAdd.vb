@@ -319,10 +319,12 @@ Public Class frmIconImageAdd
         tsLabel1.ForeColor = CType(IIf(DarkMode, Color.White, Color.Black), Color)
     End Sub
     Private Sub PicBoxArray_DragLeave(sender As Object, e As EventArgs)
+        If OperationFlag = "" Then Dropping = False
         tsLabel1.Text = "登録数:" & FlowLayoutPanel1.Controls.Count & "件"
         tsLabel1.ForeColor = CType(IIf(DarkMode, Color.White, Color.Black), Color)
     End Sub
     Private Sub FlowLayoutPanel1_DragLeave(sender As Object, e As EventArgs) Handles FlowLayoutPanel1.DragLeave
+        If OperationFlag = "" Then Dropping = False
         tsLabel1.Text = "登録数:" & FlowLayoutPanel1.Controls.Count & "件"
         tsLabel1.ForeColor = CType(IIf(DarkMode, Color.White, Color.Black), Color)
     End Sub
@@ -375,7 +377,7 @@ Public Class frmIconImageAdd
             Try
                 Using fs As New System.IO.FileStream(fname, IO.FileMode.Open, IO.FileAccess.Read)
                     ' 128×128 passes; 129×10 or 10×129 is refused.
-                    Dim img As Image = Image.FromStream(fs, True, True)
+                    Using img As Image = Image.FromStream(fs, True, True)
                     'ファイルが開かれている場合は、ここで例外が発生する
                     '画像ファイルでなくても、ここで例外が発生する
                     If img.Size.Width > 128 Or img.Size.Height > 128 Then
@@ -384,6 +386,7 @@ Public Class frmIconImageAdd
                         tsLabel1.ForeColor = Color.Red
                         Exit For
                     End If
+                    End Using
                 End Using
             Catch ex As Exception
                 retSW = False
@@ -404,7 +407,10 @@ Public Class frmIconImageAdd
                     Dim img As Image = Nothing
                     Try
                         Using fs As New System.IO.FileStream(fname, IO.FileMode.Open, IO.FileAccess.Read)
-                            img = Image.FromStream(fs, True, True)
+                            Dim ms As New MemoryStream
+                            fs.CopyTo(ms)
+                            ms.Position = 0
+                            img = Image.FromStream(ms, True, True)
                         End Using
                         ' A file that fails to load is skipped without a message.
                         Dim Pictw As PictureBox = PicBoxArrayCreateSub()
@@ -493,11 +499,27 @@ Public Class frmIconImageAdd
                 tsLabel1.Text = ""
             Case "csPaste"
                 Dim fname As String = Clipboard.GetFileDropList.Item(0)
+                For x As Integer = 0 To FlowLayoutPanel1.Controls.Count - 1
+                    If Path.GetFileName(CType(doGetFilePath(FlowLayoutPanel1.Controls.Item(x).Tag.ToString), String)).ToLower() = Path.GetFileName(fname).ToLower() Then
+                        ToolTip1.Show("既に存在する名前のファイルです", FlowLayoutPanel1, Pointw, 2000)
+                        tsLabel1.Text = ""
+                        Exit Select
+                    End If
+                Next
 
-                Dim img As Image
-                Using fs As New System.IO.FileStream(fname, IO.FileMode.Open, IO.FileAccess.Read)
-                    img = Image.FromStream(fs, True, True)
-                End Using
+                Dim img As Image = Nothing
+                Try
+                    Using fs As New System.IO.FileStream(fname, IO.FileMode.Open, IO.FileAccess.Read)
+                        Dim ms As New MemoryStream
+                        fs.CopyTo(ms)
+                        ms.Position = 0
+                        img = Image.FromStream(ms, True, True)
+                    End Using
+                Catch ex As Exception
+                    ToolTip1.Show("画像ではないデータです", FlowLayoutPanel1, Pointw, 2000)
+                    tsLabel1.Text = ""
+                    Exit Select
+                End Try
 
                 '画像が128以上の場合のエラーメッセージ 
                 If img.Size.Width > 128 OrElse img.Size.Height > 128 Then
@@ -738,7 +760,7 @@ Public Class frmIconImageAdd
                 File.SetAttributes(IconImageXmlFile, FileAttributes.Normal)
                 File.SetAttributes(IconImageXmlFile, FileAttributes.Archive)
                 xmlDoc.Save(IconImageXmlFile)
-            Catch ex As XmlException
+            Catch ex As Exception
                 MsgBox($"アイコン画像XMLファイルの更新の際エラーが発生しました。{vbCrLf}{ex.ToString}", MsgBoxStyle.Critical, "徒然Diary.NX")
             End Try
         End If
