@@ -372,6 +372,10 @@ Public Class frmStrTemplate
         If AddChangeSw = False AndAlso NdText.ToLower() = strNewNdText.ToLower() Then   '大文字小文字のみ変換する
 
             e.Node.EndEdit(False)
+            If e.Label IsNot Nothing Then
+                e.CancelEdit = True
+                e.Node.Text = strNewNdText
+            End If
             ' Label editing is switched off after each edit so that ordinary clicks don't start
             ' one. csTbAdd and csTbHenko switch it on again.
             TreeView1.LabelEdit = False
@@ -389,6 +393,10 @@ Public Class frmStrTemplate
             Else
 
                 e.Node.EndEdit(False)
+                If e.Label IsNot Nothing Then
+                    e.CancelEdit = True
+                    e.Node.Text = strNewNdText
+                End If
                 TreeView1.LabelEdit = False
 
                 ' Name must be updated before the lookup below, because rn.Nodes(key) searches by
@@ -535,6 +543,7 @@ Public Class frmStrTemplate
             'ドロップ位置にノード挿入
             dropNode.Parent.Nodes.Insert(dropNode.Index + 1, newNode)
             TreeView1.SelectedNode = newNode
+            Call strTemplateSaveSub()
             curTemplateName = newNode.Text
 
             Call strTemplateReadSub()
@@ -744,7 +753,14 @@ Public Class frmStrTemplate
 
                         ' イメージを生成
                         fst = System.IO.File.OpenRead(col(0))
-                        PhotoImage = Image.FromStream(fst, False, False)
+                        Dim ms As New System.IO.MemoryStream()
+                        Try
+                            fst.CopyTo(ms)
+                        Finally
+                            fst.Close()
+                        End Try
+                        ms.Position = 0
+                        PhotoImage = Image.FromStream(ms, False, False)
 
                         csPhotoPaste2.Enabled = True
                     Catch ex As Exception
@@ -842,7 +858,7 @@ Public Class frmStrTemplate
 
         'ペースト後にコピーするかどうか・・
         'レジストリに書くことにした
-        If CBool(GetSetting("TorbeRa.NP", "StartUp", "ClipBoardClear", "")) Then Clipboard.Clear()
+        If CBool(GetSetting("TorbeRa.NP", "StartUp", "ClipBoardClear", "True")) Then Clipboard.Clear()
 
     End Sub
 
@@ -1229,7 +1245,8 @@ Public Class frmStrTemplate
             End If
 
             If RichTextBox1.Text.EndsWith(vbLf) Then
-                RichTextBox1.Text.Remove(RichTextBox1.Text.Length - 1, 1)
+                RichTextBox1.Select(RichTextBox1.TextLength - 1, 1)
+                RichTextBox1.SelectedText = ""
                 RichTextBox1.AppendText(vbLf)
             End If
 
@@ -1261,8 +1278,9 @@ Public Class frmStrTemplate
             End If
             ' Sub_2 is applied before saving, copying and cutting, and Sub_1 after loading and
             ' before pasting. These calls keep the stored colours and the on-screen colours apart.
-            Call New DarkMode().DarkMode_RichTextBox_Sub_2(DarkMode, RichTextBox1)
-            RichTextBox1.SaveFile(FF, RichTextBoxStreamType.RichText)
+            RichtextBox2.Rtf = RichTextBox1.Rtf
+            Call New DarkMode().DarkMode_RichTextBox_Sub_2(DarkMode, RichtextBox2)
+            RichtextBox2.SaveFile(FF, RichTextBoxStreamType.RichText)
         End If
 
     End Sub
