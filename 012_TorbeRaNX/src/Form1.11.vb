@@ -426,8 +426,10 @@ Partial Public Class Form1
     Private Sub RectframeDrawSub(ByVal e As System.Windows.Forms.PaintEventArgs, ByRef TarRect As Object, ByVal Widthw As Integer)
         ' DrawRectangle covers width+1 by height+1 pixels, so the -1 keeps the right and bottom
         ' edges inside. A 200×100 panel gets (0,0,199,99).
-        e.Graphics.DrawRectangle(New Pen(Color.Silver, Widthw),
-            New Rectangle(0, 0, TarRect.Width - 1, TarRect.Height - 1))
+        Using framePen As New Pen(Color.Silver, Widthw)
+            e.Graphics.DrawRectangle(framePen,
+                New Rectangle(0, 0, TarRect.Width - 1, TarRect.Height - 1))
+        End Using
     End Sub
 
 End Class
