@@ -206,7 +206,7 @@ Partial Public Class Form1
                     If Array.IndexOf(New String() {".jpg", ".jpeg", ".bmp", ".gif", ".png"}, ext) <> -1 Then
                         'イメージファイルをコピーした場合
                         Try
-                            ret = Image.FromStream(New FileStream(files(0), FileMode.Open, FileAccess.Read), True, True)
+                            ret = Image.FromStream(New MemoryStream(File.ReadAllBytes(files(0))), True, True)
                         Catch ex As Exception
                             ret = Nothing
                         End Try
