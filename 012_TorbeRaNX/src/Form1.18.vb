@@ -123,7 +123,7 @@ End Sub
 Public Sub csTextEditor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles csTextEditor.Click
     ' The extension is appended so that Process.Start opens the file with the editor associated
     ' with that file type.
-    Dim txtTempfile = System.IO.Path.GetTempFileName & ".txt"
+    Dim txtTempfile = System.IO.Path.Combine(System.IO.Path.GetTempPath, Guid.NewGuid.ToString("N") & ".txt")
     objRTB.SaveFile(txtTempfile, RichTextBoxStreamType.PlainText)
     Process.Start(txtTempfile)
     ' The selection is cleared after the export.
@@ -132,7 +132,7 @@ Public Sub csTextEditor_Click(ByVal sender As System.Object, ByVal e As System.E
     objRTB = Nothing
 End Sub
 Public Sub csRtfEditor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles csRtfEditor.Click
-    Dim rtfTempfile = System.IO.Path.GetTempFileName & ".rtf"
+    Dim rtfTempfile = System.IO.Path.Combine(System.IO.Path.GetTempPath, Guid.NewGuid.ToString("N") & ".rtf")
     ' The dark-mode conversion is applied to a throwaway copy, so the colours of the visible
     ' editor are not changed by the export.
     Dim rtb As New RichTextBox
