@@ -559,7 +559,7 @@ Partial Public Class Form1
         If pos2 <> -1 Then
             ' The 11 characters after the mark are trimmed and kept only if IsDate accepts them.
             ' Otherwise "" is returned and the date items are disabled.
-            wStr = Trim(RichTextBox1.Text.Substring(pos2 + 1, 11))
+            wStr = Trim(RichTextBox1.Text.Substring(pos2 + 1, Math.Min(11, RichTextBox1.Text.Length - pos2 - 1)))
             If IsDate(wStr) = False Then wStr = ""
             DateGetFunction = wStr
         Else
@@ -614,7 +614,9 @@ Partial Public Class Form1
                 Dim TextFileName As String
                 ' The extension is appended to the temporary name so Process.Start opens the file
                 ' in the program registered for .txt.
-                TextFileName = Path.GetTempFileName() + ".txt"
+                Dim TempBase As String = Path.GetTempFileName()
+                File.Delete(TempBase)
+                TextFileName = TempBase + ".txt"
                 RichTextBox1.SaveFile(TextFileName, RichTextBoxStreamType.PlainText)
                 Process.Start(TextFileName)
 
@@ -623,7 +625,9 @@ Partial Public Class Form1
                 '「ワードパッド」を使って日記を開く
                 '--------------------------------------------------
                 Dim RtfFileName As String
-                RtfFileName = Path.GetTempFileName() + ".rtf"
+                Dim TempBase As String = Path.GetTempFileName()
+                File.Delete(TempBase)
+                RtfFileName = TempBase + ".rtf"
                 RichTextBoxW = New RichTextBox
                 ' The RTF is copied into a scratch box before DarkMode_RichTextBox_Sub_2 runs, so
                 ' RichTextBox1 itself is left unchanged.
