@@ -206,7 +206,10 @@ Partial Public Class Form1
 
         For i = 0 To MarkCtr
             Dim RTB As New RichTextBox
-            RTB.LoadFile(MarkPathTbl(i), RichTextBoxStreamType.RichText)
+            Try
+                RTB.LoadFile(MarkPathTbl(i), RichTextBoxStreamType.RichText)
+            Catch ex As Exception
+            End Try
             ' Line feeds and both half-width and full-width spaces are removed so the preview
             ' holds more text.
             wk = RTB.Text.Replace(vbLf, "").Replace(" ", "").Replace("　", "").Trim
@@ -295,7 +298,7 @@ Partial Public Class Form1
                 Timer_MpFadeIn.Enabled = True
             End If
         Catch ex As Exception
-
+            If Not Timer_MpFadeIn.Enabled AndAlso Not TsTool9.Enabled Then FadeBtnEnabledSub(True)
         End Try
     End Sub
 
@@ -470,6 +473,7 @@ Partial Public Class Form1
 
         MyPhraseCurPos = e.ClickedItem.Tag
         RichTextBox2LoadSub()
+        If Timer_MpFadeIn.Enabled Then FadeBtnEnabledSub(False) 'スライドショーボタンを使用不能にする
 
         Dim i As Integer
         For i = 0 To MarkCtr
