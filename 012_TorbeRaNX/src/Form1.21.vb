@@ -306,9 +306,9 @@ Partial Public Class Form1
 
                 Dim srcImageLink As Image
                 Try
-                    Dim fs As New IO.FileStream(PfPicPath(pfCurrent), FileMode.Open, FileAccess.Read)
-                    srcImageLink = Image.FromStream(fs, True, True)
-                    fs.Dispose()
+                    Using fs As New IO.FileStream(PfPicPath(pfCurrent), FileMode.Open, FileAccess.Read)
+                        srcImageLink = Image.FromStream(fs, True, True)
+                    End Using
                 Catch ex As Exception
                     srcImageLink = Nothing
                 End Try
