@@ -51,7 +51,8 @@ Partial Public Class Form1
             TZBoardPanel.Invalidate()
 
         Catch ex As Exception
-
+            RemoveHandler TZBoardRTB.TextChanged, AddressOf TZBoardRTB_TextChanged_UndoRedo
+            AddHandler TZBoardRTB.TextChanged, AddressOf TZBoardRTB_TextChanged_UndoRedo
         End Try
 
     End Sub
@@ -178,7 +179,7 @@ Partial Public Class Form1
 
                 ' Today's row gets a 3-pixel coloured left border. Other rows get a 1-pixel grid
                 ' line.
-                Call LeftLineDrawEngineSub(e, IIf(Date1 = Today, New Pen(hLineColor, 3), New Pen(GridColor, 1)))
+                Call LeftLineDrawEngineSub(e, If(Date1 = Today, New Pen(hLineColor, 3), New Pen(GridColor, 1)))
 
             Case 1
                 '中行 (Deed)
@@ -201,7 +202,7 @@ Partial Public Class Form1
                 Call hLineDrawSub(e, Date1, Date2)
 
                 ' Today's row gets a 2-pixel coloured right border.
-                Call RightLineDrawEngineSub(e, IIf(Date1 = Today, New Pen(hLineColor, 2), New Pen(GridColor, 1)))
+                Call RightLineDrawEngineSub(e, If(Date1 = Today, New Pen(hLineColor, 2), New Pen(GridColor, 1)))
 
         End Select
 
@@ -230,12 +231,12 @@ Partial Public Class Form1
         If e.RowIndex = 0 Then
             Call TopLineDrawEngineSub(e, If(currDate = Today, New Pen(hLineColor, 3), New Pen(GridColor, 1)))
             If currDate <> nextDate Then
-                Call BottomLineDrawEngineSub(e, IIf(currDate = Today Or nextDate = Today, New Pen(hLineColor, 2), New Pen(GridColor, 1)))
+                Call BottomLineDrawEngineSub(e, If(currDate = Today Or nextDate = Today, New Pen(hLineColor, 2), New Pen(GridColor, 1)))
             End If
         ElseIf e.RowIndex = DataGridView1.RowCount - 1 Then
-            Call BottomLineDrawEngineSub(e, IIf(currDate = Today, New Pen(hLineColor, 2), New Pen(GridColor, 1)))
+            Call BottomLineDrawEngineSub(e, If(currDate = Today, New Pen(hLineColor, 2), New Pen(GridColor, 1)))
         ElseIf currDate <> nextDate Then
-            Call BottomLineDrawEngineSub(e, IIf(currDate = Today Or nextDate = Today, New Pen(hLineColor, 2), New Pen(GridColor, 1)))
+            Call BottomLineDrawEngineSub(e, If(currDate = Today Or nextDate = Today, New Pen(hLineColor, 2), New Pen(GridColor, 1)))
         End If
 
     End Sub
@@ -256,6 +257,7 @@ Partial Public Class Form1
 
         '線を描く
         e.Graphics.DrawLine(pn, e.CellBounds.X, e.CellBounds.Y, e.CellBounds.Right - 1, e.CellBounds.Y)
+        pn.Dispose()
 
     End Sub
 
@@ -264,6 +266,7 @@ Partial Public Class Form1
 
         '線を描く
         e.Graphics.DrawLine(pn, e.CellBounds.X, e.CellBounds.Bottom - 1, e.CellBounds.Right - 1, e.CellBounds.Bottom - 1)
+        pn.Dispose()
 
     End Sub
 
@@ -273,6 +276,7 @@ Partial Public Class Form1
 
         '線を描く
         e.Graphics.DrawLine(pn, e.CellBounds.X, e.CellBounds.Y, e.CellBounds.X, e.CellBounds.Bottom - 1)
+        pn.Dispose()
 
     End Sub
 
@@ -281,6 +285,7 @@ Partial Public Class Form1
 
         '線を描く
         e.Graphics.DrawLine(pn, e.CellBounds.Right - 1, e.CellBounds.Y, e.CellBounds.Right - 1, e.CellBounds.Bottom - 1)
+        pn.Dispose()
 
     End Sub
 
@@ -473,7 +478,9 @@ Partial Public Class Form1
 
         Dim it As PictureBox = CType(sender, PictureBox)
 
+        Dim oldImage As Image = it.Image
         it.Image = it.InitialImage
+        If oldImage IsNot Nothing AndAlso oldImage IsNot it.InitialImage Then oldImage.Dispose()
         Panel7.Visible = False
         Application.DoEvents()
         BasePanel.Invalidate()
@@ -580,7 +587,7 @@ Partial Public Class Form1
         gp.CloseFigure()
 
         Dim myRegion As New Region(gp)
-        Pnl.Region = myRegion
+        Pnl.Region = myRegion.Clone()
         myRegion.Dispose()
         gp.Dispose()
 
