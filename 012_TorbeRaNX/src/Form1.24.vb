@@ -45,6 +45,7 @@ Partial Public Class Form1
         curImageIdx = Index
 
         '//写真路線情報のクリア
+        ReleaseWorkImagesSub()
         Array.Clear(picFullPathArray, 0, picFullPathArray.Length)
         Array.Clear(picCommentArray, 0, picCommentArray.Length)
         Array.Clear(picImageArray, 0, picImageArray.Length)
@@ -158,6 +159,14 @@ Partial Public Class Form1
         ' e.X and e.Y are relative to sender, so the menu opens at the click point on that
         ' control.
         Me.ContextMenuStrip3.Show(sender, New System.Drawing.Point(e.X, e.Y))
+    End Sub
+
+    Private Sub ReleaseWorkImagesSub()
+        For i As Integer = 0 To picImageArray.Length - 1
+            If picImageArray(i) IsNot Nothing AndAlso Array.IndexOf(picImage, picImageArray(i)) = -1 Then
+                picImageArray(i).Dispose()
+            End If
+        Next
     End Sub
 
     Private Sub ContextMenuStrip3_Opened(sender As Object, e As EventArgs) Handles ContextMenuStrip3.Opened
@@ -346,10 +355,12 @@ Partial Public Class Form1
             ' original breaks. The reorder code turns the tabs back for the tooltip.
             Me.Image1(curImageIdx).Tag = Replace(frmComment.CommentLink, ControlChars.NewLine, vbTab)
             ToolTip1.SetToolTip(Me.Image1(curImageIdx), frmComment.CommentLink)
+
+            picUpdateFlag2 = True
+            SaveFlagSetSub(True)
         End If
 
-        picUpdateFlag2 = True
-        SaveFlagSetSub(True)
+        frmComment.Dispose()
     End Sub
 
     '//==============================================================================
@@ -660,6 +671,7 @@ Partial Public Class Form1
         ' The work arrays are shared with the context menu code and are refilled on every drag
         ' entry. The DragDrop handlers and the menu items read what is stored here, so they depend
         ' on this having run first.
+        ReleaseWorkImagesSub()
         Array.Clear(picFullPathArray, 0, picFullPathArray.Length)
         Array.Clear(picCommentArray, 0, picCommentArray.Length)
         Array.Clear(picImageArray, 0, picImageArray.Length)
