@@ -91,6 +91,23 @@ Partial Public Class Form1
 FuncEndLabel:
     End Function
 
+    ''' <summary>
+    ''' Returns a file name that is not among the first kensu entries of picFileName, adding a
+    ''' counter suffix to the base name when needed, in the same way as the add path.
+    ''' </summary>
+    Private Function UniquePhotoFileName(ByVal PhotoFileName As String, ByVal kensu As Integer) As String
+        If TableExistCheck(picFileName, kensu, PhotoFileName) = True Then
+            Dim PhotoFileNameWOE As String = System.IO.Path.GetFileNameWithoutExtension(PhotoFileName)
+            Dim Ext As String = System.IO.Path.GetExtension(PhotoFileName)
+            Dim DupChangeCtr As Integer = 0
+            Do
+                DupChangeCtr += 1
+                PhotoFileName = PhotoFileNameWOE & "_" & CStr(DupChangeCtr) & Ext
+            Loop While TableExistCheck(picFileName, kensu, PhotoFileName) = True
+        End If
+        Return PhotoFileName
+    End Function
+
     Private Sub photoInsertSub()
         Call ChangeExtensionSub(0, 0)
         Dim kk As Integer
@@ -115,13 +132,18 @@ FuncEndLabel:
             Image1(curImageIdx).Tag = picCommentArray(0)
             ToolTip1.SetToolTip(Image1(curImageIdx), Image1(curImageIdx).Tag)
             Image1(curImageIdx).Cursor = Cursors.Hand
-            picFileName(curImageIdx) = System.IO.Path.GetFileName(picFullPathArray(0))
+            Dim NewFileName As String = System.IO.Path.GetFileName(picFullPathArray(0))
+            picFileName(curImageIdx) = ""
+            picFileName(curImageIdx) = UniquePhotoFileName(NewFileName, picKensu + 1)
             picImage(curImageIdx) = picImageArray(0)
             picUpdateFlag(curImageIdx) = True
             Dim ExifSaveClass As New TRZR_ClassLibrary.ExifInfo
             ExifSaveClass.SetAllExifInfo(picImageArray(0), picImage(curImageIdx)) 'Exifをピクチャーに格納
         Catch ex As Exception
             MsgBox("写真の取り込み時に異常が発生しました。処理を続けます", MsgBoxStyle.Exclamation, "徒然Diary.NX")
+            picKensu += 1
+            Call PhotoDeleteSub(curImageIdx)
+            Exit Sub
         End Try
         picKensu += 1
         ' Every slot from the inserted position to the last one is laid out again, because all of
@@ -145,7 +167,9 @@ FuncEndLabel:
             Image1(curImageIdx).Tag = picCommentArray(0)
             ToolTip1.SetToolTip(Image1(curImageIdx), Image1(curImageIdx).Tag)
             Image1(curImageIdx).Cursor = Cursors.Hand
-            picFileName(curImageIdx) = System.IO.Path.GetFileName(picFullPathArray(0))
+            Dim NewFileName As String = System.IO.Path.GetFileName(picFullPathArray(0))
+            picFileName(curImageIdx) = ""
+            picFileName(curImageIdx) = UniquePhotoFileName(NewFileName, picKensu)
             picImage(curImageIdx) = picImageArray(0)
             picUpdateFlag(curImageIdx) = True
             Dim ExifSaveClass As New TRZR_ClassLibrary.ExifInfo
