@@ -81,7 +81,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Image2_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim oldImage As Image = CType(sender, PictureBox).Image
         CType(sender, PictureBox).Image = CType(sender, PictureBox).InitialImage
+        If oldImage IsNot Nothing AndAlso oldImage IsNot CType(sender, PictureBox).InitialImage Then oldImage.Dispose()
     End Sub
 
     Private Sub Panel4_MouseUp(sender As Object, e As MouseEventArgs) Handles Panel4.MouseUp
