@@ -130,6 +130,7 @@ Partial Public Class Form1
 
             csWordPaste.DropDown = cs2
             csWordPaste.DropDown.Font = New System.Drawing.Font("Meiryo UI", 10)
+            Call ReleaseOldDropDown(csWordPaste)
             Call DM.DarkMode_DropDownItem_Sub(DarkMode, csWordPaste, BaseMiddleColor2)
         End If
 
@@ -156,6 +157,7 @@ Partial Public Class Form1
 
             csFaceMark.DropDown = cs3
             csFaceMark.DropDown.Font = New Font("Meiryo UI", 10)
+            Call ReleaseOldDropDown(csFaceMark)
             Call DM.DarkMode_DropDownItem_Sub(DarkMode, csFaceMark, BaseMiddleColor2)
         End If
 
@@ -167,7 +169,14 @@ Partial Public Class Form1
 
         ' Icon items are added to the existing collection instead of a new strip, so they are
         ' cleared on every opening to avoid duplicates.
+        Dim oldIcons(csIconImage.DropDownItems.Count - 1) As ToolStripItem
+        csIconImage.DropDownItems.CopyTo(oldIcons, 0)
         csIconImage.DropDownItems.Clear()
+        For Each oldIcon As ToolStripItem In oldIcons
+            Dim oldImg As Image = oldIcon.Image
+            oldIcon.Dispose()
+            If oldImg IsNot Nothing Then oldImg.Dispose()
+        Next
         csIconImage.Enabled = CBool(IIf(rCode = 0, False, True))
 
         'ドロップダウンコレクションの作成
@@ -177,6 +186,8 @@ Partial Public Class Form1
             For j As Integer = 0 To ii.rIconImageImg.GetUpperBound(0)
                 If ii.rIconImageDisplay(j) = True Then
                     csIconImage.DropDownItems.Add(ii.rIconImageComment(j), ii.rIconImageImg(j))
+                ElseIf ii.rIconImageImg(j) IsNot Nothing Then
+                    ii.rIconImageImg(j).Dispose()
                 End If
             Next
 
@@ -207,6 +218,7 @@ Partial Public Class Form1
 
         csDateAdd.DropDown = cs4
         csDateAdd.DropDown.Font = New Font("Meiryo UI", 9)
+        Call ReleaseOldDropDown(csDateAdd)
 
         Call DM.DarkMode_DropDownItem_Sub(DarkMode, csDateAdd, BaseMiddleColor2)
 
@@ -229,6 +241,7 @@ Partial Public Class Form1
 
         csTimeAdd.DropDown = cs5
         csTimeAdd.DropDown.Font = New Font("Meiryo UI", 9)
+        Call ReleaseOldDropDown(csTimeAdd)
 
         Call DM.DarkMode_DropDownItem_Sub(DarkMode, csTimeAdd, BaseMiddleColor2)
 
@@ -250,6 +263,18 @@ Partial Public Class Form1
         csRedo2.Enabled = objRTB.CanRedo
         csRedo2.Text = s_RedoActionName & "操作をやり直す（Redo）"
 
+    End Sub
+
+    Private ReadOnly builtDropDowns As New Dictionary(Of ToolStripMenuItem, ToolStripDropDown)
+
+    Private Sub ReleaseOldDropDown(ByVal item As ToolStripMenuItem)
+        Dim old As ToolStripDropDown = Nothing
+        If builtDropDowns.TryGetValue(item, old) AndAlso old IsNot item.DropDown Then
+            Dim oldFont As Font = old.Font
+            old.Dispose()
+            oldFont.Dispose()
+        End If
+        builtDropDowns(item) = item.DropDown
     End Sub
 
 
