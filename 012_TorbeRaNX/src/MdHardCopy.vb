@@ -19,6 +19,7 @@ ByVal nYSrc As Int32, ByVal dwRop As Int32) As Boolean
         Dim gr As Graphics = frm.CreateGraphics()
         ' The bitmap has the full form size, but only the client area is copied into it, so any
         ' space beyond the client area is left as created.
+        If HardCopyImage IsNot Nothing Then HardCopyImage.Dispose()
         HardCopyImage = New Bitmap(frm.Size.Width, frm.Size.Height, gr)
         Dim mgr As Graphics = Graphics.FromImage(HardCopyImage)
         Dim dc1 As IntPtr = gr.GetHdc
@@ -30,6 +31,8 @@ ByVal nYSrc As Int32, ByVal dwRop As Int32) As Boolean
         ' Each device context must be released before its Graphics object can be used again.
         gr.ReleaseHdc(dc1)
         mgr.ReleaseHdc(dc2)
+        mgr.Dispose()
+        gr.Dispose()
     End Sub
 End Module
 End Namespace
