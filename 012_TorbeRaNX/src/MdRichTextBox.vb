@@ -191,9 +191,9 @@ Module MdRichTextBox
         Grid1.Dispose()
     End Sub
     Public Function GetLineHeightFunction(ByVal fontName As String, ByVal fontSize As Single) As Integer
-        Using RichTextBox1 As New RichTextBox
+        Using lineFont As New Font(fontName, fontSize), RichTextBox1 As New RichTextBox
             RichTextBox1.BorderStyle = BorderStyle.None
-            RichTextBox1.Font = New Font(fontName, fontSize)
+            RichTextBox1.Font = lineFont
             RichTextBox1.Text = "あ" & vbLf & "い" & vbLf & "う"
             RichTextBox1.SelectAll()
             ' Uses the same module-wide lineSpacing as the display, so the grid lines up with the
