@@ -32,9 +32,9 @@ Module Md顔文字
 
 
     Try
-      Dim sr As New IO.StreamReader(FaceXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-      xmlFaDoc.Load(sr)
-      sr.Close()
+      Using sr As New IO.StreamReader(FaceXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+        xmlFaDoc.Load(sr)
+      End Using
 
     Catch ex As Exception
       MsgBox("顔文字XMLデータが壊れているようです。" & vbCrLf & vbCrLf & ex.ToString,
