@@ -26,6 +26,7 @@ Module Md日記リスト
         ' Select and caret moves below do not fire them; they are reattached at the end.
         RemoveHandler Form1.RichTextBox1.SelectionChanged, AddressOf Form1.RichTextBox1_SelectionChanged
         RemoveHandler Form1.RichTextBox1.VScroll, AddressOf Form1.RichTextBox1_VScroll
+        Try
 
         '↓クリップボードの一時退避
         Dim rtf As String = ""
@@ -136,9 +137,11 @@ Module Md日記リスト
         Clipboard.SetDataObject(data, True)
         '↑クリップボードに戻す
 
+        Finally
         ListRunFlag = False
         AddHandler Form1.RichTextBox1.SelectionChanged, AddressOf Form1.RichTextBox1_SelectionChanged
         AddHandler Form1.RichTextBox1.VScroll, AddressOf Form1.RichTextBox1_VScroll
+        End Try
         Application.DoEvents()
         Form1.ListBasePanel.Invalidate()
     End Sub
@@ -298,6 +301,7 @@ Module Md日記リスト
         End Using
         Clipboard.SetImage(bmp)
         bmp.Dispose()
+        orgBmp.Dispose()
 
         Dim f As DataFormats.Format = DataFormats.GetFormat(DataFormats.Bitmap)
         If RTBwork1.CanPaste(f) Then
