@@ -67,7 +67,9 @@ Module Mdアイコン画像
           Dim img As Image = Nothing
           Try
             Using fs As New IO.FileStream(FileName, IO.FileMode.Open, IO.FileAccess.Read)
-              img = Image.FromStream(fs, True, True)
+              Using src As Image = Image.FromStream(fs, True, True)
+                img = New Bitmap(src)
+              End Using
             End Using
             ' The counter advances only after the image has decoded.
             IconImageCnt += 1
