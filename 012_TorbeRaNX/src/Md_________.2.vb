@@ -20,19 +20,22 @@ Module Mdマイフレーズリーダ
       If Path.GetFileName(FileName) = "ReaderMark.txt" Then
         ' A file that fails to read is skipped, and the entries added before the error are kept.
         Try
-          Dim infile As New StreamReader(FileName, System.Text.Encoding.GetEncoding(932))
+          Using infile As New StreamReader(FileName, System.Text.Encoding.GetEncoding(932))
 
           Do While infile.Peek > -1
+            Dim tmpTitle As String = fPath.Substring(MyPhraseFolder.Length + 1).Replace("sheet_", "").Replace("\", "＞")
+            Dim tmpSplit() As String = Split(infile.ReadLine, "/")
+            Dim tmpPath As String = Path.GetDirectoryName(FileName) & "\" & CInt(tmpSplit(0)).ToString("000") & ".rtf"
+
             MarkCtr += 1
             ReDim Preserve MarkTitleTbl(MarkCtr)
             ReDim Preserve MarkPathTbl(MarkCtr)
 
-            MarkTitleTbl(MarkCtr) = fPath.Substring(MyPhraseFolder.Length + 1).Replace("sheet_", "").Replace("\", "＞")
-            Dim tmpSplit() As String = Split(infile.ReadLine, "/")
-            MarkPathTbl(MarkCtr) = Path.GetDirectoryName(FileName) & "\" & CInt(tmpSplit(0)).ToString("000") & ".rtf"
+            MarkTitleTbl(MarkCtr) = tmpTitle
+            MarkPathTbl(MarkCtr) = tmpPath
           Loop
 
-          infile.Close()
+          End Using
         Catch ex As Exception
         End Try
       End If
