@@ -28,6 +28,8 @@ Module Md日記リストと簡易予定表
         RemoveHandler Form1.RichTextBox1.SelectionChanged, AddressOf Form1.RichTextBox1_SelectionChanged
         RemoveHandler Form1.RichTextBox1.VScroll, AddressOf Form1.RichTextBox1_VScroll
 
+        Try
+
         ' The icons are pasted through the clipboard, so the user's RTF, text and bitmap content
         ' is saved here and put back at the end. Any other clipboard format is lost.
         Dim ClipWork As String = ""
@@ -147,10 +149,12 @@ Module Md日記リストと簡易予定表
         End If
         Clipboard.SetDataObject(objClip, True)
 
+        Finally
         ListRunFlag = False
 
         AddHandler Form1.RichTextBox1.SelectionChanged, AddressOf Form1.RichTextBox1_SelectionChanged
         AddHandler Form1.RichTextBox1.VScroll, AddressOf Form1.RichTextBox1_VScroll
+        End Try
 
         Application.DoEvents()
         Form1.ListBasePanel.Invalidate()
@@ -169,13 +173,19 @@ Module Md日記リストと簡易予定表
         Try
 
             If System.IO.Directory.Exists(ImageFolder & ymdw.ToString("yyyyMMdd") & "\") Then
-                IconPasteSub(New Bitmap(My.Resources.Camera6), RTBwork1)
+                Using resBmp As Bitmap = My.Resources.Camera6, copyBmp As New Bitmap(resBmp)
+                    IconPasteSub(copyBmp, RTBwork1)
+                End Using
             End If
             If System.IO.Directory.Exists(VideoInfoFolderPath & ymdw.ToString("yyyyMMdd")) Then
-                IconPasteSub(New Bitmap(My.Resources.Video1), RTBwork1)
+                Using resBmp As Bitmap = My.Resources.Video1, copyBmp As New Bitmap(resBmp)
+                    IconPasteSub(copyBmp, RTBwork1)
+                End Using
             End If
             If System.IO.File.Exists(FileLinkFolder & ymdw.ToString("yyyyMMdd") & ".txt") Then
-                IconPasteSub(New Bitmap(My.Resources.FileLink), RTBwork1)
+                Using resBmp As Bitmap = My.Resources.FileLink, copyBmp As New Bitmap(resBmp)
+                    IconPasteSub(copyBmp, RTBwork1)
+                End Using
             End If
 
         Catch ex As Exception
