@@ -192,7 +192,7 @@ Module Mdスケジュール関連手続き
                         Dim strSplit1() As String = strSplit(1).Split(",")  'カンマで分割
                         For bun As Integer = 0 To strSplit0.GetUpperBound(0)
                             Call yymmddSetSub(Ymd, "2")
-                            dataTbl(dataKensu - 1) &= vbTab & vbTab & ChrW(&H3000) & ChrW(&H3000) & strSplit0(bun).Trim & vbTab & "0" & vbTab & "0" & vbTab & strSplit1(bun)
+                            dataTbl(dataKensu - 1) &= vbTab & vbTab & ChrW(&H3000) & ChrW(&H3000) & strSplit0(bun).Trim & vbTab & "0" & vbTab & "0" & vbTab & If(bun <= strSplit1.GetUpperBound(0), strSplit1(bun), "0")
                             Flag = True
                         Next
                     End If
@@ -201,7 +201,7 @@ Module Mdスケジュール関連手続き
 
             Dim Kensu As Integer = ScheduleReadFunction(CDate(Ymd).ToString("yyyyMMdd"), titleData, timeData, colorData, kanryoData)
             If Kensu >= 0 Then
-                Call DataSortSub(Kensu, timeData, titleData, colorData, kanryoData)
+                Call DataSortSub(Kensu + 1, timeData, titleData, colorData, kanryoData)
                 For gyo As Integer = 0 To Kensu
 
                     ' When KanryoFlag4 is 1, completed entries are hidden.
