@@ -603,7 +603,7 @@ Module Module1
     Public Sub Form1DesignSub()
         Form1.BackColor = BaseLightColor
         Form1.SplitContainer1.BackColor = BaseLightColor
-        Form1.SplitContainer1.BackColor = BaseLightColor
+        Form1.SplitContainer2.BackColor = BaseLightColor
         Form1.StatusStrip1.BackColor = BaseLightColor
 
         Form1.Topics1.BackColor = SheetBgColor
@@ -915,7 +915,9 @@ Module Module1
             For i As Integer = 0 To picKensu - 1
                 If picUpdateFlag(i) = True Then
                     SavePictureSub(picImage(i), dirDate & "\" & picFileName(i))
-                    SavePictureSub(picImage(i).GetThumbnailImage(Form1.Image1(i).DisplayRectangle.Width, Form1.Image1(i).DisplayRectangle.Height, Nothing, IntPtr.Zero), thumbsDate & "\" & picFileName(i))
+                    Using thumbImg As Image = picImage(i).GetThumbnailImage(Form1.Image1(i).DisplayRectangle.Width, Form1.Image1(i).DisplayRectangle.Height, Nothing, IntPtr.Zero)
+                        SavePictureSub(thumbImg, thumbsDate & "\" & picFileName(i))
+                    End Using
                 End If
             Next
             Dim strFiles() As String
@@ -1281,7 +1283,7 @@ Module Module1
 
                 Catch ex2 As Exception
                     RtfTopics.Text = ".....読み込みできませんでした"
-                    RtfBuffer(currTab2).Text = RtfTopics.Text
+                    RtfBuffer(CInt(pageOrder(currTab2)) - 1).Text = RtfTopics.Text
                 End Try
             End If
         End Using
@@ -1509,12 +1511,12 @@ Module Module1
                     Try
                         Using fi = New FileStream(imgPath & "\" & imgFNameArray(i), FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                             img = Image.FromStream(fi, True, True)
+                            Dim photoDisplay As New TRZR_ClassLibrary.PhotoSizeFit
+                            photoDisplay.PhotoSizeFit2(img, Form1.Image2(i), Form1.Panel4.Height)
+                            PicBoxLocationSetSub(i, Form1.Image2, Form1.Panel4)
+                            ' A copy sized to the box is displayed, not the decoded image itself.
+                            Form1.Image2(i).Image = New Bitmap(img, Form1.Image2(i).Size)
                         End Using
-                        Dim photoDisplay As New TRZR_ClassLibrary.PhotoSizeFit
-                        photoDisplay.PhotoSizeFit2(img, Form1.Image2(i), Form1.Panel4.Height)
-                        PicBoxLocationSetSub(i, Form1.Image2, Form1.Panel4)
-                        ' A copy sized to the box is displayed, not the decoded image itself.
-                        Form1.Image2(i).Image = New Bitmap(img, Form1.Image2(i).Size)
                         Form1.Image2(i).InitialImage = Form1.Image2(i).Image
                         Form1.ToolTip1.SetToolTip(Form1.Image2(i), "<" & videoTitleArray(i) & ">" & vbCrLf & Replace(videoCommentArray(i), vbTab, vbCrLf))
                         Form1.Image2(i).Visible = True
@@ -1542,9 +1544,9 @@ Module Module1
         Try
             ' The XML is decoded as Shift_JIS by the reader, whatever encoding its declaration
             ' names.
-            Dim str As New StreamReader(videoXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-            xmlVideoDoc.Load(str)
-            str.Close()
+            Using str As New StreamReader(videoXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+                xmlVideoDoc.Load(str)
+            End Using
 
         Catch ex As Exception
             MsgBox("ビデオ用XMLデータが壊れているようです。" & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.Exclamation, "徒然Diary.NX")
@@ -1856,6 +1858,8 @@ Module Module1
         Dim g As Graphics = Graphics.FromImage(newbmp)
         Dim gb As New System.Drawing.Drawing2D.LinearGradientBrush(g.VisibleClipBounds, sColor, eColor, Drawing2D.LinearGradientMode.Vertical)
         g.FillRectangle(gb, g.VisibleClipBounds)
+        gb.Dispose()
+        g.Dispose()
         Return newbmp
 
     End Function
@@ -1948,7 +1952,10 @@ Module Module1
     ''' </summary>
     Public Sub TabPosSetSub(ByRef RTB As RichTextBox)      '　タブ幅設定関数戻り値配列が必要
         Dim larg(31) As Integer
-        Dim defaultSpace As Integer = CInt(Math.Ceiling(aveCharWidth(RTB.CreateGraphics, RTB.Font)))
+        Dim defaultSpace As Integer
+        Using rtbGraphics As Graphics = RTB.CreateGraphics
+            defaultSpace = CInt(Math.Ceiling(aveCharWidth(rtbGraphics, RTB.Font)))
+        End Using
         Select Case TabSpan
             Case 0                      ' タブ幅：半角４個分
                 defaultSpace = defaultSpace * 4
