@@ -294,14 +294,15 @@ Namespace My
 
             '既存のdatファイル群をtxtに変更する
             If Directory.Exists(linkFolder) AndAlso Directory.Exists(FileLinkFolder) = False Then
+                Dim converted As Boolean = False
                 Try
                     Directory.CreateDirectory(FileLinkFolder)
                     ' Subfolders are flattened. Files with the same name in different subfolders
                     ' overwrite each other in FileLinkFolder.
                     Dim files() As String = Directory.GetFiles(linkFolder, "*.txt", SearchOption.AllDirectories)
                     For Each f As String In files
-                        Dim sr As New StreamReader(f, System.Text.Encoding.GetEncoding("shift_jis"))
-                        Dim sw As New StreamWriter(FileLinkFolder & Path.GetFileName(f), False, System.Text.Encoding.GetEncoding("shift_jis"))
+                        Using sr As New StreamReader(f, System.Text.Encoding.GetEncoding("shift_jis"))
+                        Using sw As New StreamWriter(FileLinkFolder & Path.GetFileName(f), False, System.Text.Encoding.GetEncoding("shift_jis"))
                         Dim str1 As String = ""
                         While sr.Peek > -1
                             Dim str As String() = sr.ReadLine.Split(vbTab)
@@ -319,13 +320,22 @@ Namespace My
                         sw.Write(str1)
                         sw.Close()
                         sr.Close()
+                        End Using
+                        End Using
                     Next
+                    converted = True
                     MsgBox("FileLinkのデータ変換が正常終了しました。" & vbCrLf & "OKボタンを押して処理を続けて下さい。", vbInformation, "徒然Diary.NX")
                     ' The old folder is deleted only after every file has been written without an
                     ' exception.
                     Directory.Delete(linkFolder, True) 'フォルダごと削除
                 Catch ex As Exception
                     MsgBox("FileLinkのデータ変換中に異常が発生しました。", vbCritical, "徒然Diary.NX")
+                    If Not converted Then
+                        Try
+                            Directory.Delete(FileLinkFolder, True)
+                        Catch
+                        End Try
+                    End If
                 End Try
             End If
 
