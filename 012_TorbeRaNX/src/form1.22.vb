@@ -129,8 +129,14 @@ Partial Public Class Form1
             If PfPicPath(i) = "" Then
                 pfCurrent = i
                 If pfPhotoFile <> "" Then
-                    Dim Img As Image = PhotoToSmall(Image.FromFile(pfPhotoFile))
-                    PhotoFramePhotoSaveEngineSub(Img, pfCurrent.ToString & IO.Path.GetExtension(pfPhotoFile), pfCurrent)
+                    Using SrcImg As Image = Image.FromFile(pfPhotoFile)
+                        Dim Img As Image = PhotoToSmall(SrcImg)
+                        Try
+                            PhotoFramePhotoSaveEngineSub(Img, pfCurrent.ToString & IO.Path.GetExtension(pfPhotoFile), pfCurrent)
+                        Finally
+                            If Not Img Is SrcImg Then Img.Dispose()
+                        End Try
+                    End Using
                 Else
                     Dim data As IDataObject = Clipboard.GetDataObject()
                     Dim Img As Image = PhotoToSmall(data.GetData(DataFormats.Bitmap))
@@ -154,8 +160,14 @@ Partial Public Class Form1
         PFrameXmlDeleteSub(pfCurrent)
         PfDeleteSub(pfCurrent)
         If pfPhotoFile <> "" Then
-            Dim Img As Image = PhotoToSmall(Image.FromFile(pfPhotoFile))
-            PhotoFramePhotoSaveEngineSub(Img, pfCurrent.ToString & IO.Path.GetExtension(pfPhotoFile), pfCurrent)
+            Using SrcImg As Image = Image.FromFile(pfPhotoFile)
+                Dim Img As Image = PhotoToSmall(SrcImg)
+                Try
+                    PhotoFramePhotoSaveEngineSub(Img, pfCurrent.ToString & IO.Path.GetExtension(pfPhotoFile), pfCurrent)
+                Finally
+                    If Not Img Is SrcImg Then Img.Dispose()
+                End Try
+            End Using
         Else
             Dim data As IDataObject = Clipboard.GetDataObject()
             Dim Img As Image = PhotoToSmall(data.GetData(DataFormats.Bitmap))
@@ -244,7 +256,10 @@ Partial Public Class Form1
             Try
                 Dim OrgImg As Image = Nothing
                 Using fs As IO.FileStream = New IO.FileStream(PfPicPath(pfCurrent), IO.FileMode.Open, IO.FileAccess.Read)
-                    OrgImg = Image.FromStream(fs, True, True)
+                    Dim ms As New IO.MemoryStream()
+                    fs.CopyTo(ms)
+                    ms.Position = 0
+                    OrgImg = Image.FromStream(ms, True, True)
                 End Using
                 pfImage = OverlayFunction(OrgImg, GetPfStringImage(pfCurrent))
                 PfOriginalImage = OrgImg
@@ -365,8 +380,9 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub PhotoFadedInOutEngineSub(ByVal Img As Image, ByRef picBox As PictureBox, ByVal alpha As Single)
         Try
+            Static LastFrame As Bitmap = Nothing
             Dim bmp As New Bitmap(Img.Width, Img.Height)
-            Dim g As Graphics = Graphics.FromImage(bmp)
+            Using g As Graphics = Graphics.FromImage(bmp)
 
             '透明度を指定するためのカラーマトリックスオブジェクトを作成
             Dim cm As New System.Drawing.Imaging.ColorMatrix()
@@ -386,9 +402,12 @@ Partial Public Class Form1
             g.DrawImage(Img, New Rectangle(0, 0, picBox.Width, picBox.Height), _
                 0, 0, Img.Width, Img.Height, GraphicsUnit.Pixel, ia)
 
-            Image5.Image = bmp
+            End Using
 
-            g.Dispose()
+            Image5.Image = bmp
+            ' The frame shown by the previous tick is no longer displayed.
+            If Not LastFrame Is Nothing Then LastFrame.Dispose()
+            LastFrame = bmp
         Catch ex As Exception
         End Try
     End Sub
@@ -512,7 +531,7 @@ Partial Public Class Form1
                     pb.Left = CInt((pb.Parent.Width - pb.Width) / 2)
                 ElseIf pbL >= 0 Then
                     pb.Left = 0
-                ElseIf pbR >= pb.Parent.Right Then
+                ElseIf pbR >= pb.Parent.Width Then
                     pb.Left = pbL
                 Else
                     pb.Left = pb.Parent.Width - pb.Width
@@ -524,7 +543,7 @@ Partial Public Class Form1
                     pb.Top = CInt((pb.Parent.Height - pb.Height) / 2)
                 ElseIf pbT >= 0 Then
                     pb.Top = 0
-                ElseIf pbB >= pb.Parent.Bottom Then
+                ElseIf pbB >= pb.Parent.Height Then
                     pb.Top = pbT
                 Else
                     pb.Top = pb.Parent.Height - pb.Height
