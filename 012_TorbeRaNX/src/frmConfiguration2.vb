@@ -135,8 +135,8 @@ Public Class frmConfiguration2
             ColorSelBtn2.Visible = visibleSW
             tsSave.Enabled = True
             If visibleSW Then
-                ' Returning to the mat choice puts the stored pfColor2 back into the colour label.
-                Label4.BackColor = pfColor2
+                ' Returning to the mat choice puts the previewed colour back into the colour label.
+                Label4.BackColor = Panel1.BackColor
             End If
         End If
     End Sub
