@@ -17,7 +17,7 @@ Public Class frmDesignSave
     Private xmlDsAttr1 As XmlAttribute
     Private xmlDsAttr2 As XmlAttribute
     ''' <summary>
-    ''' Filled in DrawItem order, one entry per drawn item, and read back by SelectedIndex;
+    ''' Filled by ComboBoxSetSub in list order, one entry per item, and read back by SelectedIndex;
     ''' ComboBoxSetSub resets cIdx to -1 so each rebuild starts the array again.
     ''' </summary>
     Private ColorArray() As Color
@@ -42,8 +42,9 @@ Public Class frmDesignSave
         File.SetAttributes(designSaveXml, FileAttributes.Archive)
         Try
             ' The reader fixes Shift_JIS decoding, matching the declaration written at creation.
-            Dim objSr As StreamReader = New StreamReader(designSaveXml, Encoding.GetEncoding("SHIFT_JIS"))
-            xmlDsDoc.Load(objSr) : objSr.Close()
+            Using objSr As StreamReader = New StreamReader(designSaveXml, Encoding.GetEncoding("SHIFT_JIS"))
+                xmlDsDoc.Load(objSr) : objSr.Close()
+            End Using
         Catch ex As Exception
             MsgBox("配色とデザインを保存したデータが壊れているようです。データを読み取ることができません。", vbCritical, "徒然Diary.NX") : Me.Close() : Exit Sub
         End Try
@@ -207,8 +208,16 @@ Public Class frmDesignSave
         ' Owner drawing lets each entry show its colour swatch.
         ComboBox1.DrawMode = DrawMode.OwnerDrawVariable
         ComboBox1.Items.Clear()
+        ReDim ColorArray(xmlDsRoot.ChildNodes.Count - 1)
         For Each xDsCbxDt As XmlElement In xmlDsRoot.ChildNodes
             ComboBox1.Items.Add(xDsCbxDt.GetAttribute("name"))
+        Next
+        ' The list is Sorted, so each colour goes to the index its name got in the list.
+        For Each xDsCbxDt As XmlElement In xmlDsRoot.ChildNodes
+            cIdx = ComboBox1.Items.IndexOf(xDsCbxDt.GetAttribute("name"))
+            For Each xDsClr As XmlElement In xDsCbxDt.GetElementsByTagName("design")
+                If xDsClr.GetAttribute("name") = "MainBgColor" Then ColorArray(cIdx) = ColorTranslator.FromWin32(CInt(xDsClr.InnerText)) : Exit For
+            Next
         Next
         ' Clearing the text after save, restore or delete keeps the Closing prompt from appearing.
         ComboBox1.Text = "" : Label2.BackColor = Color.Transparent
@@ -217,8 +226,10 @@ Public Class frmDesignSave
 
     Private Sub ComboBox1_MeasureItem(sender As Object, e As MeasureItemEventArgs) Handles ComboBox1.MeasureItem
         ' Measured with the same font DrawItem uses, so item height fits the drawn text.
-        Dim stringSize As SizeF = e.Graphics.MeasureString(ComboBox1.Items(e.Index), New Font("メイリオ", 9, FontStyle.Regular))
-        e.ItemHeight = stringSize.Height : e.ItemWidth = stringSize.Width
+        Using fnt As New Font("メイリオ", 9, FontStyle.Regular)
+            Dim stringSize As SizeF = e.Graphics.MeasureString(ComboBox1.Items(e.Index), fnt)
+            e.ItemHeight = stringSize.Height : e.ItemWidth = stringSize.Width
+        End Using
     End Sub
 
     Private Sub ComboBox1_DrawItem(sender As Object, e As DrawItemEventArgs) Handles ComboBox1.DrawItem
@@ -228,17 +239,19 @@ Public Class frmDesignSave
             xds = xmlDsDoc.SelectSingleNode("//SaveData[@name='" & ComboBox1.Items(e.Index) & "']")
             For Each xDs1 As XmlElement In xds.GetElementsByTagName("design")
                 If xDs1.GetAttribute("name") = "MainBgColor" Then
-                    cIdx += 1
-                    ReDim Preserve ColorArray(cIdx)
+                    cIdx = e.Index
                     ColorArray(cIdx) = ColorTranslator.FromWin32(CInt(xDs1.InnerText))
                     With e.Graphics
-                        Dim bKiro = New SolidBrush(ColorArray(cIdx))
+                        Using bKiro As New SolidBrush(ColorArray(cIdx))
                         ' The swatch is 30 pixels wide with a 1-pixel inset top and bottom; the
                         ' text starts at 35, leaving a 5-pixel gap.
                         .FillRectangle(bKiro, New Rectangle(e.Bounds.X, e.Bounds.Y + 1, 30, e.Bounds.Height - 2))
+                        End Using
                         ' White text on the selection highlight, black otherwise.
                         Dim brs As Brush = IIf(CBool(DrawItemState.Selected And e.State), Brushes.White, Brushes.Black)
-                        .DrawString(ComboBox1.Items(e.Index), New Font("メイリオ", 9, FontStyle.Regular), brs, 35, e.Bounds.Y)
+                        Using fnt As New Font("メイリオ", 9, FontStyle.Regular)
+                        .DrawString(ComboBox1.Items(e.Index), fnt, brs, 35, e.Bounds.Y)
+                        End Using
                     End With
                     Exit For
                 End If
