@@ -20,6 +20,7 @@ Public Class frmFaceMarkAdd
     ''' </summary>
     Dim ColorSave As System.Drawing.Color = Nothing
     Dim HelpVisible As Boolean
+    Dim SaveError As Boolean
 
     Private Sub frmFaceMarkAdd_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
@@ -127,6 +128,7 @@ Public Class frmFaceMarkAdd
 
                 '顔文字XMLファイル書き込み
                 DataSaveSub()
+                If SaveError Then Return
                 ' Disabled before Me.Close so the closing handler does not ask about unsaved
                 ' changes.
                 tsSave.Enabled = False
@@ -470,13 +472,15 @@ Public Class frmFaceMarkAdd
         Next
 
         'ファイルへ出力
+        SaveError = False
         Try
             ' Attributes are reset first so that an existing attribute such as read-only does not
             ' block the save.
             IO.File.SetAttributes(FaceXmlFile, FileAttributes.Normal)
             IO.File.SetAttributes(FaceXmlFile, FileAttributes.Archive)
             xmlFaDoc.Save(FaceXmlFile)
-        Catch ex As XmlException
+        Catch ex As Exception
+            SaveError = True
             MsgBox("顔文字XMLファイルの更新の際エラーが発生しました。" & vbNewLine + ex.ToString, MsgBoxStyle.Critical, "徒然Diary.NX")
         End Try
 
