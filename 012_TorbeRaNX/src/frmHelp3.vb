@@ -9,7 +9,7 @@ Public Class frmHelp3
         Opacity = 0.0#
         ' Places the window in the bottom-right corner of the primary screen's working area, above
         ' the taskbar.
-        Location = New System.Drawing.Point(Screen.PrimaryScreen.WorkingArea.Width - Me.Width, Screen.PrimaryScreen.WorkingArea.Height - Me.Height)
+        Location = New System.Drawing.Point(Screen.PrimaryScreen.WorkingArea.Right - Me.Width, Screen.PrimaryScreen.WorkingArea.Bottom - Me.Height)
         ' Runs after the dark-mode call, so the form background is always BaseLightColor whatever
         ' that call set.
         BackColor = BaseLightColor
