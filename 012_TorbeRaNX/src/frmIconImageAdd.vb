@@ -390,12 +390,14 @@ Public Class frmIconImageAdd
 #Region " DragLeave事象処理 "
     Private Sub PicBoxArray_DragLeave(ByVal sender As Object, ByVal e As System.EventArgs)
 
+        If OperationFlag = "" Then Dropping = False
         tsLabel1.Text = "登録数:" & FlowLayoutPanel1.Controls.Count & "件"
         tsLabel1.ForeColor = Color.Black
     End Sub
 
     Private Sub FlowLayoutPanel1_DragLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles FlowLayoutPanel1.DragLeave
 
+        If OperationFlag = "" Then Dropping = False
         tsLabel1.Text = "登録数:" & FlowLayoutPanel1.Controls.Count & "件"
         tsLabel1.ForeColor = Color.Black
     End Sub
@@ -447,14 +449,14 @@ Public Class frmIconImageAdd
                 If Not rtnCD Then Exit For
                 Try
                     Using fs As New System.IO.FileStream(aFileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-                        Dim myImage As Image
-                        myImage = Image.FromStream(fs, True, True)
+                        Using myImage As Image = Image.FromStream(fs, True, True)
                         If myImage.Size.Width > (16 * 8) Or myImage.Size.Height > (16 * 8) Then
                             rtnCD = False
                             tsLabel1.Text = "サイズが大きすぎる画像を含んでいます(128Pixel以上)"
                             tsLabel1.ForeColor = Color.Red
                             Exit For
                         End If
+                        End Using
                     End Using
                 Catch ex As Exception
                     rtnCD = False
@@ -489,7 +491,7 @@ Public Class frmIconImageAdd
                     Dim myImage As Image = Nothing
                     Try
                         Using fs As New System.IO.FileStream(aFileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-                            myImage = Image.FromStream(fs, True, True)
+                            myImage = Image.FromStream(New System.IO.MemoryStream(New System.IO.BinaryReader(fs).ReadBytes(CInt(fs.Length))), True, True)
                         End Using
                         Dim myPictureBox As PictureBox = PicBoxArrayCreateSub()
                         myPictureBox.Image = myImage
