@@ -94,6 +94,7 @@ Public Class frmRestart
             Case 2
                 Label1.Text = "アソートエリアの設定が変更されましたので、操作を続ける場合は再起動が必要です。" & vbNewLine
             Case Else
+                Label1.Text = ""
         End Select
         ' Appends to the reason sentence set above, so the Select Case must run first.
         Label1.Text += "下のボタンで再起動するかしないかを選択して下さい。" & vbNewLine
