@@ -308,7 +308,7 @@ Public Class frmStrTemplate
     ' Windows file names ignore case, so when renaming, a name that differs only in case is
     ' treated as no change.
     If AddChangeSw = False AndAlso oldName.ToLower = newName.ToLower Then
-      e.Node.EndEdit(False)
+      e.Node.EndEdit(False) : e.CancelEdit = True
       TreeView1.LabelEdit = False : TreeView1.SelectedNode = e.Node
       Exit Sub
     End If
@@ -318,7 +318,7 @@ Public Class frmStrTemplate
       e.CancelEdit = True : e.Node.BeginEdit() : Exit Sub
     End If
 
-    e.Node.EndEdit(False)
+    e.Node.EndEdit(False) : e.CancelEdit = True : e.Node.Text = newName
     ' Name is updated first so the key lookup on the next line finds this node.
     TreeView1.LabelEdit = False : e.Node.Name = newName
     curTemplateName = newName : TreeView1.SelectedNode = rn.Nodes(curTemplateName)
@@ -419,6 +419,7 @@ Public Class frmStrTemplate
       Dim nNode As New TreeNode(orgNode.Text, orgNode.ImageIndex, orgNode.SelectedImageIndex)
       nNode.Name = orgNode.Text
       tn.Parent.Nodes.Insert(tn.Index + 1, nNode)
+      Call strTemplateSaveSub()
       TreeView1.SelectedNode = nNode : curTemplateName = nNode.Text : Call strTemplateReadSub()
       orgNode.Remove()
     End If
@@ -603,10 +604,11 @@ Public Class frmStrTemplate
 
         If Array.IndexOf(myExt, extLower) <> -1 Then
           Try
-            Dim fs As System.IO.FileStream
-            fs = System.IO.File.OpenRead(dropList(0))
-
-            PhotoImage = Image.FromStream(fs, False, False)
+            Using fs As System.IO.FileStream = System.IO.File.OpenRead(dropList(0))
+              Using img As Image = Image.FromStream(fs, False, False)
+                PhotoImage = New Bitmap(img)
+              End Using
+            End Using
             csPhotoPaste.Enabled = True
           Catch ex As Exception
             ' On failure a placeholder image is stored, but the paste item stays disabled.
