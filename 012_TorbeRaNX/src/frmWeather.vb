@@ -45,11 +45,15 @@ Public Class frmWeather
         ' WeatherIdx is one higher than the icon's number, and 0 means no mark. For example,
         ' Picture1_4 is framed when WeatherIdx is 5.
         If WeatherIdx > 0 AndAlso WeatherIdx = i + 1 Then
-            e.Graphics.DrawRectangle(New Pen(Color.Red, 3), New Rectangle(New Point(1, 1), New Size(CType(sender, PictureBox).Width - 3, CType(sender, PictureBox).Height - 3)))
+            Using p As New Pen(Color.Red, 3)
+                e.Graphics.DrawRectangle(p, New Rectangle(New Point(1, 1), New Size(CType(sender, PictureBox).Width - 3, CType(sender, PictureBox).Height - 3)))
+            End Using
         Else
             ' DrawRectangle covers Width+1 pixels, so Width-1 keeps the right and bottom edges
             ' inside the box.
-            e.Graphics.DrawRectangle(New Pen(Color.Gray, 1), New Rectangle(New Point(0, 0), New Size(CType(sender, PictureBox).Width - 1, CType(sender, PictureBox).Height - 1)))
+            Using p As New Pen(Color.Gray, 1)
+                e.Graphics.DrawRectangle(p, New Rectangle(New Point(0, 0), New Size(CType(sender, PictureBox).Width - 1, CType(sender, PictureBox).Height - 1)))
+            End Using
 
         End If
     End Sub
@@ -383,11 +387,14 @@ Public Class frmWeather
             Dim MarkFile As String = splWeatherImageFolder & "\A" & Format(WeatherIdx - 1, "00") & ".png"
             If IO.File.Exists(MarkFile) Then
                 WeatherMark = Image.FromFile(MarkFile)
+            Else
+                WeatherMark = Nothing
             End If
         End If
 
 
         '気温読み込み
+        KionHaniKumitateSub()
         objKion = New TRZR_ClassLibrary.KionInfo(KionFile)
         objKion.KionDataRead(WeaCurDate.ToString("yyyy/MM/dd"))
         KionL = objKion.KionLStrLink
@@ -480,8 +487,8 @@ Public Class frmWeather
                     ComboBox1.Items.Add(s.ToString("0"))
                 Next
             Case Else
-                For s As Single = LimitLow To LimitHigh Step 0.1
-                    ComboBox1.Items.Add(s.ToString("0.0"))
+                For s As Integer = CInt(LimitLow * 10) To CInt(LimitHigh * 10)
+                    ComboBox1.Items.Add((s / 10).ToString("0.0"))
                 Next
         End Select
 
@@ -496,8 +503,8 @@ Public Class frmWeather
                     ComboBox2.Items.Add(s.ToString("0"))
                 Next
             Case Else
-                For s As Single = LimitHigh To LimitLow Step -0.1
-                    ComboBox2.Items.Add(s.ToString("0.0"))
+                For s As Integer = CInt(LimitHigh * 10) To CInt(LimitLow * 10) Step -1
+                    ComboBox2.Items.Add((s / 10).ToString("0.0"))
                 Next
         End Select
     End Sub
