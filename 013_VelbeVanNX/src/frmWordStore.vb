@@ -281,6 +281,14 @@ Public Class frmWordStore
     Private Sub DataGridView1_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles _
         DataGridView1.ColumnHeaderMouseClick
         Me.tsSave.Enabled = True
+        ' Sorting moves rows, so the chosen row is cleared.
+        SelRowIdx = -1
+        For ii As Integer = 0 To Me.DataGridView1.RowCount - 2
+            Me.DataGridView1.Item(0, ii).Style.BackColor = Color.White
+            Me.DataGridView1.Item(1, ii).Style.BackColor = Color.White
+        Next
+        Me.tsUpBtn.Enabled = False
+        Me.tsDownBtn.Enabled = False
     End Sub
 
     ''' <summary>
@@ -431,11 +439,11 @@ Public Class frmWordStore
 
         Try
             ' Setting Normal first clears read-only and other flags so Save can overwrite the
-            ' file. Only XmlException is caught here.
+            ' file. XML, file-system and access errors are caught here.
             System.IO.File.SetAttributes(wordXmlFile, System.IO.FileAttributes.Normal)
             System.IO.File.SetAttributes(wordXmlFile, System.IO.FileAttributes.Archive)
             xmlWordDoc.Save(wordXmlFile)
-        Catch ex As Xml.XmlException
+        Catch ex As Exception When TypeOf ex Is Xml.XmlException OrElse TypeOf ex Is System.IO.IOException OrElse TypeOf ex Is UnauthorizedAccessException
             MsgBox("単語ストアXmlファイルの更新の際エラーが発生しました。" & vbCrLf & ex.ToString, vbCritical, "徒然Diary.NX")
         End Try
 
