@@ -175,10 +175,10 @@ Public Class frmFaceMarkAdd
             Case "tsExit"
                 Me.Close
             Case "tsSave"
-                ' The save clears tsSave.Enabled before Close, so Closing does not ask about
-                ' unsaved changes.
-                FaceDataSaveSub
+                ' tsSave.Enabled is cleared before the save and set again only when the write
+                ' fails, so Closing asks about unsaved changes only in that case.
                 tsSave.Enabled = False
+                FaceDataSaveSub
 
                 Me.Close
         End Select
@@ -280,10 +280,16 @@ Public Class frmFaceMarkAdd
                     FaceMarkInput.Dispose
                 End If
                 SelFaceMark.Parent.BackColor = IIf(BkColorSave = Color.LightGray, Color.LightGray, Color.Transparent)
+                If SelFaceMark.Parent.Parent Is Nothing Then
+                    SelFaceMark.Parent.Dispose()
+                    SelFaceMark = Nothing
+                End If
                 FaceMarkInput.Dispose
             Case "FaceMarkDelete"
                 If MsgBox("削除すると元に戻すことはできません。いいですか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "徒然Diary.NX") = MsgBoxResult.Yes Then
                     FlowLayoutPanel1.Controls.Remove(SelFaceMark.Parent)
+                    SelFaceMark.Parent.Dispose()
+                    SelFaceMark = Nothing
                     tsSave.Enabled = True
 
                     tsLabel1.Text = "登録数:" & FlowLayoutPanel1.Controls.Count & "件"
@@ -404,9 +410,10 @@ PROC_EXIT:
             Try
                 ' The file is read as Shift_JIS. The declaration written in FaceDataSaveSub makes
                 ' XmlDocument.Save write the same encoding.
-                Dim sr As New IO.StreamReader(FaceXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-                xDoc.Load(sr)
-                sr.Close()
+                Using sr As New IO.StreamReader(FaceXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+                    xDoc.Load(sr)
+                    sr.Close()
+                End Using
             Catch ex As Exception
                 MsgBox("顔文字XMLデータが壊れているようです。処理を継続できないのでウィンドウを閉じます。" & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.Exclamation, "徒然Diary.NX")
                 Me.Close
@@ -779,8 +786,9 @@ PROC_EXIT:
                 IO.File.SetAttributes(FaceXmlFile, IO.FileAttributes.Archive)
             End If
             xDoc.Save(FaceXmlFile)
-        Catch ex As XmlException
+        Catch ex As Exception
             MsgBox("顔文字XMLファイルの更新の際エラーが発生しました。" & vbCrLf & ex.ToString, MsgBoxStyle.Critical, "徒然Diary.NX")
+            tsSave.Enabled = True
         End Try
     End Sub
     Private Sub FaceMarkAdd_RegistrySub(ByRef Syori As String)
@@ -828,6 +836,7 @@ PROC_EXIT:
 
         ' The balloon is sized to the tooltip text measured in a 30-point font.
         e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), fntP)
+        fntP.Dispose()
     End Sub
 
 End Class
