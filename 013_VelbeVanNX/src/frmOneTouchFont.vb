@@ -256,7 +256,7 @@ Public Class frmOneTouchFont
         ' For example, preset 2 at 12 points, bold and underlined in red, is stored under Font2
         ' ending in "/12/1/0/1/0/255".
         For Idx = 0 To 2
-            FontString = ComboBox1(Idx).Text & "/" & ComboBox2(Idx).Text & "/"
+            FontString = ComboBox1(Idx).Text & "/" & If(IsNumeric(ComboBox2(Idx).Text), ComboBox2(Idx).Text, CStr(fontSize1)) & "/"
             ' Any colour other than White is written as on, while the preview and the link check
             ' test for Orange, so the buttons must only ever hold White or Orange for these to
             ' agree.
@@ -427,9 +427,9 @@ Public Class frmOneTouchFont
     ''' -------------------------------------------------------------------------------------------
     Private Sub Label1FontSetSub(Idx As Integer)
 
-        ' The size text goes through CInt, so a typed size that is not a number throws. The styles
+        ' A typed size that is not a number counts as fontSize1, as SaveBtn_Click stores it. The styles
         ' are then added according to the button colours.
-        Label1(Idx).Font = New Font(ComboBox1(Idx).Text, CInt(ComboBox2(Idx).Text))
+        Label1(Idx).Font = New Font(ComboBox1(Idx).Text, CInt(If(IsNumeric(ComboBox2(Idx).Text), ComboBox2(Idx).Text, fontSize1)))
 
         If BBtn(Idx).BackColor = Color.Orange Then Label1(Idx).Font = New Font(Label1(Idx).Font, Label1(Idx).Font.Style Or FontStyle.Bold)
         If IBtn(Idx).BackColor = Color.Orange Then Label1(Idx).Font = New Font(Label1(Idx).Font, Label1(Idx).Font.Style Or FontStyle.Italic)
@@ -515,6 +515,7 @@ Public Class frmOneTouchFont
 
             'Label1のポジションのセット
             Label1PosSetSub(Idx)
+            Label3(Idx).Size = New Size(Label1(Idx).Right - Label2(Idx).Left, 1)
             'LinkLabel非表示
             LinkLabel1(Idx).Visible = False
             LinkLabel1(Idx).ForeColor = Color.Black
@@ -565,7 +566,7 @@ Public Class frmOneTouchFont
         ' Same default test as in Load, but on the live controls. Keep both in step with the
         ' default string Load falls back to.
         If ComboBox1(Idx).Text = fontName1 AndAlso
-                CInt(ComboBox2(Idx).Text) = fontSize1 AndAlso
+                CInt(If(IsNumeric(ComboBox2(Idx).Text), ComboBox2(Idx).Text, fontSize1)) = fontSize1 AndAlso
                 BBtn(Idx).BackColor = Color.White AndAlso
                 IBtn(Idx).BackColor = Color.White AndAlso
                 UBtn(Idx).BackColor = Color.White AndAlso
