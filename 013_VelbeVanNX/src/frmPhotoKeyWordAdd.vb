@@ -260,6 +260,7 @@ Public Class frmPhotoKeyWordAdd
                 If NewFrm.rSaveFlag Then
                     '一旦現在のキーワードを削除し、新規追加処理で再表示
                     FlowLayoutPanel1.Controls.Remove(SelKeyWord)
+                    tsSave.Enabled = True
                     ' The edited text goes back at SelIdx, the slot the old label held, so editing
                     ' keeps the order. If the returned text is empty, nothing is re-added and the
                     ' keyword is gone from the list.
@@ -297,7 +298,7 @@ Public Class frmPhotoKeyWordAdd
                     tsLabel1.ForeColor = IIf(DarkMode, Color.White, Color.Black)
 
                     'クリップボード元文字列クリア
-                    If GetSetting("TorbeRa.NP", "StartUp", "ClipBoardClear", "") Then
+                    If GetSetting("TorbeRa.NP", "StartUp", "ClipBoardClear", "True") Then
                         System.Windows.Forms.Clipboard.Clear()
                     End If
 
@@ -411,9 +412,10 @@ Public Class frmPhotoKeyWordAdd
         If IO.File.Exists(PhotoKeywordXmlFile) Then
             Try
                 ' Read as Shift_JIS to match the encoding that PhotoKeyWordDataSaveSub declares.
-                Dim sr As New System.IO.StreamReader(PhotoKeywordXmlFile, Encoding.GetEncoding("SHIFT_JIS"))
-                xmlDoc.Load(sr)
-                sr.Close()
+                Using sr As New System.IO.StreamReader(PhotoKeywordXmlFile, Encoding.GetEncoding("SHIFT_JIS"))
+                    xmlDoc.Load(sr)
+                    sr.Close()
+                End Using
             Catch ex As Exception
                 MsgBox("写真キーワードXMLデータが壊れているようです。" &
                             "処理を継続できませんのでウィンドウを閉じます。" & vbCrLf & vbCrLf & ex.ToString,
@@ -736,14 +738,16 @@ Public Class frmPhotoKeyWordAdd
 
         'ファイル属性を読み取り/書き込みに変更
         Try
-            ' Normal clears read-only and other attributes so Save can overwrite the file. Only
-            ' XmlException is handled below; other exceptions leave this method.
-            System.IO.File.SetAttributes(PhotoKeywordXmlFile, System.IO.FileAttributes.Normal)
-            System.IO.File.SetAttributes(PhotoKeywordXmlFile, System.IO.FileAttributes.Archive)
+            ' Normal clears read-only and other attributes so Save can overwrite an existing file.
+            ' Errors are reported below and end this method.
+            If System.IO.File.Exists(PhotoKeywordXmlFile) Then
+                System.IO.File.SetAttributes(PhotoKeywordXmlFile, System.IO.FileAttributes.Normal)
+                System.IO.File.SetAttributes(PhotoKeywordXmlFile, System.IO.FileAttributes.Archive)
+            End If
 
             xmlDoc.Save(PhotoKeywordXmlFile)
 
-        Catch ex As System.Xml.XmlException
+        Catch ex As Exception
             MsgBox("写真キーワードXMLファイルの更新の際エラーが発生しました。" & vbCrLf &
                    ex.ToString,
                     MsgBoxStyle.Critical,
@@ -821,10 +825,11 @@ Public Class frmPhotoKeyWordAdd
     Private Sub ToolTip1_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup
 
         'フォント指定
-        Dim XXX As New Font("メイリオ", 30)
+        Using XXX As New Font("メイリオ", 30)
 
-        'サイズを指定
-        e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), XXX)
+            'サイズを指定
+            e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), XXX)
+        End Using
 
     End Sub
 End Class
