@@ -170,10 +170,11 @@ Public Class frmPhotoKeyword
                     ' set and ReadOnly cleared before the overwrite.
                     System.IO.File.SetAttributes(PhotoKeywordXmlFile, IO.FileAttributes.Archive)
                     xmlPhotoKeywordDoc.Save(PhotoKeywordXmlFile)
-                Catch ex As System.Xml.XmlException
+                Catch ex As Exception
                     MsgBox("写真キーワードXmlファイルの更新の際エラーが発生しました。" & vbNewLine & ex.ToString, MsgBoxStyle.Critical, "徒然Diary.NX")
+                    Return
                 End Try
-                ' Cleared even after a caught error, so the Close that follows never prompts.
+                ' Cleared only after a successful save, so the Close that follows never prompts.
                 tsSave.Enabled = False
                 Close()
 
@@ -298,8 +299,8 @@ Public Class frmPhotoKeyword
             End If
 
             '選択した行の上下ボタンの使用可状態設定
-            tsUpBtn.Enabled = IIf(e.RowIndex > 0, True, False)
-            tsDownBtn.Enabled = IIf(e.RowIndex < DataGridView1.RowCount - 2, True, False)
+            tsUpBtn.Enabled = IIf(SelRowIdx > 0, True, False)
+            tsDownBtn.Enabled = IIf(SelRowIdx >= 0 AndAlso SelRowIdx < DataGridView1.RowCount - 2, True, False)
             If tsDownBtn.Enabled = False Then
                 tsDownBtn.ToolTipText = ToolTipText2
             End If
@@ -347,7 +348,9 @@ Public Class frmPhotoKeyword
         ' Typing in the new-row line adds a fresh one at e.RowIndex. The fresh line gets the blank
         ' image and the row above, now a keyword, gets the arrow.
         DataGridView1(0, e.RowIndex).Value = My.Resources.Brank
-        DataGridView1(0, e.RowIndex - 1).Value = My.Resources.Arrow
+        If e.RowIndex > 0 Then
+            DataGridView1(0, e.RowIndex - 1).Value = My.Resources.Arrow
+        End If
 
     End Sub
 
@@ -393,6 +396,9 @@ Public Class frmPhotoKeyword
         If DGVTextBox IsNot Nothing Then
             ' Conversion runs first so the XML receives the trimmed, replaced text.
             CharaConvSub()
+            If Not DataGridView1.Rows(e.RowIndex).IsNewRow Then
+                DataGridView1(e.ColumnIndex, e.RowIndex).Value = DGVTextBox.Text
+            End If
             DOMUpdateSub()
         End If
 
@@ -479,11 +485,24 @@ Public Class frmPhotoKeyword
 
         ' Rebuilds the XML in display order, renumbering 位置 from 1 to n. With three keywords the
         ' tags become 1, 2 and 3.
+        SelRowIdx = -1
         For i As Integer = 0 To DataGridView1.Rows.Count - 2
             DataGridView1.Rows(i).Tag = (i + 1).ToString
+            If DataGridView1(0, i).Style.BackColor = Color.LightBlue Then
+                SelRowIdx = i
+            End If
         Next
 
         DataGridView1.ClearSelection()
+        'ボタンの使用可能設定
+        tsUpBtn.Enabled = IIf(SelRowIdx > 0, True, False)
+        tsDownBtn.Enabled = IIf(SelRowIdx >= 0 AndAlso SelRowIdx < DataGridView1.RowCount - 2, True, False)
+        If tsDownBtn.Enabled = False Then
+            tsDownBtn.ToolTipText = ToolTipText2
+        End If
+        If tsUpBtn.Enabled = False Then
+            tsUpBtn.ToolTipText = ToolTipText3
+        End If
 
         ' RemoveAll also removes any attributes of the root element, not only its children.
         xmlPhotoKeywordRoot.RemoveAll()
@@ -622,9 +641,10 @@ Public Class frmPhotoKeyword
 
         Try
             ' Always read as Shift_JIS.
-            Dim srPhotoKeyword As New System.IO.StreamReader(PhotoKeywordXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-            xmlPhotoKeywordDoc.Load(srPhotoKeyword)
-            srPhotoKeyword.Close()
+            Using srPhotoKeyword As New System.IO.StreamReader(PhotoKeywordXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+                xmlPhotoKeywordDoc.Load(srPhotoKeyword)
+                srPhotoKeyword.Close()
+            End Using
             xmlPhotoKeywordRoot = xmlPhotoKeywordDoc.DocumentElement
             Return True
 
@@ -727,9 +747,10 @@ Public Class frmPhotoKeyword
     ''' </summary>
     Private Sub ToolTip1_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup
         ' The popup is sized as if the text were 30-point メイリオ.
-        Dim font As New Font("メイリオ", 30)
-        'ツールチップ文字列を取得し、大きさを計測する
-        e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), font)
+        Using font As New Font("メイリオ", 30)
+            'ツールチップ文字列を取得し、大きさを計測する
+            e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), font)
+        End Using
     End Sub
 
 End Class
