@@ -407,6 +407,7 @@ Public Class frmPhotoRtbPaste
         'ツールチップのサイズ設定
         e.ToolTipSize =
             TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), fnt)
+        fnt.Dispose()
     End Sub
 
 End Class
