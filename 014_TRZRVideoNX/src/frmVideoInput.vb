@@ -385,7 +385,6 @@ Friend Class frmVideoInput
                     '保存可能であれば
                     If SaveBtn.Enabled = True Then
                         Call doSaveSub()
-                        Me.Close()
                     End If
                     ' KeyPreview lets the form see the key first. Suppressing it keeps Shift+Enter
                     ' from adding a line break to the multiline comment.
@@ -616,11 +615,12 @@ Friend Class frmVideoInput
             Try
 
                 ' The keyword file is read as Shift_JIS.
-                Dim srTemp As New StreamReader(PhotoKeywordXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+                Using srTemp As New StreamReader(PhotoKeywordXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
 
 
-                xmlPhotoKeywordDoc.Load(srTemp)
-                srTemp.Close()
+                    xmlPhotoKeywordDoc.Load(srTemp)
+                    srTemp.Close()
+                End Using
 
             Catch ex As Exception
                 MsgBox("写真検索キーワードXMLデータが壊れているようです。" & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.Exclamation, "徒然Diary.NX")
@@ -639,7 +639,16 @@ Friend Class frmVideoInput
     Private Sub KeywordDisplaySub()
         'キーワードウィンドウへの表示
         FlowLayoutPanel1.SuspendLayout()
+        Dim oldCtrls As Control() = FlowLayoutPanel1.Controls.Cast(Of Control)().ToArray()
+        Dim oldFonts As Font() = oldCtrls.Select(Function(c) c.Font).ToArray()
+        Dim panelFont As Font = FlowLayoutPanel1.Font
         FlowLayoutPanel1.Controls.Clear()
+        For i As Integer = 0 To oldCtrls.Length - 1
+            oldCtrls(i).Dispose()
+            If oldFonts(i) IsNot panelFont Then
+                oldFonts(i).Dispose()
+            End If
+        Next
         FlowLayoutPanel1.AutoScroll = True
 
         ' With no file the root is Nothing, and the keyword panel stays empty.
