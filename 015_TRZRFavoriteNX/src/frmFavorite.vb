@@ -496,7 +496,7 @@ Public Class frmFavorite
                 e As System.Windows.Forms.NodeLabelEditEventArgs
             ) Handles TreeView1.AfterLabelEdit
         ' The TreeView passes a Nothing label when the edit was cancelled.
-        If e.Label Is Nothing Then
+        If e.Label Is Nothing OrElse e.Node.Parent Is Nothing Then
             e.CancelEdit = True
             Exit Sub
         ElseIf e.Label.Length = 0 Then
@@ -665,7 +665,7 @@ Public Class frmFavorite
             Dim droppedNode As TreeNode = CType(sender.GetNodeAt(sp.X, sp.Y), TreeNode)
             Dim dragNode As TreeNode = CType(e.Data.GetData("System.Windows.Forms.TreeNode"), TreeNode)
 
-            If droppedNode.Tag = "Folder" Or droppedNode.Tag = "Root" Then
+            If droppedNode IsNot Nothing AndAlso (droppedNode.Tag = "Folder" Or droppedNode.Tag = "Root") Then
                 'ドラッグされたノードがドロップ載するノードの親であるときは
                 'ドロップできない
                 If (droppedNode IsNot dragNode.Parent) Then
@@ -807,8 +807,11 @@ Public Class frmFavorite
             'XMLファイルから読み込み
             Dim semen As StreamReader
             semen = New StreamReader(favoriteXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-            xmlFvDoc.Load(semen)
-            semen.Close()
+            Try
+                xmlFvDoc.Load(semen)
+            Finally
+                semen.Close()
+            End Try
             '全体を取得
             xmlFvRoot = xmlFvDoc.DocumentElement
             '強制的に更新する
@@ -901,7 +904,9 @@ Public Class frmFavorite
 
         TreeView1.Nodes.Add(tNode)
 
-        Call TreeExtendSub(xmlFvRoot, tNode)
+        If xmlFvRoot IsNot Nothing Then
+            Call TreeExtendSub(xmlFvRoot, tNode)
+        End If
 
     End Sub
 
