@@ -269,6 +269,7 @@ Public Class frmBatchView
     '   Argument: Index 0=当月を表示 1=翌月に進む 2=前月に戻る 3=翌年に進む 4=前年に戻る 5=5年後に進む 6=5年前に戻る
     '-------------------------------------------------------------------------------
     Private Sub nextback_Sub(ByVal Index As Integer)
+        If ColIdx <> -1 Then Exit Sub
 
         '次・前へ呼び出し
         '-------------------------
