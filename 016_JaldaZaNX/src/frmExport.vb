@@ -367,7 +367,6 @@ Public Class frmExport
             ' A day whose assembled text is empty or a single newline writes nothing and is not
             ' counted in outCtr.
             If RtfBuffer2.Text <> "" And RtfBuffer2.Text <> vbNewLine Then
-                outCtr += 1
                 ' "ddd" gives the abbreviated weekday name of the current culture.
                 RtfBuffer3.Text = "■" & currentDate & " (" & CDate(currentDate).ToString("ddd") & ")" & vbNewLine
                 If Radio4.Checked = True Then
@@ -390,16 +389,18 @@ Public Class frmExport
                     RtfBuffer1.AppendText(RtfBuffer2.Text)
                     RtfBuffer1.AppendText(vbNewLine)
                 End If
+                outCtr += 1
             End If
 
         Catch ex As Exception
-            ' Errors here are reported and swallowed, so the caller's catch never counts them in
-            ' errCtr or errYear.
+            ' Errors here are reported and passed on, so the caller's catch counts them in
+            ' errCtr and errYear.
             MsgBox("エクスポートが異常終了しました。" & _
                    "出力するデータ量が多すぎる可能性がありますので" & _
                    "範囲を狭めて再度処理を行ってみて下さい。" & _
                    vbNewLine & vbNewLine & ex.ToString, _
                    MsgBoxStyle.Exclamation, "徒然Diary.NX")
+            Throw
         End Try
     End Sub
 
@@ -471,15 +472,14 @@ Public Class frmExport
                                 ElseIf Radio4.Checked = True Then
                                     RtfBuffer2.SaveFile(fileName & ".rtf", RichTextBoxStreamType.RichText)
                                 End If
+                                ' Here outCtr counts only the days whose read and save succeeded.
+                                outCtr += 1
                             Catch ex As Exception
                                 errCtr += 1
                                 If errYear = "" Then
                                     errYear = currentDate
                                 End If
                             End Try
-                            ' Here outCtr counts every day with data, including days whose read or
-                            ' save failed.
-                            outCtr += 1
                         End If
                         currentDate = DateAdd(DateInterval.Day, 1, CDate(currentDate)).ToString("yyyy/MM/dd")
                         Application.DoEvents()
