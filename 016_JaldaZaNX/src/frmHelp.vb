@@ -83,7 +83,6 @@ Public Class frmHelp
         ' PictureBox1 stays hidden; its image is stretched over the whole form as the balloon
         ' background.
         g.DrawImage(PictureBox1.Image, 0, 0, Me.Width, Me.Height)
-        g.Dispose()
     End Sub
 
     ''' <summary>
