@@ -37,6 +37,8 @@ Partial Public Class frmNoteView
             BottomLineDrawSub(True, e, MyPen)
         End If
 
+        MyPen.Dispose()
+
         ' Without this the grid would paint the cell again with its own borders over the custom
         ' lines.
         e.Handled = True
