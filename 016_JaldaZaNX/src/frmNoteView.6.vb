@@ -597,10 +597,12 @@ Partial Class frmNoteView
     End Sub
 
     Private Sub ToolTip1_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup
-        Dim FontA As New Font("メイリオ", 12)
-        ' The balloon is sized to the associated control's tooltip text, measured in a 12-point
-        ' font.
-        e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), FontA)
+        If ToolTip1.GetToolTip(e.AssociatedControl) = "" Then Exit Sub
+        Using FontA As New Font("メイリオ", 12)
+            ' The balloon is sized to the associated control's tooltip text, measured in a 12-point
+            ' font.
+            e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), FontA)
+        End Using
     End Sub
 
     Private Sub ToolTip2_Popup(sender As Object, e As System.Windows.Forms.PopupEventArgs) Handles ToolTip2.Popup
