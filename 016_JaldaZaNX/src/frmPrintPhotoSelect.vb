@@ -97,7 +97,7 @@ Public Class frmPrintPhotoSelect
                 If picKensu > 0 Then
                     ' One count per day with photos, in the same order as DateLabel.
                     ReDim Preserve picMaisu(lCtr)                               '横処理回数ごとの写真枚数配列再定義
-                    picMaisu(lCtr) = picKensu
+                    picMaisu(lCtr) = 0
                     Call DateLabelReadySub()                                    '日付ラベル作成サブルーチン
                     lCtr += 1                                                   '横向き処理回数加算
                     For ii As Integer = 0 To picKensu - 1
@@ -105,7 +105,7 @@ Public Class frmPrintPhotoSelect
                             Call PicAreaReadySub()                              'チェックボックス、写真ピクチャーボックス作成サブルーチン
                             Dim photoSizeFit As New TRZR_ClassLibrary.PhotoSizeFit
                             Call photoSizeFit.PhotoSizeFit(picThumbs(ii), PicBox(picBoxIdx), PicBoxInitWidth, PicBoxInitHeight)
-                            Call ThumbsPositioningSub(ii)                       '写真のサムネイルの位置決めサブルーチン
+                            Call ThumbsPositioningSub(picMaisu(lCtr - 1))       '写真のサムネイルの位置決めサブルーチン
                             PicBox(picBoxIdx).Image = picThumbs(ii)
                             SelBox(picBoxIdx).Visible = True
                             PicBox(picBoxIdx).Visible = True
@@ -116,10 +116,11 @@ Public Class frmPrintPhotoSelect
                             ImageDate(picBoxIdx) = curDate
                             ImageName(picBoxIdx) = picFileName(ii)
                             ImageComment(picBoxIdx) = picComment(ii)
+                            ' Advances only for photos that got a box, so the resize pass, which walks the
+                            ' picMaisu counts, reaches the same indexes.
+                            picMaisu(lCtr - 1) += 1
+                            picBoxIdx += 1
                         End If
-                        ' Advances for every photo of the day, so the resize pass, which walks the
-                        ' picMaisu counts, reaches the same indexes.
-                        picBoxIdx += 1
                     Next
                     vCtr += 1            '縦処理回数加算
                 End If
