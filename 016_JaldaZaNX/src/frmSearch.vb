@@ -58,6 +58,7 @@ Partial Public Class frmSearch
     Private HitCtr2 As Integer
     Private RTFWorkArea As New RichTextBox
     Private tempFolder As String            'テンポラリフォルダ
+    Private ReadOnly BoldFont As New Font("メイリオ", 9, FontStyle.Bold)    'ヒットの太字（ヒットごとに作らない）
     Private PgCtr As Integer
     Private curPage As Integer
     Private LinkDate As String
@@ -531,7 +532,7 @@ tsPreview.MouseLeave, tsEditor.MouseLeave, tsSetting.MouseLeave, tsPageSet.Mouse
                                 HitCount += 1
 
                                 RTFWorkArea.Select(strPos, SearchString(j).Length)      '大文字小文字を識別、全ての文字列で検索
-                                RTFWorkArea.SelectionFont = New Font("メイリオ", 9, FontStyle.Bold)  '太字
+                                RTFWorkArea.SelectionFont = BoldFont  '太字
                                 RTFWorkArea.SelectionColor = Color.Red
 
                                 HitCtr += 1
@@ -616,8 +617,9 @@ tsPreview.MouseLeave, tsEditor.MouseLeave, tsSetting.MouseLeave, tsPageSet.Mouse
                                         Dim newHitCtr As Integer = HitPos.GetUpperBound(0) - 1
                                         ReDim Preserve HitPos(newHitCtr)                           '配列を縮小
                                         ReDim Preserve HitLength(newHitCtr)
+                                    Else
+                                        i2 += 1
                                     End If
-                                    i2 += 1
                                 Loop While i2 < HitPos.GetUpperBound(0)
                             End If
 
@@ -820,7 +822,7 @@ NextDate:
 
         Select Case e.KeyCode
             Case Keys.Escape
-                Me.Close()
+                If Me.ControlBox Then Me.Close()
             Case Keys.Enter
                 If (e.Modifiers And Keys.Shift) = Keys.Shift Then
                     SearchBtn.PerformClick()
@@ -1161,6 +1163,7 @@ NextDate:
         Loop
         g.Dispose()
         FontM9.Dispose()
+        blueP.Dispose()
     End Sub
 
     ''' <summary>
