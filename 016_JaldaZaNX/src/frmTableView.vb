@@ -39,6 +39,8 @@ Public Class frmTableView
     Private RtfBody As New RichTextBox
     Private RtfWork As New RichTextBox
     Private Hizuke As String
+    Private ReadOnly DayFontBold As New Font("Meiryo UI", 9, FontStyle.Bold)
+    Private ReadOnly DayFontRegular As New Font("Meiryo UI", 9, FontStyle.Regular)
 
     ''' <summary>
     ''' Constructing this form also shows it modally. New returns only after the window has closed,
@@ -155,8 +157,7 @@ Public Class frmTableView
 
         ' Runs whether or not the close was canceled.
         If FmPopup IsNot Nothing Then
-            FmPopup.Dispose()
-            FmPopup = Nothing
+            Call PopupResetSub()
         End If
 
     End Sub
@@ -356,8 +357,7 @@ Public Class frmTableView
         If LoadSw = True Then
 
             If FmPopup IsNot Nothing Then
-                FmPopup.Dispose()
-                FmPopup = Nothing
+                Call PopupResetSub()
             End If
 
             Call DiaryDispSub(0)
@@ -379,8 +379,10 @@ Public Class frmTableView
         Next
 
         ' With ColIdx at -1 there is no current cell, and the next click opens a new popup.
-        RowIdx = -1
-        ColIdx = -1
+        If FmPopup Is Nothing Then
+            RowIdx = -1
+            ColIdx = -1
+        End If
 
     End Sub
 
@@ -594,13 +596,13 @@ Public Class frmTableView
                     Select Case CDate(d).ToString("ddd")
                         Case "日"
                             DataGridView1(cIdx * 2, jdx - 1).Style.ForeColor = Color.Red
-                            DataGridView1(cIdx * 2, jdx - 1).Style.Font = New Font("Meiryo UI", 9, FontStyle.Bold)
+                            DataGridView1(cIdx * 2, jdx - 1).Style.Font = DayFontBold
                         Case "土"
                             DataGridView1(cIdx * 2, jdx - 1).Style.ForeColor = Color.Blue
-                            DataGridView1(cIdx * 2, jdx - 1).Style.Font = New Font("Meiryo UI", 9, FontStyle.Bold)
+                            DataGridView1(cIdx * 2, jdx - 1).Style.Font = DayFontBold
                         Case Else
                             DataGridView1(cIdx * 2, jdx - 1).Style.ForeColor = Color.Black
-                            DataGridView1(cIdx * 2, jdx - 1).Style.Font = New Font("Meiryo UI", 9, FontStyle.Regular)
+                            DataGridView1(cIdx * 2, jdx - 1).Style.Font = DayFontRegular
                     End Select
 
                     If DiaryDataCheck(d) = True Then
@@ -841,6 +843,7 @@ Public Class frmTableView
             ElseIf e.ColumnIndex = 1 Or e.ColumnIndex = 3 Or e.ColumnIndex = 5 Or e.ColumnIndex = 7 Or e.ColumnIndex = 9 Then
                 Call BottomLineDrawSub2(e, p)
             End If
+            p.Dispose()
 
             ' Handled keeps the default painting from drawing over this.
             e.Handled = True
@@ -985,7 +988,7 @@ Public Class frmTableView
 
         ' While the context menu is visible the highlight stays; the menu's Closing handler clears
         ' it.
-        If e.RowIndex >= 0 AndAlso e.ColumnIndex > 0 AndAlso ContextMenuStrip4.Visible = False Then
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 AndAlso ContextMenuStrip4.Visible = False Then
 
             Dim cIdx As Integer = e.ColumnIndex \ 2
 
@@ -1108,6 +1111,20 @@ Public Class frmTableView
 
     End Sub
 
+    Private Sub PopupResetSub()
+        RemoveHandler FmPopup.FormClosed, New FormClosedEventHandler(AddressOf FmPopup_FormClosed)
+        FmPopup.Dispose()
+        FmPopup = Nothing
+        If ColIdx <> -1 AndAlso RowIdx <> -1 Then
+            DataGridView1(ColIdx * 2, RowIdx).Style.BackColor = Color.White
+            DataGridView1(ColIdx * 2 + 1, RowIdx).Style.BackColor = Color.White
+        End If
+        ColIdx = -1
+        RowIdx = -1
+        ToolStrip1.Enabled = True
+        ToolStrip2.Enabled = True
+    End Sub
+
     'ツールチップの自動的に消える値を設定
     Private Sub ToolStrip1_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsExit.MouseEnter,
     TsPrint.MouseEnter, tsNensu.MouseEnter, tsTopics.MouseEnter
@@ -1171,9 +1188,10 @@ Public Class frmTableView
     Private Sub ToolTip1_Popup(ByVal sender As Object, ByVal e As System.Windows.Forms.PopupEventArgs) Handles ToolTip1.Popup
 
         'ToolTipのサイズをToolTipに表示する文字列のサイズに合わせる
-        Dim toolTipFont As New Font("メイリオ", 10.0!)
-        ' Sizes the balloon to the text as measured in the 10 pt font.
-        e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), toolTipFont)
+        Using toolTipFont As New Font("メイリオ", 10.0!)
+            ' Sizes the balloon to the text as measured in the 10 pt font.
+            e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), toolTipFont)
+        End Using
 
     End Sub
 
