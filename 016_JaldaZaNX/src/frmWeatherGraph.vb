@@ -367,6 +367,7 @@ Public Class frmWeatherGraph
             Panel3.Controls.Add(Label23(rr))
 
             Label23(rr).AutoSize = True
+            Label23(rr).Font = New Drawing.Font("Arial", 12)
             Label23(rr).ForeColor =
                 IIf(DarkMode = True, Color.White, Color.Black)
 
@@ -417,7 +418,7 @@ Public Class frmWeatherGraph
                     If dd <= 0 Then Exit For
                     dd -= 1
                     DateArray(dd) = CStr(CDate(pDate).Year) & "/02/29"
-                    pDate = CDate(pDate).AddDays(-1).ToString("yyyy/MM/dd")
+                    pDate = CStr(CDate(pDate).Year) & "/02/28"
                     ' Continue For lets the loop's Step -1 move past the slot just filled with the
                     ' extra entry.
                     Continue For
@@ -428,7 +429,9 @@ Public Class frmWeatherGraph
 
         ' Slot 0 gets its own month label only when it starts mid-month; it is cleared when slot 0
         ' is a first day or holds no valid date.
-        If IsDate(DateArray(0)) = True Then
+        If mm < 0 Then
+            ' All three month labels already hold month starts, so slot 0 gets none of its own.
+        ElseIf IsDate(DateArray(0)) = True Then
             If CDate(DateArray(0)).Day > 1 Then
                 Label23(0).Text = DateArray(0).Substring(0, 7)
             Else
@@ -483,6 +486,7 @@ Public Class frmWeatherGraph
                 Label21(dd).Text = CDate(DateArray(dd)).Day
                 Label21(dd).Visible = True
             Else
+                Label21(dd).Text = ""
                 Label21(dd).Visible = False
             End If
 
@@ -494,10 +498,9 @@ Public Class frmWeatherGraph
         ' Label23 in.
         For dd = 0 To Label21.GetUpperBound(0) '0～61
             ' Index 0 also counts as a month start when DateSetSub gave it a mid-month label.
-            If Label21(dd).Text = "1" OrElse (dd = 0 AndAlso Label23(0).Text <> "") Then
+            If Label21(dd).Text = "1" OrElse (dd = 0 AndAlso Label23(0).Text = DateArray(0).Substring(0, 7)) Then
                 Label23(mm).Location =
                             New Point(Label21(dd).Left, Label21(dd).Bottom + 5 * perDPIY)
-                Label23(mm).Font = New Drawing.Font("Arial", 12)
                 mm += 1
             End If
         Next
@@ -564,6 +567,7 @@ Public Class frmWeatherGraph
             yy = ChartTop + 4 * RowHeight
             e.Graphics.FillRectangle(brush1,
                 ChartLeft, yy, ChartWidth, ChartTop + ChartHeight - yy)
+            brush1.Dispose()
 
             '縦線
             For ss = 0 To HData.GetUpperBound(1)  '0～61
@@ -647,7 +651,7 @@ Public Class frmWeatherGraph
                         xx = ChartLeft + CInt(ColWidth / 2) + ss2 * ColWidth
                         ' Worked example: with ChartTop 5 and PixelSu 8, 25 degrees gives yy = 5 +
                         ' (40 - 25) * 8 = 125.
-                        yy = ChartTop + (MaxValue - Data(ii, ss2)) * PixelSu
+                        yy = ChartTop + (MaxValue - Data(ii, ss2)) * PixelSu * perDPIY
                         e.Graphics.DrawEllipse(GridPen, xx - 2, yy - 2, 3, 3)
                     End If
                 End If
@@ -662,7 +666,7 @@ Public Class frmWeatherGraph
                 ' of a gap.
                 If Data(ii, ss) <> 999 Then
                     xx = ChartLeft + CInt(ColWidth / 2) + ss * ColWidth
-                    yy = ChartTop + (MaxValue - Data(ii, ss)) * PixelSu
+                    yy = ChartTop + (MaxValue - Data(ii, ss)) * PixelSu * perDPIY
                     pp1(cc) = New Point(xx, yy - 1)
                     cc += 1
                 End If
