@@ -2,6 +2,7 @@ Imports TALNOREL_ClassLibrary
 
 Public Class FrmKionSelect
     Private LoadSw As Boolean = False
+    Private RowFont As Font
 
     Private Sub FrmKionSelect_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Dim DarkMode As New DarkMode
@@ -50,9 +51,10 @@ Public Class FrmKionSelect
             DataGridWidth = DataGridWidth + DataGridView1.Columns(i).Width
         Next
 
+        RowFont = New Font("Arial", 9)
         For i = 0 To DataGridView1.RowCount - 1
             DataGridView1.Rows(i).Height = 17 * perDPIY
-            DataGridView1.Rows(i).DefaultCellStyle.Font = New Font("Arial", 9)
+            DataGridView1.Rows(i).DefaultCellStyle.Font = RowFont
             DataGridHeight = DataGridHeight + DataGridView1.Rows(i).Height
         Next
 
@@ -65,8 +67,8 @@ Public Class FrmKionSelect
 
         ' A pop-up reaching past the bottom of the working area is cut to fit, and the grid then
         ' scrolls.
-        If Me.Top + formHeight > Screen.GetWorkingArea(Me).Height Then
-            formHeight = Screen.GetWorkingArea(Me).Height - Me.Top
+        If Me.Top + formHeight > Screen.GetWorkingArea(Me).Bottom Then
+            formHeight = Screen.GetWorkingArea(Me).Bottom - Me.Top
             DataGridView1.Height = formHeight - 27 * perDPIY
         End If
 
@@ -105,6 +107,13 @@ Public Class FrmKionSelect
         ' Hover and click handlers stay inert until here, so events raised during setup are
         ' ignored.
         LoadSw = True
+    End Sub
+
+    Private Sub FrmKionSelect_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+        If RowFont IsNot Nothing Then
+            RowFont.Dispose()
+            RowFont = Nothing
+        End If
     End Sub
 
     Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles CloseButton.Click
