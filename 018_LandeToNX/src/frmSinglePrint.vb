@@ -108,7 +108,7 @@ Public Class frmSinglePrint
 				ExifStr = "撮影日時:" & mStr
 			End If
 			If mCameraType <> "" Then ExifStr &= " カメラ:" & mCameraType
-			If mExposure <> "" Then ExifStr &= "露出:" & mExposure
+			If mExposure <> "" Then ExifStr &= " 露出:" & mExposure
 			If mFNumber <> "" Then ExifStr &= " F値:" & mFNumber
 			If mISOSpeedRate <> "" Then ExifStr &= " ISO感度:" & mISOSpeedRate
 			' An exposure bias of exactly "0" is printed as "無し" instead of the number.
@@ -227,12 +227,14 @@ Public Class frmSinglePrint
 				.AllowVerticalFonts = False	'「文字の向き[縦書き/横書き]」の選択項目を表示するかどうか
 				.FixedPitchOnly = False		'固定ピッチフォントのみを選択できるかどうか
 				.AllowVectorFonts = True	'ベクトルフォントを選択できるかどうか
-				.Font = New Font(Label5.Text, CInt(Label6.Text))
-				If .ShowDialog = Windows.Forms.DialogResult.OK Then
-					Label5.Text = .Font.Name
-					Label6.Text = Math.Round(.Font.Size).ToString
-					doPrintPreviewControlSub()
-				End If
+				Using initFont As New Font(Label5.Text, CInt(Label6.Text))
+					.Font = initFont
+					If .ShowDialog = Windows.Forms.DialogResult.OK Then
+						Label5.Text = .Font.Name
+						Label6.Text = Math.Round(.Font.Size).ToString
+						doPrintPreviewControlSub()
+					End If
+				End Using
 			End With
 		End Using
 	End Sub
@@ -414,6 +416,9 @@ Public Class frmSinglePrint
 			e.Graphics.DrawString(ExifStr, prtFont, CharaBrush, New RectangleF(CSng(LeftLengthInfo(0)), PicY, LeftLengthInfo(1), ExifFontSize.Height), CharlFmt)
 		End If
 
+		CharaBrush.Dispose()
+		prtFont.Dispose()
+		CharlFmt.Dispose()
 		e.HasMorePages = False		'True=次ページ(ページ、ページ,,,単位で印刷する) / False=後続ページなし
 	End Sub
 
