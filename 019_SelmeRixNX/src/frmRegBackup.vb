@@ -92,15 +92,15 @@ Public Class frmRegBackup
             Const DiaryStr As String = "Software\VB and VBA Program Settings\TorbeRa.NP"
 
             'テキストファイルに書込
-            Dim sw As New StreamWriter(FileName, False, Encoding.GetEncoding("Shift_JIS"))
+            Using sw As New StreamWriter(FileName, False, Encoding.GetEncoding("Shift_JIS"))
 
             'キー(RegistryKey)を開く
-            Dim regkey As RegistryKey = Registry.CurrentUser.OpenSubKey(DiaryStr, False)
+            Using regkey As RegistryKey = Registry.CurrentUser.OpenSubKey(DiaryStr, False)
 
             'すべてのサブキー名を取得する
             If regkey IsNot Nothing Then
                 For Each subkeyName As String In regkey.GetSubKeyNames()
-                    Dim regkey2 As RegistryKey = Registry.CurrentUser.OpenSubKey(DiaryStr & "\" & subkeyName, False)
+                    Using regkey2 As RegistryKey = Registry.CurrentUser.OpenSubKey(DiaryStr & "\" & subkeyName, False)
                     ' A section deleted after GetSubKeyNames returned opens as Nothing and is
                     ' skipped.
                     If regkey2 Is Nothing Then Continue For
@@ -116,12 +116,15 @@ Public Class frmRegBackup
                     Next valueName
                     'キーを閉じる
                     regkey2.Close()
+                    End Using
                 Next subkeyName
                 'キーを閉じる
                 regkey.Close()
             End If
+            End Using
             'ファイルを閉じる
             sw.Close()
+            End Using
 
             ' Also shown when no settings key exists; the chosen file is then left empty.
             MsgBox("レジストリ情報のバックアップが正常に終了しました。", MsgBoxStyle.Information, "徒然Diary.NX")
