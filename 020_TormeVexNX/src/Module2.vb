@@ -31,6 +31,8 @@ Module Module2
         Call BitBlt(localDestHDC, 0, 0, frm.ClientRectangle.Width, frm.ClientRectangle.Height, localhDC, 0, 0, &HCC0020)
         objGraphicsSrc.ReleaseHdc(localhDC)
         objGraphicsDest.ReleaseHdc(localDestHDC)
+        objGraphicsSrc.Dispose()
+        objGraphicsDest.Dispose()
 
     End Sub
 End Module
