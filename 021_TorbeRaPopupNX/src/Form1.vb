@@ -1153,9 +1153,9 @@ Partial Public Class Form1
                 If File.Exists(ss) Then
                     Try
                         'サムネイル用のファイルあり&表示
-                        Dim fs As New IO.FileStream(ss, IO.FileMode.Open, IO.FileAccess.Read)
-                        picThumbs(ii) = Image.FromStream(fs, True, True)
-                        fs.Close()
+                        Using fs As New IO.FileStream(ss, IO.FileMode.Open, IO.FileAccess.Read)
+                            picThumbs(ii) = Image.FromStream(fs, True, True)
+                        End Using
                     Catch ex As Exception
                         'サムネイルのロード失敗
                         picThumbs(ii) = My.Resources.loadFail
@@ -1163,9 +1163,9 @@ Partial Public Class Form1
                 Else
                     Try
                         'サムネイル用のファイルが無いかロード失敗
-                        Dim fs As New IO.FileStream(picPath(ii), IO.FileMode.Open, IO.FileAccess.Read)
-                        picThumbs(ii) = Image.FromStream(fs, True, True)
-                        fs.Close()
+                        Using fs As New IO.FileStream(picPath(ii), IO.FileMode.Open, IO.FileAccess.Read)
+                            picThumbs(ii) = Image.FromStream(fs, True, True)
+                        End Using
                     Catch ex As Exception
                         'サムネイルのロード失敗
                         picThumbs(ii) = My.Resources.loadFail
@@ -1207,9 +1207,9 @@ Partial Public Class Form1
         Try
             ' The video XML is read as Shift_JIS. A read failure shows the error and returns
             ' False.
-            Dim objSr As New System.IO.StreamReader(videoXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
-            xmlVideoDoc.Load(objSr)
-            objSr.Close()
+            Using objSr As New System.IO.StreamReader(videoXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS"))
+                xmlVideoDoc.Load(objSr)
+            End Using
         Catch ex As Exception
             MsgBox("動画用XMLデータが壊れているようです。" & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.Question Or MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "徒然Diary.NX")
             Return False        ' 読み込みエラー
@@ -1261,10 +1261,11 @@ Partial Public Class Form1
         cmStrip.Items.Clear()
         For ii As Integer = 0 To VideoKensu - 1
             Try
-                Dim bmp1 As Bitmap = New Bitmap(VideoFileFolder & "\" & imgFNameArray(ii))
-                ' The menu image is 60 pixels wide, with the height keeping the aspect ratio.
-                ' Example: a 1920 by 1080 source gives 60 by 34, since CInt rounds 33.75.
-                bmp = New Bitmap(bmp1, 60, CInt(60 * (bmp1.Height / bmp1.Width)))
+                Using bmp1 As Bitmap = New Bitmap(VideoFileFolder & "\" & imgFNameArray(ii))
+                    ' The menu image is 60 pixels wide, with the height keeping the aspect ratio.
+                    ' Example: a 1920 by 1080 source gives 60 by 34, since CInt rounds 33.75.
+                    bmp = New Bitmap(bmp1, 60, CInt(60 * (bmp1.Height / bmp1.Width)))
+                End Using
             Catch ex As Exception
                 bmp = Nothing
             End Try
