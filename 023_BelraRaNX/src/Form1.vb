@@ -384,7 +384,7 @@ Public Class Form1
         PhotoDrawSub(True)
     End Sub
     Private Sub doOriginalSub()
-        pZoom = 100
+        pZoom = WinFitZoomHi()
         CurAngle = 0
         fadeSw = False
         PhotoDrawSub(False)
@@ -710,6 +710,7 @@ Public Class Form1
             Timer4.Enabled = False
         End If
 
+        If tmpImgData IsNot Nothing Then tmpImgData.Dispose()
         tmpImgData = orgImgData.Clone
 
         '表示時は回転を加える
@@ -818,6 +819,12 @@ Public Class Form1
         ' rescale the full-size photo. fadeCt1 goes from 30 to 98 in steps of 2 at 15 ms, which is
         ' 35 ticks, about 0.5 s, with alpha from 0.30 to 0.98. Only after that does the real image
         ' get set.
+        If Timer3.Enabled Then
+            Timer3.Enabled = False
+            fadeBmp.Dispose()
+            fadeGr.Dispose()
+            tmpImgData2.Dispose()
+        End If
         tmpImgData2 = New Bitmap(tmpImgData, PictureBox6.Width, PictureBox6.Height)
         fadeBmp = New Bitmap(tmpImgData2.Width, tmpImgData2.Height)
         fadeGr = PictureBox6.CreateGraphics()
@@ -840,6 +847,7 @@ Public Class Form1
         Timer3.Enabled = False
         fadeBmp.Dispose()
         fadeGr.Dispose()
+        tmpImgData2.Dispose()
         Call CmtDispSub()
 
     End Sub
@@ -961,7 +969,7 @@ Public Class Form1
                 ElseIf posL >= 0 Then
                     '左マージンが出ている
                     pb.Left = 0
-                ElseIf posR >= pb.Parent.Right Then
+                ElseIf posR >= pb.Parent.Width Then
                     pb.Left = posL
                 Else
                     pb.Left = pb.Parent.Width - pb.Width
@@ -975,7 +983,7 @@ Public Class Form1
                     pb.Top = (pb.Parent.Height - pb.Height) / 2
                 ElseIf posT >= 0 Then
                     pb.Top = 0
-                ElseIf posB >= pb.Parent.Bottom Then
+                ElseIf posB >= pb.Parent.Height Then
                     pb.Top = posT
                 Else
                     pb.Top = pb.Parent.Height - pb.Height
