@@ -279,6 +279,7 @@ Public Class frmTableView
 
     '（処理）cmdYear,cmdMonthを元に表示年月を現在に設定しなおし
     Private Sub nextback_Sub(ByRef Index As Integer)
+        If ColIdx <> -1 Then Exit Sub
 
         ' Built on day 1 so AddMonths never clamps a day such as 31 to the end of a shorter month.
         Dim D As Date = curYYYY & "/" & curMM & "/01"
