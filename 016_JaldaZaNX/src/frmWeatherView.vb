@@ -442,6 +442,7 @@ Public Class frmWeatherView
 
     Private Sub frmWeatherView_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         '------------------------------------------
+        If WPicIdx <> -1 AndAlso e.KeyCode <> Keys.Escape Then Exit Sub
         Select Case e.KeyCode
             Case Keys.Escape    '終了
                 Me.Close()
