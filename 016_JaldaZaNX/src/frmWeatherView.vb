@@ -964,7 +964,7 @@ Public Class frmWeatherView
                             ' Converts a temperature to a y position at PixelSu pixels per degree,
                             ' with MaxValue at ChartTop. For example, 25℃ gives ChartTop + (40 -
                             ' 25) × 3 = ChartTop + 45.
-                            Dim WY As Integer = ChartTop + ((MaxValue - Data4(ii, ii2)) * PixelSu)
+                            Dim WY As Integer = ChartTop + ((MaxValue - Data4(ii, ii2)) * PixelSu * perDPIY)
                             e.Graphics.DrawEllipse(GBrush, WX - 2, WY - 2, 3, 3)
                         End If
                     End If
@@ -977,7 +977,7 @@ Public Class frmWeatherView
                 For ii2 = 0 To Data.GetUpperBound(1)
                     If Data4(ii, ii2) <> 999 Then
                         Dim WX As Integer = ChartLeft + CInt(ColWidth / 2) + (ii2 * ColWidth)
-                        Dim WY As Integer = ChartTop + (((MaxValue - Data4(ii, ii2))) * PixelSu)
+                        Dim WY As Integer = ChartTop + (((MaxValue - Data4(ii, ii2))) * PixelSu * perDPIY)
                         kanou(Kai) = New Point(WX, WY - 1)
                         Kai += 1
                     End If
@@ -993,21 +993,21 @@ Public Class frmWeatherView
                     If Data4(ii, ii2) <> 999 Then
                         If Data4(ii, ii2) >= MinValue Then
                             Dim WX As Integer = ChartLeft + CInt(ColWidth / 2) + (ii2 * ColWidth)
-                            Dim WY As Integer = ChartTop + ((MaxValue - Data4(ii, ii2)) * PixelSu)
+                            Dim WY As Integer = ChartTop + ((MaxValue - Data4(ii, ii2)) * PixelSu * perDPIY)
                             ' Bars grow from the 0℃ line at ChartTop + 40 × 3 = ChartTop + 120. A
                             ' positive value fills upward from WY to that line. For example, 10℃
                             ' starts at ChartTop + 90 and is 30 pixels tall.
                             If Data4(ii, ii2) > 0 Then
                                 e.Graphics.FillRectangle(GBrush, _
                                                             WX - 3, WY, _
-                                                            6, (Data4(ii, ii2) * PixelSu))
+                                                            6, (Data4(ii, ii2) * PixelSu * perDPIY))
                             ElseIf Data4(ii, ii2) < 0 Then
                                 e.Graphics.FillRectangle(GBrush, _
-                                                            WX - 3, ChartTop + (MaxValue * PixelSu), _
-                                                            6, WY - ChartTop - (MaxValue * PixelSu))
+                                                            WX - 3, ChartTop + (MaxValue * PixelSu * perDPIY), _
+                                                            6, WY - ChartTop - (MaxValue * PixelSu * perDPIY))
                             Else
                                 e.Graphics.FillRectangle(GBrush, _
-                                                            WX - 3, ChartTop + (MaxValue * PixelSu), _
+                                                            WX - 3, ChartTop + (MaxValue * PixelSu * perDPIY), _
                                                             6, 1)
                             End If
                         End If
