@@ -1189,6 +1189,7 @@ Public Class frmTableView
     Private Sub ToolTip1_Popup(ByVal sender As Object, ByVal e As System.Windows.Forms.PopupEventArgs) Handles ToolTip1.Popup
 
         'ToolTipのサイズをToolTipに表示する文字列のサイズに合わせる
+        If ToolTip1.GetToolTip(e.AssociatedControl) = "" Then Exit Sub
         Using toolTipFont As New Font("メイリオ", 10.0!)
             ' Sizes the balloon to the text as measured in the 10 pt font.
             e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), toolTipFont)
