@@ -625,10 +625,12 @@ Public Class frmBatchView
     Private Sub ToolTip1_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup
 
         'ToolTipのfont、size
-        Dim tooltipFont As New System.Drawing.Font("メイリオ", 10)
-        ' ToolTip1 is owner-drawn. Its size follows the text registered for the control through
-        ' SetToolTip, measured in Meiryo 10.
-        e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), tooltipFont)
+        If ToolTip1.GetToolTip(e.AssociatedControl) = "" Then Exit Sub
+        Using tooltipFont As New System.Drawing.Font("メイリオ", 10)
+            ' ToolTip1 is owner-drawn. Its size follows the text registered for the control through
+            ' SetToolTip, measured in Meiryo 10.
+            e.ToolTipSize = TextRenderer.MeasureText(ToolTip1.GetToolTip(e.AssociatedControl), tooltipFont)
+        End Using
 
     End Sub
 
