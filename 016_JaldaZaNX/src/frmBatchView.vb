@@ -34,6 +34,8 @@ Public Class frmBatchView
     ''' This is Nothing whenever no popup is open.
     ''' </summary>
     Public FmPopup As FrmPopup
+    Private ReadOnly DayFontBold As New System.Drawing.Font("メイリオ", 9.0F, FontStyle.Bold)
+    Private ReadOnly DayFontRegular As New System.Drawing.Font("メイリオ", 9.0F, FontStyle.Regular)
 
     '-------------------------------------------------------------------------------
     '　Name： frmBatchView　
@@ -354,13 +356,13 @@ Public Class frmBatchView
             Select Case CDate(curYYMMDD).ToString("ddd")
                 Case "日"
                     DataGridViewEx1(0, idx).Style.ForeColor = Color.Red
-                    DataGridViewEx1(0, idx).Style.Font = New System.Drawing.Font("メイリオ", 9.0F, FontStyle.Bold)
+                    DataGridViewEx1(0, idx).Style.Font = DayFontBold
                 Case "土"
                     DataGridViewEx1(0, idx).Style.ForeColor = Color.Blue
-                    DataGridViewEx1(0, idx).Style.Font = New System.Drawing.Font("メイリオ", 9.0F, FontStyle.Bold)
+                    DataGridViewEx1(0, idx).Style.Font = DayFontBold
                 Case Else
                     DataGridViewEx1(0, idx).Style.ForeColor = Color.Black
-                    DataGridViewEx1(0, idx).Style.Font = New System.Drawing.Font("メイリオ", 9.0F, FontStyle.Regular)
+                    DataGridViewEx1(0, idx).Style.Font = DayFontRegular
             End Select
         Next
         '今月データを読む
