@@ -226,6 +226,26 @@ Public Class JaldaZaTests
     End Sub
 
     <Fact>
+    Public Sub BatchViewKeepsItsMonthWhileADayPopupIsOpen()
+        Dim root = NewRoot()
+        PopupFavoriteTests.WriteDay(root, #2024/03/31#, "", "End of March.")
+        Dim shown = ""
+        AfterShown(Of frmBatchView)(Sub(f)
+                                     f.DataGridViewEx1.FirstDisplayedScrollingRowIndex = 30
+                                     Dim r = f.DataGridViewEx1.GetCellDisplayRectangle(1, 30, False)
+                                     Handler(f, "DataGridViewEx1_MouseClick", f.DataGridViewEx1, New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + 2, 0))
+                                     Pump(800)
+                                     Handler(f, "frmBatchView_KeyDown", f, New KeyEventArgs(Keys.Left))     '前月へ（ポップアップは 3/31 のまま）
+                                     f.FmPopup.Close()
+                                     Pump(200)
+                                     shown = f.Label1.Text & " " & f.DataGridViewEx1.RowCount
+                                 End Sub)
+        Dim v As New frmBatchView("2024/03")
+        Assert.Null(Failure)
+        Assert.Equal("2024年3月 31", shown)
+    End Sub
+
+    <Fact>
     Public Sub BatchViewShowsTheMonthChosenInAnotherYear()
         NewRoot()
         Dim shown = ""
