@@ -346,6 +346,27 @@ Public Class JaldaZaTests
     End Sub
 
     <Fact>
+    Public Sub ShortSearchResultJoinsHitsInsideAnotherHit()
+        Dim root = NewRoot()
+        PopupFavoriteTests.WriteDay(root, #2024/03/15#, "", "Cherry trees in full bloom.")
+        Dim result = ""
+        Dim owner As New Form
+        owner.Show()
+        AfterShown(Of frmSearch)(Sub(f)
+                                  f.CheckBox2.Checked = True
+                                  f.CheckBox1.Checked = True                 '結果を短縮表示する
+                                  f.Combo1.Text = "bloom loo oo"             '後の二つは最初の語の中
+                                  f.SearchBtn.PerformClick()
+                                  result = f.RichTextBox1.Text
+                              End Sub)
+        Dim s As New frmSearch(owner, "", New ToolStripButton)
+        owner.Close()
+        Assert.Null(Failure)
+        Assert.Contains("2024/03/15", result)
+        Assert.Contains("..........herry trees in full bloom." & vbLf, result)
+    End Sub
+
+    <Fact>
     Public Sub SearchResultsPreviewPrintsToThePdfPrinter()
         Dim root = NewRoot()
         PopupFavoriteTests.WriteDay(root, #2024/03/15#, "", "Cherry trees in full bloom.")
