@@ -436,4 +436,28 @@ Public Class JaldaZaTests
         Assert.Equal({"20240315.txt", "20240317.txt"}, Directory.GetFiles(dir).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(n) n).ToArray())
         Assert.StartsWith("Topics:雨の日" & vbCrLf & "雨の一日。", File.ReadAllText(dir & "\20240317.txt", sjis))
     End Sub
+
+    <Fact>
+    Public Sub ExportPerDayCountsOnlyTheDaysWritten()
+        Dim root = NewRoot()
+        PopupFavoriteTests.WriteDay(root, #2024/03/15#, "", "Cherry trees in full bloom.")
+        PopupFavoriteTests.WriteDay(root, #2024/03/17#, "", "雨の一日。")
+        Dim dir = root.TrimEnd("\"c) & "/days"
+        Directory.CreateDirectory(dir & "/20240315.txt")                'the 15th's file cannot be written: a folder has its name
+        Dim note = ""
+        AfterShown(Of frmExport)(Sub(f)
+                                  f.DateTimePicker1.Value = #2024/03/01#
+                                  f.DateTimePicker2.Value = #2024/03/31#
+                                  f.Radio2.Checked = True
+                                  f.Radio3.Checked = True
+                                  AnswerFileDialog(dir)
+                                  f.StartBtn.PerformClick()
+                                  note = f.Label4.Text
+                              End Sub)
+        Dim v As New frmExport
+        Assert.Null(Failure)
+        Assert.Equal("2024/03/15など、1日分が読み込めませんでした", note)
+        Assert.Contains(Messages, Function(m) m.Contains("1 日分のデータを出力しました"))
+        Assert.True(File.Exists(dir & "\20240317.txt"))
+    End Sub
 End Class
