@@ -22,7 +22,7 @@ Public Class clsWordStore
         End Try
 
         Dim cnt As Integer = -1
-        For Each xn As XmlElement In xDoc.DocumentElement.ChildNodes
+        For Each xn As XmlElement In xDoc.DocumentElement.SelectNodes("*")
             If xn.InnerText = "" Then Continue For
             cnt += 1
             ReDim Preserve rWordString(cnt)
