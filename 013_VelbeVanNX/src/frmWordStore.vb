@@ -376,9 +376,8 @@ Public Class frmWordStore
         Me.DataGridView1.Rows.Clear()
 
         Dim ii As Integer = 0
-        ' Each child of the root becomes one row in document order. The typed loop variable
-        ' requires every child to be an element.
-        For Each xn As Xml.XmlElement In xmlWordRoot.ChildNodes
+        ' Each element child of the root becomes one row in document order.
+        For Each xn As Xml.XmlElement In xmlWordRoot.SelectNodes("*")
             Dim wd = xn.InnerText
             Me.DataGridView1.Rows.Add(1)
             Me.DataGridView1.Item(1, ii).Value = wd
