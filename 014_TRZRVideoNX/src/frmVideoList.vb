@@ -1197,9 +1197,9 @@ Public Class frmVideoList
         '...ファイルが存在する時だけ処理する
         If System.IO.File.Exists(PhotoKeywordXmlFile) Then
             Try
-                Dim sr As New System.IO.StreamReader(PhotoKeywordXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS")) '...文字コードを明示するとこSHIFT_JISでも読み込める
-                xmlPhotoKeywordDoc.Load(sr)
-                sr.Close()
+                Using sr As New System.IO.StreamReader(PhotoKeywordXmlFile, System.Text.Encoding.GetEncoding("SHIFT_JIS")) '...文字コードを明示するとこSHIFT_JISでも読み込める
+                    xmlPhotoKeywordDoc.Load(sr)
+                End Using
             Catch ex As Exception
                 MsgBox("写真検索キーワードXMLデータが壊れているようです。" & vbCrLf & vbCrLf & ex.ToString, MsgBoxStyle.Exclamation, "徒然Diary.NX")
 
@@ -1211,6 +1211,11 @@ Public Class frmVideoList
 
     Private Sub KeywordDisplaySub()
         FlowLayoutPanel1.SuspendLayout()
+        Do While FlowLayoutPanel1.Controls.Count > 0
+            Dim oldFont As Font = FlowLayoutPanel1.Controls(0).Font
+            FlowLayoutPanel1.Controls(0).Dispose()
+            If oldFont IsNot FlowLayoutPanel1.Font Then oldFont.Dispose()
+        Loop
         FlowLayoutPanel1.Controls.Clear()
         FlowLayoutPanel1.AutoScroll = True
         If xmlPhotoKeywordRoot Is Nothing Then FlowLayoutPanel1.ResumeLayout() : Exit Sub '写真キーワードXMLファイルがない場合
