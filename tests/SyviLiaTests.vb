@@ -362,4 +362,22 @@ Public Class SyviLiaTests
                 End Sub)
         Assert.DoesNotContain(Messages, Function(m) m.Contains("制御文字の描画に失敗しました"))
     End Sub
+    <Fact>
+    Public Sub StartMemoIsStillOpenedAfterItsFolderIsRenamed()
+        Dim root = NewMemoRoot()
+        WriteMemo(root & "MemoFolder/箱/b.dat", "B")
+        RunMemo(Sub(f)
+                    ClickNode(f, FindNode(f.TreeView1.Nodes, "b"))
+                    f.cmFirstOpen.PerformClick()
+                    Dim fd = FindNode(f.TreeView1.Nodes, "箱")
+                    ClickNode(f, fd)
+                    f.cmHenko.PerformClick()
+                    TypeLabel(f, fd, "棚")
+                End Sub)
+        Assert.True(IO.File.Exists(root & "MemoFolder/棚/b.dat"))
+        RunMemo(Sub(f)
+                    Assert.Equal("b", f.Label1.Text)
+                    Assert.Equal("B", f.RichTextBox1.Text.TrimEnd())
+                End Sub)
+    End Sub
 End Class
