@@ -277,4 +277,14 @@ Public Class BrineDorTests
         Assert.Null(frame.PathArrayLink(0))
         frame.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub TheSlotPickerClosedWithoutAChoiceChoosesNone()
+        NewRoot()
+        OnShown(Of frmPhotoFrame2)(Sub(f) Pump(100))      'closed from its title bar, not its close button
+        Dim picker As New frmPhotoFrame2(New String(9) {}, 0)
+        Assert.Null(Failure)
+        Assert.Equal(-1, picker.SelectedIdxLink)
+        picker.Dispose()
+    End Sub
 End Class
