@@ -127,4 +127,34 @@ Public Class DalmeVoTests
         Assert.Equal("31", day31)
         Assert.True(ink > 20, "entry text pixels: " & ink)
     End Sub
+    <Fact>
+    Public Sub TheDroppedDayKeepsItsColourWhenTheNextDragPassesOver()
+        Dim root = NewRoot()
+        Dim xmlFile = root & "kinenbiXmlFile.xml"
+        File.WriteAllText(xmlFile, "<?xml version='1.0' encoding='shift_jis'?><記念日Root><記念日 date=""01/03"">誕生日" & vbTab & "255</記念日></記念日Root>",
+                          Text.Encoding.GetEncoding("Shift_JIS"))
+        Dim colour As Color
+        OnShown(Of frmMain)(
+            Sub(f)
+                f.AllListBtn.PerformClick()
+                Pump(300)
+                Dim jan = f.DataGridView1(0)
+                Dim data = New DataObject(DataFormats.Text, "*" & vbTab & "01/03" & vbTab & "誕生日" & vbTab & "255")
+                For Each col In {3, 4}             'dropped on 1/4, then the next drag passes over 1/5
+                    Dim r = jan.GetCellDisplayRectangle(col, 0, False)
+                    Dim p = jan.PointToScreen(New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2))
+                    Raise(jan, "OnDragEnter", New DragEventArgs(data, 0, p.X, p.Y, DragDropEffects.All, DragDropEffects.None))
+                    Raise(jan, "OnDragOver", New DragEventArgs(data, 0, p.X, p.Y, DragDropEffects.All, DragDropEffects.None))
+                    If col = 3 Then Raise(jan, "OnDragDrop", New DragEventArgs(data, 0, p.X, p.Y, DragDropEffects.All, DragDropEffects.Move))
+                Next
+                colour = jan(3, 0).Style.BackColor
+            End Sub)
+        Dim NextForm As New frmMain
+        NextForm.KinenbiXMLPath = xmlFile
+        NextForm.ShowDialog()
+        NextForm.Dispose()
+
+        Assert.Null(Failure)
+        Assert.Equal(Color.Pink, colour)
+    End Sub
 End Class
