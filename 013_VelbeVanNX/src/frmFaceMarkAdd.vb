@@ -313,7 +313,7 @@ Public Class frmFaceMarkAdd
                     tsLabel1.ForeColor = IIf(DarkMode, Color.White, Color.Black)
 
                     '貼り付け産の保存設定がONの時手動クリア
-                    If CBool(GetSetting("TorbeRa.NP", "StartUp", "ClipBoardClear", "")) Then
+                    If CBool(GetSetting("TorbeRa.NP", "StartUp", "ClipBoardClear", "True")) Then
                         Clipboard.Clear
                     End If
                 End If
