@@ -134,9 +134,9 @@ Module Module1
 
     '行の高さ（罫線の間隔）
     Public Function GetLineHeightFunction(ByVal fontName As String, ByVal fontSize As Single) As Integer
-        Using RichTextBox1 As New RichTextBox
+        Using RichTextBox1 As New RichTextBox, lineFont As New Font(fontName, fontSize)
             RichTextBox1.BorderStyle = BorderStyle.None
-            RichTextBox1.Font = New Font(fontName, fontSize)
+            RichTextBox1.Font = lineFont
             RichTextBox1.Text = "あ" & vbLf & "い" & vbLf & "う"
             RichTextBox1.SelectAll()
             RTBLineSpaceSetSub(RichTextBox1, lineSpace)
