@@ -148,6 +148,22 @@ Public Class TorbeRaOtherTests
     End Sub
 
     <Fact>
+    Public Sub TemplateEndingInALineFeedOpensWithItOnce()
+        Dim folder = NewRoot() & "strTemplateFolder\"
+        Directory.CreateDirectory(folder)
+        Using rtb As New RichTextBox With {.Text = "行" & vbLf}
+            rtb.SaveFile(folder & "改行.rtf", RichTextBoxStreamType.RichText)
+        End Using
+        SaveSetting("TorbeRa.NP", "StrTemplate", "firstTab", "改行")
+        Dim f As New frmStrTemplate(fx.Main, folder)       'as the main window's button, on another folder
+        f.Show(fx.Main)
+        Pump(300)
+        Dim text = f.RichTextBox1.Text
+        f.Close()
+        Assert.Equal("行" & vbLf, text)
+    End Sub
+
+    <Fact>
     Public Sub BiorhythmShowsTheThreeCyclesForTheBirthDate()     'O9
         NewRoot()
         Dim text As String = ""
