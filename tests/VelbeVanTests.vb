@@ -255,6 +255,22 @@ Public Class VelbeVanTests
         Assert.Empty(Messages)
     End Sub
 
+    <Fact>
+    Public Sub KeywordMovedUpToTheTopIsSavedFirst()
+        Dim xml = NewRoot() & "PhotoKeywordXmlFile.xml"
+        File.WriteAllText(xml, "<?xml version='1.0' encoding='shift_jis'?><写真キーワードRoot><Data 位置=""1"">海</Data><Data 位置=""2"">山</Data></写真キーワードRoot>", Text.Encoding.GetEncoding("shift_jis"))
+        SaveSetting("TorbeRa.NP", "PhotoKeyword", "xmlFilePath", xml)
+        OnShown(Of frmPhotoKeyword)(Sub(k)
+                                        Raise(k.DataGridView1, "CellClick", New DataGridViewCellEventArgs(0, 1))
+                                        ClickItem(k.tsUpBtn)
+                                        ClickItem(k.tsSave)
+                                    End Sub)
+        Dim g As New frmPhotoKeyword
+        g.Dispose()
+        Assert.Null(Failure)
+        Assert.Equal({"山", "海"}, ReadXml(xml).DocumentElement.ChildNodes.Cast(Of XmlNode)().Select(Function(n) n.InnerText))
+    End Sub
+
     Private Sub DeleteAll(section As String)
         Try
             DeleteSetting("TorbeRa.NP", section)
