@@ -271,6 +271,23 @@ Public Class VelbeVanTests
         Assert.Equal({"山", "海"}, ReadXml(xml).DocumentElement.ChildNodes.Cast(Of XmlNode)().Select(Function(n) n.InnerText))
     End Sub
 
+    <Fact>
+    Public Sub OneTouchFontTakesTheDefaultForASizeThatIsNoNumber()
+        NewRoot()
+        SaveSetting("TorbeRa.NP", "StartUp", "fontName1", "Sans")
+        SaveSetting("TorbeRa.NP", "StartUp", "fontSize1", "10")
+        DeleteAll("OneTouchFont")
+        OnShown(Of frmOneTouchFont)(Sub(f)
+                                        f.ComboBox2_0.Text = "大"
+                                        f.BBtn_0.PerformClick()
+                                        f.SaveBtn.PerformClick()
+                                    End Sub)
+        Dim fc = New frmOneTouchFont
+        fc.Dispose()
+        Assert.Null(Failure)
+        Assert.Equal("Sans/10/1/0/0/0/0", GetSetting("TorbeRa.NP", "OneTouchFont", "Font1"))
+    End Sub
+
     Private Sub DeleteAll(section As String)
         Try
             DeleteSetting("TorbeRa.NP", section)
