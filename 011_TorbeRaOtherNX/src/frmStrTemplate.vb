@@ -372,10 +372,7 @@ Public Class frmStrTemplate
         If AddChangeSw = False AndAlso NdText.ToLower() = strNewNdText.ToLower() Then   '大文字小文字のみ変換する
 
             e.Node.EndEdit(False)
-            If e.Label IsNot Nothing Then
-                e.CancelEdit = True
-                e.Node.Text = strNewNdText
-            End If
+            e.CancelEdit = True
             ' Label editing is switched off after each edit so that ordinary clicks don't start
             ' one. csTbAdd and csTbHenko switch it on again.
             TreeView1.LabelEdit = False
