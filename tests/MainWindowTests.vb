@@ -1043,4 +1043,13 @@ Partial Public Class MainWindowTests
         GetType(Form).GetMethod("Dispose", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(Boolean)}, Nothing).Invoke(qj, {False})
         Assert.Same(Main, qj.Owner)
     End Sub
+
+    ' The day's MySchedule entries in the memorial tab in time order, the last one read included.
+    <Fact>
+    Public Sub MyScheduleEntriesOfTheDayShownInTimeOrder()
+        ShowMySchedule("##title" & vbCrLf & "夕食会" & vbCrLf & "##time" & vbCrLf & "72" & vbCrLf & "##title" & vbCrLf & "朝礼" & vbCrLf & "##time" & vbCrLf & "36" & vbCrLf)
+        Dim rows = Main.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) If(CStr(r.Cells(1).Value), "")).ToList()
+        Dim early = rows.FindIndex(Function(t) t.StartsWith("朝礼")), late = rows.FindIndex(Function(t) t.StartsWith("夕食会"))
+        Assert.True(early >= 0 AndAlso early < late, String.Join("|", rows))
+    End Sub
 End Class
