@@ -1052,4 +1052,22 @@ Partial Public Class MainWindowTests
         Dim early = rows.FindIndex(Function(t) t.StartsWith("朝礼")), late = rows.FindIndex(Function(t) t.StartsWith("夕食会"))
         Assert.True(early >= 0 AndAlso early < late, String.Join("|", rows))
     End Sub
+
+    ' 配色とデザインの保存・復元: a saved design picked for restore shows its own main colour.
+    <Fact>
+    Public Sub DesignPickedForRestoreShowsItsOwnColour()
+        File.WriteAllText(fx.Root & "designSave.xml", "<?xml version='1.0' encoding='shift_jis'?><designSaveRoot>" &
+                          "<SaveData name='赤'><design name='MainBgColor'>255</design></SaveData>" &
+                          "<SaveData name='青'><design name='MainBgColor'>16711680</design></SaveData></designSaveRoot>", Text.Encoding.GetEncoding("shift_jis"))
+        Dim shown As Color
+        UiDriver.Answer = DialogResult.Yes
+        OnShown(Of frmDesignSave)(Sub(d)
+                                      d.RadioButton2.Checked = True
+                                      d.ComboBox1.SelectedIndex = d.ComboBox1.Items.IndexOf("青")
+                                      shown = d.Label2.BackColor
+                                  End Sub)
+        Menu(Main.mnKankyo, "mnDesignSaveRestore")
+        Assert.Null(UiDriver.Failure)
+        Assert.Equal(Color.Blue.ToArgb(), shown.ToArgb())
+    End Sub
 End Class
