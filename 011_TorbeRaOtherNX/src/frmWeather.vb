@@ -160,9 +160,13 @@ Public Class frmWeather
         ' The selected box is the one where WeatherIdx = index + 1. WeatherIdx 0 never matches, so
         ' every box gets the plain gray frame.
         If WeatherIdx > 0 AndAlso WeatherIdx = sd + 1 Then
-            e.Graphics.DrawRectangle(New Pen(Color.Red, 3), New Rectangle(New Point(1, 1), New Size(CType(sender, PictureBox).Width - 3, CType(sender, PictureBox).Height - 3)))
+            Using p As New Pen(Color.Red, 3)
+                e.Graphics.DrawRectangle(p, New Rectangle(New Point(1, 1), New Size(CType(sender, PictureBox).Width - 3, CType(sender, PictureBox).Height - 3)))
+            End Using
         Else
-            e.Graphics.DrawRectangle(New Pen(Color.Gray, 1), New Rectangle(New Point(0, 0), New Size(CType(sender, PictureBox).Width - 1, CType(sender, PictureBox).Height - 1)))
+            Using p As New Pen(Color.Gray, 1)
+                e.Graphics.DrawRectangle(p, New Rectangle(New Point(0, 0), New Size(CType(sender, PictureBox).Width - 1, CType(sender, PictureBox).Height - 1)))
+            End Using
         End If
     End Sub
 
@@ -551,6 +555,7 @@ Public Class frmWeather
         End If
 
 
+        Call KionHaniKumitateSub()
         Dim ki As New TRZR_ClassLibrary.KionInfo(KionFile)
         ki.KionDataRead(WeaCurDate.ToString("yyyy/MM/dd"))
         KionL = ki.KionLStrLink
@@ -610,7 +615,7 @@ Public Class frmWeather
         Dim wkLmax As Single
         ' Seasons map to limit pairs: March to May uses 1, June to August uses 2, September to
         ' November uses 3, and December to February uses 4. The month is read at the time of the
-        ' call, which happens in Shown and after the settings dialog.
+        ' call, which happens in Shown, on each day read and after the settings dialog.
         Select Case WeaCurDate.Month
             Case 3, 4, 5
                 wkLmin = CSng(KionLLimit1)
@@ -627,7 +632,6 @@ Public Class frmWeather
         End Select
 
         Dim i As Integer
-        Dim j As Single
 
         ComboBox1.Items.Clear()
         ' The empty first item lets a temperature be left blank.
@@ -643,8 +647,8 @@ Public Class frmWeather
             Case Else
                 ' Any other unit uses steps of 0.1 formatted "0.0". For example, -30 to 50 gives
                 ' about 801 entries.
-                For j = wkLmin To wkLmax Step 0.1
-                    ComboBox1.Items.Add(CSng(j).ToString("0.0"))
+                For i = CInt(wkLmin * 10) To CInt(wkLmax * 10)
+                    ComboBox1.Items.Add((i / 10).ToString("0.0"))
                 Next
 
         End Select
@@ -658,8 +662,8 @@ Public Class frmWeather
                     ComboBox2.Items.Add(CInt(i).ToString("0"))
                 Next
             Case Else
-                For j = wkLmax To wkLmin Step -0.1
-                    ComboBox2.Items.Add(CSng(j).ToString("0.0"))
+                For i = CInt(wkLmax * 10) To CInt(wkLmin * 10) Step -1
+                    ComboBox2.Items.Add((i / 10).ToString("0.0"))
                 Next
 
         End Select
