@@ -248,7 +248,9 @@ Module Module1
                 Try
                     Dim img As Image
                     Using fs As New FileStream(IconImageFolder & iconFile, FileMode.Open, FileAccess.Read)
-                        img = Image.FromStream(fs, True, True)
+                        Using src As Image = Image.FromStream(fs, True, True)
+                            img = New Bitmap(src)
+                        End Using
                     End Using
                     IconImageCnt += 1
                     ReDim Preserve IconImageImg(IconImageCnt), IconImageName(IconImageCnt), IconImageComment(IconImageCnt), IconImageDisplay(IconImageCnt)
