@@ -20,6 +20,7 @@ Module Module2
         Dim ogFormSize As Size = frm.Size
         ' Sized to the whole form including borders, but only the client area is copied below, so
         ' the remaining margin stays blank.
+        If HardCopyImage IsNot Nothing Then HardCopyImage.Dispose()
         HardCopyImage = New Bitmap(ogFormSize.Width, ogFormSize.Height, objGraphicsSrc)
         Dim objGraphicsDest As Graphics
         objGraphicsDest = Graphics.FromImage(HardCopyImage)
