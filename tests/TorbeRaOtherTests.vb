@@ -211,4 +211,24 @@ Public Class TorbeRaOtherTests
         Assert.Equal({"", "", ""}, {labels(2).Text, CStr(labels(2).Tag), CStr(icons(2).Tag)})
         lu.Dispose()
     End Sub
+
+    ' The next day, in another season, shows its stored high temperature, outside the first day's range.
+    <Fact>
+    Public Sub TemperatureOfTheNextDayInAnotherSeasonIsShown()
+        WeatherIcon(0)
+        SaveSetting("TorbeRa.NP", "splWeather", "KionLHLimit", "0/30/0/30/0/30/-10/15")
+        OnShown(Of frmWeather)(Sub(f)
+                                   f.ComboBox2.Text = "25"
+                                   ClickItem(f.TsSave)
+                               End Sub)
+        WeatherOf(#3/1/2024#)
+        Dim high As String = Nothing
+        OnShown(Of frmWeather)(Sub(f)
+                                   ClickItem(f.TsNext)
+                                   high = f.ComboBox2.Text
+                               End Sub)
+        WeatherOf(#2/29/2024#)
+        Assert.Null(Failure)
+        Assert.Equal("25", high)
+    End Sub
 End Class
