@@ -282,7 +282,7 @@ Public Class Form1
                     PBox1.Left = (PBox1.Parent.Width - PBox1.Width) / 2
                 ElseIf newLeft >= 0 Then
                     PBox1.Left = 0
-                ElseIf newRight >= PBox1.Parent.Right Then
+                ElseIf newRight >= PBox1.Parent.Width Then
                     PBox1.Left = newLeft
                 Else
                     PBox1.Left = PBox1.Parent.Width - PBox1.Width
@@ -293,7 +293,7 @@ Public Class Form1
                     PBox1.Top = (PBox1.Parent.Height - PBox1.Height) / 2
                 ElseIf newTop >= 0 Then
                     PBox1.Top = 0
-                ElseIf newBottom >= PBox1.Parent.Bottom Then
+                ElseIf newBottom >= PBox1.Parent.Height Then
                     PBox1.Top = newTop
                 Else
                     PBox1.Top = PBox1.Parent.Height - PBox1.Height
