@@ -186,4 +186,23 @@ Public Class PopupFavoriteTests
         fav.Dispose()
         Assert.Equal({"2024/03/15#1", "2024/03/15#1 花見 & <桜>"}, names.ToArray())
     End Sub
+
+    <Fact>
+    Public Sub DraggingOverTheTreeBelowItsNodesIsNoDrop()
+        NewRoot()
+        Dim effect = DragDropEffects.Copy
+        OnShown(Of frmFavorite)(Sub(f)
+                                    '木の下の空いた所（ノードのない所）の上をドラッグ
+                                    Dim pt = f.TreeView1.PointToScreen(New Point(5, f.TreeView1.ClientSize.Height - 5))
+                                    Dim args As New DragEventArgs(New DataObject(f.TreeView1.Nodes(0)), 0, pt.X, pt.Y, DragDropEffects.Copy, DragDropEffects.Copy)
+                                    Dim dov = GetType(frmFavorite).GetMethod("TreeView1_DragOver", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                    dov.Invoke(f, {f.TreeView1, args})
+                                    effect = args.Effect
+                                End Sub)
+        Dim fav As New frmFavorite With {.argDate = #2024/03/15#, .argTab = 0}
+        fav.ShowDialog()
+        fav.Dispose()
+        Assert.Null(Failure)
+        Assert.Equal(DragDropEffects.None, effect)
+    End Sub
 End Class
