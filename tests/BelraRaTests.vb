@@ -108,4 +108,35 @@ Public Class BelraRaTests
         Assert.Null(Failure)
         Assert.Contains("閲覧対象の写真が存在しません", Messages)
     End Sub
+
+    <Fact>
+    Public Sub TheOriginalButtonShowsTheZoomOfTheFittedPhoto()
+        Dim day = DayWithTwoPhotos()
+        PhotoKit.Picture(2000, 1500, Color.Green, GetSetting("TorbeRa.NP", "StartUp", "PATH").Replace("\", "/") & "IMAGE/20240406/b.jpg")
+        Dim fitted As String = "", original As String = ""
+        OnShown(Of Viewer)(Sub(f)
+                               'Shown draws the photo after its DoEvents, so this looks once it is drawn
+                               Dim tm As New Timer With {.Interval = 100}
+                               Dim ticks As Integer = 0
+                               AddHandler tm.Tick, Sub()
+                                                       ticks += 1
+                                                       If f.ssLabel5.Text = "" AndAlso ticks < 300 Then Exit Sub
+                                                       tm.Stop()
+                                                       Try
+                                                           fitted = f.ssLabel3.Text
+                                                           PhotoKit.ClickItem(f.tsToOriginal)
+                                                           original = f.ssLabel3.Text
+                                                       Catch ex As Exception
+                                                           Failure = ex
+                                                       End Try
+                                                       f.Close()
+                                                   End Sub
+                               tm.Start()
+                           End Sub, keepOpen:=True)
+        Call New BelraRa.NX.PhotoEnlarge().PhotoEnlarge(day, 0)
+
+        Assert.Null(Failure)
+        Assert.NotEqual("ズーム比:100%", fitted)                   'the photo is larger than the window
+        Assert.Equal(fitted, original)                            'drawn fitted again, so the same zoom
+    End Sub
 End Class
