@@ -403,10 +403,11 @@ Partial Public Class frmNoteView
                 ContextMenuStrip2.Items.Clear()
                 For i As Integer = 0 To VideoKensu - 1
                     Try
-                        Dim srcBitmap As New System.Drawing.Bitmap(VideoInfoFolder & "\" & imgFNameArray(i))
-                        ' The thumbnail is 60 wide and keeps the source aspect ratio, for example
-                        ' 640x480 becomes 60x45.
-                        wImage = New System.Drawing.Bitmap(srcBitmap, 60, 60 * (srcBitmap.Height / srcBitmap.Width))
+                        Using srcBitmap As New System.Drawing.Bitmap(VideoInfoFolder & "\" & imgFNameArray(i))
+                            ' The thumbnail is 60 wide and keeps the source aspect ratio, for example
+                            ' 640x480 becomes 60x45.
+                            wImage = New System.Drawing.Bitmap(srcBitmap, 60, 60 * (srcBitmap.Height / srcBitmap.Width))
+                        End Using
                     Catch ex As System.Exception
                         ' An unreadable thumbnail still gets a menu item, just without an image.
                         wImage = Nothing
