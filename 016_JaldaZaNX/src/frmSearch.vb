@@ -794,9 +794,8 @@ NextDate:
     ''' </summary>
     Private Sub EditorSub()
         Dim RTF As New RichTextBox
-        ' GetTempFileName creates an empty file of its own. The text goes to a separate file with
-        ' ".txt" appended to that name.
-        Dim FilePath As String = System.IO.Path.GetTempFileName & ".txt"                     '一時保存の名前
+        ' A fresh name in the temp folder with ".txt", so the file opens in the .txt program.
+        Dim FilePath As String = System.IO.Path.Combine(System.IO.Path.GetTempPath, Guid.NewGuid.ToString("N") & ".txt")  '一時保存の名前
         Dim wStreamWriter As New System.IO.StreamWriter(FilePath, True, System.Text.Encoding.GetEncoding("Shift_JIS"))
 
         Dim ctr As Integer = 0
