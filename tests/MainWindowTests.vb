@@ -72,6 +72,29 @@ Partial Public Class MainWindowTests
         UiDriver.Answer = DialogResult.OK
     End Sub
 
+    <Fact>
+    Public Sub M16_PhotoOfTheSameNameInsertedIsSavedBesideTheFirst()
+        Menu(Main.mnHensyu, "mnToHome")
+        DropPhoto(Main.Panel3, "花.jpg", Color.Red)
+        Main.csPhotoDragDropAdd.PerformClick()
+        DropPhoto(Main.Image1(0), "花.jpg", Color.Blue)
+        Main.csPhotoDragDropInsert.PerformClick()
+        Pump(300)
+        OnShown(Of frmSave)(Sub(s) s.OkBtn.PerformClick(), keepOpen:=True)
+        Menu(Main.mnFile, "mnSave")
+        Dim dir = fx.Root & "IMAGE\" & Today.ToString("yyyyMMdd")
+        Dim saved = {File.Exists(dir & "\花.jpg"), File.Exists(dir & "\花_1.jpg")}
+        For i = 1 To 2
+            PhotoKit.Raise(Main.Image1(0), "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+            Pump(200)
+            Main.ContextMenuStrip3.Close()
+            Main.csPhotoDelete.PerformClick()
+        Next
+        OnShown(Of frmSave)(Sub(s) s.OkBtn.PerformClick(), keepOpen:=True)
+        Menu(Main.mnFile, "mnSave")
+        Assert.Equal({True, True}, saved)
+    End Sub
+
     ' A tool bar button as the user clicks it: the strip's ItemClicked (Mono's PerformClick does not raise it).
     Private Sub ClickItem(strip As ToolStrip, item As String)
         GetType(ToolStrip).GetMethod("OnItemClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(strip, New Object() {New ToolStripItemClickedEventArgs(strip.Items(item))})
