@@ -95,6 +95,18 @@ Partial Public Class MainWindowTests
         Assert.Equal({True, True}, saved)
     End Sub
 
+    <Fact>
+    Public Sub M12_DiaryListMenuOpensOverAMarkNearTheEndOfTheList()
+        Dim list = Main.RichTextBox1.Rtf
+        Main.RichTextBox1.Text = "◆ " & Today.ToString("yyyy/MM/dd") & " (月) " & vbLf & "旅行の準備◆持ち物"
+        Cursor.Position = Main.RichTextBox1.PointToScreen(Main.RichTextBox1.GetPositionFromCharIndex(Main.RichTextBox1.TextLength - 1))
+        PhotoKit.Raise(Main.RichTextBox1, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+        Pump(200)
+        Main.ContextMenuStrip12.Close()
+        Main.RichTextBox1.Rtf = list
+        Assert.False(Main.csDate12.Enabled)
+    End Sub
+
     ' A tool bar button as the user clicks it: the strip's ItemClicked (Mono's PerformClick does not raise it).
     Private Sub ClickItem(strip As ToolStrip, item As String)
         GetType(ToolStrip).GetMethod("OnItemClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(strip, New Object() {New ToolStripItemClickedEventArgs(strip.Items(item))})
