@@ -107,6 +107,33 @@ Partial Public Class MainWindowTests
         Assert.False(Main.csDate12.Enabled)
     End Sub
 
+    <Fact>
+    Public Sub X6_MyPhraseButtonsComeBackWhenTheNextPhraseFileIsGone()
+        Dim sheet = fx.Root & "MyPhraseFolderNP/sheet_ことば/"
+        Directory.CreateDirectory(sheet)
+        For Each p In {"001継続は力なり。", "002急がば回れ"}
+            Using r As New RichTextBox With {.Text = p.Substring(3)}
+                r.SaveFile(sheet & p.Substring(0, 3) & ".rtf", RichTextBoxStreamType.RichText)
+            End Using
+        Next
+        File.WriteAllText(sheet & "ReaderMark.txt", "1/" & vbCrLf & "2/" & vbCrLf)
+        Main.TabControl2.SelectedTab = Main.MyPhrasePage
+        OnShown(Of frmConfiguration4)(Sub(c)
+                                          c.ComboOrder.SelectedIndex = 0
+                                          c.CheckFade.Checked = True
+                                          c.tsSave.Enabled = True
+                                          c.tsSave.PerformClick()
+                                      End Sub, keepOpen:=True)
+        ClickItem(Main.ToolStrip9, "TsTool9")
+        Pump(1500)
+        File.Move(sheet & "002.rtf", sheet & "002.bak")      'removed while the reader shows 001
+        ClickItem(Main.ToolStrip9, "TsNext9")
+        Pump(2500)
+        File.Move(sheet & "002.bak", sheet & "002.rtf")
+        Assert.True(Main.TsNext9.Enabled)
+        Assert.True(Main.TsTool9.Enabled)
+    End Sub
+
     ' A tool bar button as the user clicks it: the strip's ItemClicked (Mono's PerformClick does not raise it).
     Private Sub ClickItem(strip As ToolStrip, item As String)
         GetType(ToolStrip).GetMethod("OnItemClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(strip, New Object() {New ToolStripItemClickedEventArgs(strip.Items(item))})
