@@ -232,7 +232,9 @@ Partial Public Class Form1
                 Dim jj As Integer = contWordString.Items.Add(New ToolStripMenuItem(Trim(clsWordStore.rWordString(ii))))
                 contWordString.Items(jj).Font = New Font("Meiryo UI", 10)
             Next
+            Dim oldDropDown As ToolStripDropDown = tsWordInsert.DropDown
             tsWordInsert.DropDown = contWordString
+            ReleaseToolDropDownSub(oldDropDown)
             If DarkMode Then
                 tsWordInsert.DropDown.BackColor = BaseMiddleColor2
                 tsWordInsert.DropDown.ForeColor = Color.White
@@ -283,11 +285,25 @@ Partial Public Class Form1
                     End If
                 End With
             Next
+            Dim oldDropDown As ToolStripDropDown = tsFaceMark.DropDown
             tsFaceMark.DropDown = contFaceMarkString
+            ReleaseToolDropDownSub(oldDropDown)
         Else
             MsgBox("利用できる顔文字はありません", vbInformation, "徒然Diary.NX")
         End If
 
+    End Sub
+
+    ' The strip built at the last opening and the fonts of its items, once a new strip replaces it.
+    ' The designer's first drop-down is not one of these and is left alone.
+    Private Sub ReleaseToolDropDownSub(ByVal oldDropDown As ToolStripDropDown)
+        If Not TypeOf oldDropDown Is ContextMenuStrip Then Exit Sub
+        Dim oldFonts As New List(Of Font)
+        For Each oldItem As ToolStripItem In oldDropDown.Items
+            oldFonts.Add(oldItem.Font)
+        Next
+        oldDropDown.Dispose()
+        oldFonts.ForEach(Sub(f) f.Dispose())
     End Sub
 
     Private Sub tsFaceMark_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles tsFaceMark.DropDownItemClicked
@@ -317,7 +333,16 @@ Partial Public Class Form1
         Dim clsIconImage As New TorbeRaOther.NX.clsIconImage
         Dim iconNum As Integer = clsIconImage.IconImageRead(IconImageFolder, IconImageXmlFile)
         ' The items are cleared before reloading so repeated openings do not pile up duplicates.
+        Dim oldIcons(tsIconImage.DropDownItems.Count - 1) As ToolStripItem
+        tsIconImage.DropDownItems.CopyTo(oldIcons, 0)
         tsIconImage.DropDownItems.Clear()
+        For Each oldIcon As ToolStripItem In oldIcons
+            Dim oldImg As Image = oldIcon.Image
+            Dim oldFont As Font = oldIcon.Font
+            oldIcon.Dispose()
+            oldFont.Dispose()
+            If oldImg IsNot Nothing Then oldImg.Dispose()
+        Next
         If iconNum > 0 Then
             For ii As Integer = 0 To clsIconImage.rIconImageImg.GetUpperBound(0)
                 ' Icons whose display flag is off are left out of the menu.
@@ -329,6 +354,8 @@ Partial Public Class Form1
                             .ForeColor = Color.White
                         End If
                     End With
+                ElseIf clsIconImage.rIconImageImg(ii) IsNot Nothing Then
+                    clsIconImage.rIconImageImg(ii).Dispose()
                 End If
             Next
         Else
