@@ -5,7 +5,7 @@ Imports BrineDor.NX
 
 ' 007: editing a day's photos (frmPhotoList and its edit windows) and the photo frame (frmPhotoFrame, frmPhotoFrame2).
 Public Class BrineDorTests
-    ' Opens frmPhotoList as the main window does (Form1.15 mnPhotoDisplaySub) with photos a, b, c of 2024/04/06.
+    ' Opens frmPhotoList as the main window does (Form1.MenuCommands mnPhotoDisplaySub) with photos a, b, c of 2024/04/06.
     Private Function OpenList(act As Action(Of frmPhotoList), Optional first As Image = Nothing) As frmPhotoList
         Dim img = {If(first, PhotoKit.Picture(400, 300, Color.Red)), PhotoKit.Picture(300, 400, Color.Green), PhotoKit.Picture(200, 200, Color.Blue)}
         OnShown(Of frmPhotoList)(Sub(f)
@@ -94,7 +94,7 @@ Public Class BrineDorTests
         list.Dispose()
     End Sub
 
-    ' The edit windows as the main window's PhotoEditSub (Form1.24) opens them: New, then updateLink and imageLink.
+    ' The edit windows as the main window's PhotoEditSub (Form1.PhotoMenu) opens them: New, then updateLink and imageLink.
     <Fact>
     Public Sub TrimAPhoto()
         NewRoot()
@@ -205,7 +205,7 @@ Public Class BrineDorTests
         Assert.Contains(Messages, Function(m) m.Contains("x_1.jpg"))
     End Sub
 
-    ' The photo frame as the main window opens it (Form1.15 mnPhotoFrameUpdateSub), for group 2.
+    ' The photo frame as the main window opens it (Form1.MenuCommands mnPhotoFrameUpdateSub), for group 2.
     Private Function OpenFrame(root As String, act As Action(Of frmPhotoFrame)) As frmPhotoFrame
         Dim g = root & "pfDataFolder\G2\"
         OnShown(Of frmPhotoFrame)(Sub(f)
@@ -250,7 +250,7 @@ Public Class BrineDorTests
         Assert.True(File.Exists(paths(0).Replace("\", "/")) AndAlso File.Exists(paths(1).Replace("\", "/")))
         frame.Dispose()
 
-        'the frame's slot picker (Form1.21 tsSelect5)
+        'the frame's slot picker (Form1.PhotoFrameCommands tsSelect5)
         OnShown(Of frmPhotoFrame2)(Sub(f)
                                        Pump(300)
                                        PhotoKit.Raise(f.Controls.Find("PicBox_1", True)(0), "OnMouseClick", PhotoKit.Mouse(5, 5))
