@@ -84,7 +84,7 @@ Partial Public Class Form1
         ' This call is late-bound under Option Strict Off, so sender must be an item with
         ' HideDropDown. Closing the menu first keeps it from staying open over the dialogs and
         ' programs started below.
-        DirectCast(sender, Object).HideDropDown()
+        sender.HideDropDown()
 
         Select Case e.ClickedItem.Name
             Case "mnOperation"

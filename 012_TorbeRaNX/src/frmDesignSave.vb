@@ -282,7 +282,7 @@ Public Class frmDesignSave
 
     Private Sub ToolTip1_Popup(sender As Object, e As PopupEventArgs) Handles ToolTip1.Popup
         ' Every balloon is forced to 500 by 50 pixels.
-        e.ToolTipSize = New Size(CInt(500), CInt(50))
+        e.ToolTipSize = New Size(500, 50)
     End Sub
 
 End Class
