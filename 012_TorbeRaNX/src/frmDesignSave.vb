@@ -17,8 +17,8 @@ Public Class frmDesignSave
     Private xmlDsAttr1 As XmlAttribute
     Private xmlDsAttr2 As XmlAttribute
     ''' <summary>
-    ''' Filled by ComboBoxSetSub in list order, one entry per item, and read back by SelectedIndex;
-    ''' ComboBoxSetSub resets cIdx to -1 so each rebuild starts the array again.
+    ''' Filled by ComboBoxSetSub in list order, one entry per item, and read back by SelectedIndex
+    ''' and by DrawItem.
     ''' </summary>
     Private ColorArray() As Color
     Private cIdx As Integer
@@ -239,10 +239,8 @@ Public Class frmDesignSave
             xds = xmlDsDoc.SelectSingleNode("//SaveData[@name='" & ComboBox1.Items(e.Index) & "']")
             For Each xDs1 As XmlElement In xds.GetElementsByTagName("design")
                 If xDs1.GetAttribute("name") = "MainBgColor" Then
-                    cIdx = e.Index
-                    ColorArray(cIdx) = ColorTranslator.FromWin32(CInt(xDs1.InnerText))
                     With e.Graphics
-                        Using bKiro As New SolidBrush(ColorArray(cIdx))
+                        Using bKiro As New SolidBrush(ColorArray(e.Index))
                         ' The swatch is 30 pixels wide with a 1-pixel inset top and bottom; the
                         ' text starts at 35, leaving a 5-pixel gap.
                         .FillRectangle(bKiro, New Rectangle(e.Bounds.X, e.Bounds.Y + 1, 30, e.Bounds.Height - 2))
