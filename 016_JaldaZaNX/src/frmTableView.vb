@@ -1112,18 +1112,11 @@ Public Class frmTableView
 
     End Sub
 
+    ' The popup is closed from this window: the same reset as when it closes itself, without the
+    ' FormClosed event that disposing it might raise.
     Private Sub PopupResetSub()
         RemoveHandler FmPopup.FormClosed, New FormClosedEventHandler(AddressOf FmPopup_FormClosed)
-        FmPopup.Dispose()
-        FmPopup = Nothing
-        If ColIdx <> -1 AndAlso RowIdx <> -1 Then
-            DataGridView1(ColIdx * 2, RowIdx).Style.BackColor = Color.White
-            DataGridView1(ColIdx * 2 + 1, RowIdx).Style.BackColor = Color.White
-        End If
-        ColIdx = -1
-        RowIdx = -1
-        ToolStrip1.Enabled = True
-        ToolStrip2.Enabled = True
+        Call FmPopup_FormClosed(FmPopup, Nothing)
     End Sub
 
     'ツールチップの自動的に消える値を設定
