@@ -17,26 +17,28 @@ Public Class BelraRaTests
         Return #4/6/2024#
     End Function
 
-    ' Waits for the viewer's Shown to draw the first photo.
-    Private Sub WaitDrawn(f As Viewer)
-        Dim sw = Stopwatch.StartNew()
-        While f.ssLabel5.Text = "" AndAlso sw.ElapsedMilliseconds < 5000
-            Pump(50)
-        End While
+    ' Runs act once the viewer's Shown has drawn the first photo (or 5 s after the first look). The
+    ' timer looks again rather than act waiting: its tick can come inside the DoEvents of the viewer's
+    ' loading, and the photo is drawn only after that returns.
+    Private Sub OnDrawn(act As Action(Of Viewer))
+        Dim sw As Stopwatch = Nothing
+        OnShown(Of Viewer)(act, ready:=Function(f)
+                                           If sw Is Nothing Then sw = Stopwatch.StartNew()
+                                           Return f.ssLabel5.Text <> "" OrElse sw.ElapsedMilliseconds > 5000
+                                       End Function)
     End Sub
 
     <Fact>
     Public Sub EnlargesADaysPhotosAndStepsToTheNext()
         Dim day = DayWithTwoPhotos()
         Dim first As String = "", second As String = "", comment As String = ""
-        OnShown(Of Viewer)(Sub(f)
-                               WaitDrawn(f)
-                               first = f.ssLabel4.Text & " " & f.ssLabel5.Text
-                               PhotoKit.Raise(f.PictureBox5, "OnMouseClick", PhotoKit.Mouse(5, 5))
-                               Pump(300)
-                               second = f.ssLabel4.Text & " " & f.ssLabel5.Text
-                               comment = f.Label1.Text
-                           End Sub)
+        OnDrawn(Sub(f)
+                    first = f.ssLabel4.Text & " " & f.ssLabel5.Text
+                    PhotoKit.Raise(f.PictureBox5, "OnMouseClick", PhotoKit.Mouse(5, 5))
+                    Pump(300)
+                    second = f.ssLabel4.Text & " " & f.ssLabel5.Text
+                    comment = f.Label1.Text
+                End Sub)
         Call New BelraRa.NX.PhotoEnlarge().PhotoEnlarge(day, 0)
 
         Assert.Null(Failure)
@@ -51,10 +53,9 @@ Public Class BelraRaTests
         Dim day = DayWithTwoPhotos()
         PhotoKit.AddExif(GetSetting("TorbeRa.NP", "StartUp", "PATH").Replace("\", "/") & "IMAGE/20240406/b.jpg")
         Dim lines As String = ""
-        OnShown(Of Viewer)(Sub(f)
-                               WaitDrawn(f)
-                               lines = String.Join(" ", f.tsLabel1.Text, f.tsLabel2.Text, f.tsLabel3.Text, f.tsLabel5.Text)
-                           End Sub)
+        OnDrawn(Sub(f)
+                    lines = String.Join(" ", f.tsLabel1.Text, f.tsLabel2.Text, f.tsLabel3.Text, f.tsLabel5.Text)
+                End Sub)
         Call New BelraRa.NX.PhotoEnlarge().PhotoEnlarge(day, 0)
 
         Assert.Null(Failure)
@@ -66,15 +67,14 @@ Public Class BelraRaTests
         Dim day = DayWithTwoPhotos()
         SaveSetting("TorbeRa.NP", "PhotoViewer", "dispCycle", "1")
         Dim shown As New List(Of String)
-        OnShown(Of Viewer)(Sub(f)
-                               WaitDrawn(f)
-                               PhotoKit.ClickItem(f.tsSlide)
-                               For i = 1 To 2
-                                   Pump(1300)
-                                   shown.Add(f.ssLabel5.Text)
-                               Next
-                               PhotoKit.ClickItem(f.tsSlide)
-                           End Sub)
+        OnDrawn(Sub(f)
+                    PhotoKit.ClickItem(f.tsSlide)
+                    For i = 1 To 2
+                        Pump(1300)
+                        shown.Add(f.ssLabel5.Text)
+                    Next
+                    PhotoKit.ClickItem(f.tsSlide)
+                End Sub)
         Call New BelraRa.NX.PhotoEnlarge().PhotoEnlarge(day, 0)
 
         Assert.Null(Failure)
@@ -89,10 +89,9 @@ Public Class BelraRaTests
                                            t.CheckBox1.Checked = True
                                            t.kosinBtn.PerformClick()
                                        End Sub, keepOpen:=True)
-        OnShown(Of Viewer)(Sub(f)
-                               WaitDrawn(f)
-                               PhotoKit.ClickItem(f.tsTool)
-                           End Sub)
+        OnDrawn(Sub(f)
+                    PhotoKit.ClickItem(f.tsTool)
+                End Sub)
         Call New BelraRa.NX.PhotoEnlarge().PhotoEnlarge(day, 1)
 
         Assert.Null(Failure)
@@ -114,25 +113,11 @@ Public Class BelraRaTests
         Dim day = DayWithTwoPhotos()
         PhotoKit.Picture(2000, 1500, Color.Green, GetSetting("TorbeRa.NP", "StartUp", "PATH").Replace("\", "/") & "IMAGE/20240406/b.jpg")
         Dim fitted As String = "", original As String = ""
-        OnShown(Of Viewer)(Sub(f)
-                               'Shown draws the photo after its DoEvents, so this looks once it is drawn
-                               Dim tm As New Timer With {.Interval = 100}
-                               Dim ticks As Integer = 0
-                               AddHandler tm.Tick, Sub()
-                                                       ticks += 1
-                                                       If f.ssLabel5.Text = "" AndAlso ticks < 300 Then Exit Sub
-                                                       tm.Stop()
-                                                       Try
-                                                           fitted = f.ssLabel3.Text
-                                                           PhotoKit.ClickItem(f.tsToOriginal)
-                                                           original = f.ssLabel3.Text
-                                                       Catch ex As Exception
-                                                           Failure = ex
-                                                       End Try
-                                                       f.Close()
-                                                   End Sub
-                               tm.Start()
-                           End Sub, keepOpen:=True)
+        OnDrawn(Sub(f)
+                    fitted = f.ssLabel3.Text
+                    PhotoKit.ClickItem(f.tsToOriginal)
+                    original = f.ssLabel3.Text
+                End Sub)
         Call New BelraRa.NX.PhotoEnlarge().PhotoEnlarge(day, 0)
 
         Assert.Null(Failure)

@@ -25,13 +25,13 @@ Public Module UiDriver
         Return root
     End Function
 
-    ' Runs act on the first shown form of type T (inside its own modal loop or Show), then closes it
-    ' unless keepOpen. An exception of act is kept in Failure.
-    Public Sub OnShown(Of T As Form)(act As Action(Of T), Optional keepOpen As Boolean = False)
+    ' Runs act on the first shown form of type T (inside its own modal loop or Show), once ready says
+    ' so when given, then closes it unless keepOpen. An exception of act is kept in Failure.
+    Public Sub OnShown(Of T As Form)(act As Action(Of T), Optional keepOpen As Boolean = False, Optional ready As Func(Of T, Boolean) = Nothing)
         Dim tm As New Timer With {.Interval = 50}
         AddHandler tm.Tick, Sub()
                                 For Each f As Form In Application.OpenForms
-                                    If TypeOf f Is T AndAlso f.Visible Then
+                                    If TypeOf f Is T AndAlso f.Visible AndAlso (ready Is Nothing OrElse ready(DirectCast(f, T))) Then
                                         tm.Stop()
                                         Try
                                             act(DirectCast(f, T))
