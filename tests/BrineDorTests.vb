@@ -5,14 +5,15 @@ Imports BrineDor.NX
 
 ' 007: editing a day's photos (frmPhotoList and its edit windows) and the photo frame (frmPhotoFrame, frmPhotoFrame2).
 Public Class BrineDorTests
-    ' Opens frmPhotoList as the main window does (Form1.MenuCommands mnPhotoDisplaySub) with photos a, b, c of 2024/04/06.
+    ' Opens frmPhotoList as the main window does (Form1.MenuCommands mnPhotoDisplaySub) with photos a, b, c of 2024/04/06,
+    ' and acts once its Shown has laid the photos out (their layout runs DoEvents, where the timer could tick).
     Private Function OpenList(act As Action(Of frmPhotoList), Optional first As Image = Nothing) As frmPhotoList
         Dim img = {If(first, PhotoKit.Picture(400, 300, Color.Red)), PhotoKit.Picture(300, 400, Color.Green), PhotoKit.Picture(200, 200, Color.Blue)}
         OnShown(Of frmPhotoList)(Sub(f)
                                      Pump(300)
                                      act(f)
                                      f.TsSave.PerformClick()
-                                 End Sub)
+                                 End Sub, ready:=Function(f) CBool(GetType(frmPhotoList).GetField("LoadSw", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
         Dim list As New frmPhotoList(Nothing)
         list.CurDateLink = #4/6/2024#
         list.ImageKensuLink = 3

@@ -70,13 +70,22 @@ Public Class TormeVexTests
     Public Sub PrintHandsTheCapturedWindowToThePrintDialog()
         Dim root = NewRoot()
         Dim panel, form As Color
+        Dim drawn As Stopwatch = Nothing
+        ' The capture copies the screen, so the print is clicked 200 ms after the graph panel last drew.
         OnShown(Of frmMain)(Sub(f)
                                 OnShown(Of LandeTo.NX.frmSinglePrint)(Sub(p)
                                                                           panel = HardCopyImage.GetPixel(f.Panel1.Left + 2, f.Panel1.Top + 2)
                                                                           form = HardCopyImage.GetPixel(f.Panel1.Left + 2, f.Panel1.Bottom + 3)
                                                                       End Sub)
                                 f.tsPrint.PerformClick()
-                            End Sub)
+                            End Sub, ready:=Function(f)
+                                                If drawn Is Nothing Then
+                                                    drawn = New Stopwatch()
+                                                    AddHandler f.Panel1.Paint, Sub() drawn.Restart()
+                                                    f.Refresh()
+                                                End If
+                                                Return drawn.ElapsedMilliseconds > 200
+                                            End Function)
         Dim NextForm As New TormeVex.NX.frmMain
         NextForm.cmdTodayPro = "2026/11/25"
         NextForm.ShowDialog()
