@@ -229,7 +229,9 @@ Partial Public Class Form1
                         myFiles(0),
                         System.IO.FileMode.Open,
                         System.IO.FileAccess.Read)
-                            PhotoImage = Image.FromStream(stream, True, True)
+                            Using src As Image = Image.FromStream(stream, True, True)
+                                PhotoImage = New Bitmap(src)
+                            End Using
                         End Using
                     Catch exc As Exception
                         PhotoImage = My.Resources.loadFail
