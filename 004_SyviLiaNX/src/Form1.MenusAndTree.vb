@@ -382,7 +382,7 @@ Partial Public Class Form1
     'メモ追加
     Private Sub cmMemoAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmMemoAdd.Click
         Dim mN As String = SheetNameCreateSub(TreeView1.SelectedNode)
-        ' No file is written here. Only currentMemoPath and updateMemoSw are set for the new memo.
+        ' encryptSub below writes the new memo's file at once, so the label edit can rename it.
         Dim mP As String = GetFullPath("folder", TreeView1.SelectedNode) & "\" & mN & ".dat"
         '新規メモ読込
         updateMemoSw = True                 '更新スイッチON
