@@ -80,6 +80,28 @@ Public Class SelmeRixTests
     End Sub
 
     <Fact>
+    Public Sub RestoreFromAFolderGivenWithATrailingSeparatorKeepsTheSubfolders()
+        Dim root = NewRoot()
+        Dim bk = Path.Combine(Path.GetTempPath(), "trzr_bk_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(bk & "/202403")
+        File.WriteAllText(bk & "/202403/20240301.rtf", "backed up")
+        SaveSetting("TorbeRa.NP", "Backup", "BkupHistory", "2024/03/01 10:00:00" & vbTab & bk & "/")
+        UiDriver.Answer = DialogResult.Yes
+
+        OnReady(Of frmSRestore)(Function(f) f.DataGridView1.RowCount > 0 AndAlso f.StartBtn.Enabled,
+                                Sub(f)
+                                    GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(1, 0)})
+                                    f.StartBtn.PerformClick()
+                                End Sub)
+        Dim restore As New frmSRestore()
+        restore.Dispose()
+
+        Assert.Null(Failure)
+        Assert.Equal("backed up", File.ReadAllText(root & "202403/20240301.rtf"))
+        Directory.Delete(bk, True)
+    End Sub
+
+    <Fact>
     Public Sub RestoreWithoutABackupIsRefused()
         Dim root = NewRoot()
         File.WriteAllText(root & "keep.txt", "keep")

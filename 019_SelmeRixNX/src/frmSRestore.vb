@@ -280,9 +280,10 @@ Public Class frmSRestore
         For Each stf2 In Directory.GetFiles(fo)
             Dim fi As String
             ' The target path is the restore folder plus the part of fo after folderName. For
-            ' example, folderName "D:\B" and fo "D:\B\x" give TALNORELFolder & "\x". This assumes
-            ' folderName has no trailing separator.
-            fi = TALNORELFolder & Mid(fo, Len(folderName) + 1)
+            ' example, folderName "D:\B" and fo "D:\B\x" give TALNORELFolder & "\x". A trailing
+            ' separator of folderName (a drive root such as "D:\") is not counted, so the part
+            ' keeps its leading separator.
+            fi = TALNORELFolder & Mid(fo, Len(folderName.TrimEnd("\"c, "/"c)) + 1)
             ' Target folders are created only here, for folders holding files, so a subfolder
             ' without files is not recreated.
             If Not Directory.Exists(fi) Then Directory.CreateDirectory(fi)
