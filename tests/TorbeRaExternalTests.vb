@@ -51,6 +51,35 @@ Public Class TorbeRaExternalTests
     End Sub
 
     <Fact>
+    Public Sub ADayWhoseDiaryCannotBeReadIsNotSavedOver()
+        Dim root = NewRoot()
+        Dim pocket = root & "pocket"
+        Directory.CreateDirectory(pocket)
+        File.WriteAllText(pocket & "/pocket.txt", "")
+        WriteRtf(pocket & "/20240301.rtf", "pocket day")
+        Directory.CreateDirectory(root & "ext")
+        File.WriteAllText(root & "ext/20240301.txt", "external day")
+        ' a damaged diary: the reader refuses the broken \' escape
+        Directory.CreateDirectory(root & "202403")
+        Dim day = root & "202403/20240301.rtf"
+        File.WriteAllText(day, "{\rtf1 \'zz}")
+        SaveSetting("TorbeRa.NP", "Pocket", "inFile", pocket)
+        SaveSetting("TorbeRa.NP", "External", "inFile", root & "ext")
+
+        OnShown(Of frmPocket)(Sub(f) f.inputBtn.PerformClick())
+        Dim fm As New frmPocket(New Point(0, 0), 20)
+        fm.Dispose()
+        OnShown(Of frmExternalData)(Sub(f) f.inputBtn.PerformClick())
+        Dim fe As New frmExternalData()
+        fe.Dispose()
+
+        Assert.Null(Failure)
+        Assert.Equal("{\rtf1 \'zz}", File.ReadAllText(day))
+        Assert.Equal(2, Messages.Where(Function(m) m.StartsWith("取り込むことができませんでした")).Count)
+        Assert.Equal(2, Messages.Where(Function(m) m.StartsWith("0 日分のデータを取り込みました")).Count)
+    End Sub
+
+    <Fact>
     Public Sub AFolderWithoutPocketTxtIsRefused()
         Dim root = NewRoot()
         Dim pocket = root & "other"

@@ -258,9 +258,10 @@ Public Class frmPocket
                             clsDiaryReadWrite.diaryLoad(wbox, rtfFile, datFile)
                             clsDiaryReadWrite = Nothing
                         Catch ex As Exception
-                            ' A failed load leaves this text in wbox, and it is saved together
-                            ' with the imported entry.
+                            ' A failed load goes on to the per-file Catch below, so the day's
+                            ' diary is not saved over and the failure is shown.
                             wbox.Text = ".....読み込みできませんでした"
+                            Throw
                         End Try
                     End If
 
