@@ -186,10 +186,10 @@ Public Class frmVideoList
 
                 '---画像を表示する
                 Try
-                    ' The thumbnail is read through a shared read stream. If it cannot be opened,
-                    ' loadFail is shown instead.
-                    Using fs As New IO.FileStream(vInfoFolder & "\" & imgFNameArray(i), IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
-                        PictureBox1(i).Image = Image.FromStream(fs)
+                    ' The thumbnail is read through a shared read stream and copied, so that the
+                    ' image outlives the stream. If it cannot be opened, loadFail is shown instead.
+                    Using fs As New IO.FileStream(vInfoFolder & "\" & imgFNameArray(i), IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite), src As Image = Image.FromStream(fs)
+                        PictureBox1(i).Image = New Bitmap(src)
                         ToolTip1.SetToolTip(PictureBox1(i), "クリックすると再生します")
                     End Using
                 Catch ex As Exception
