@@ -75,6 +75,21 @@ Public Class TRZRVideoTests
     End Sub
 
     <Fact>
+    Public Sub DeletingEveryVideoAndLeavingWithoutSavingKeepsTheSavedDay()
+        Dim root = NewRoot()
+        WriteDay(root, #8/4/2024#, {root & "a.mp4", "運動会", "リレー"})
+        OnShown(Of frmVideoList)(Sub(f)
+                                     Answer = DialogResult.Yes          'delete, then leave without saving
+                                     Raise(f.Button2_000, "MouseClick", LeftClick())
+                                     f.tsClose.PerformClick()
+                                 End Sub)
+        Dim v As New frmVideoList(#8/4/2024#)
+        v.Dispose()
+        Assert.Null(Failure)
+        Assert.True(File.Exists(DayXml(root, #8/4/2024#)))
+    End Sub
+
+    <Fact>
     Public Sub VideoSearchFindsTitleOrCommentWords()     'D2
         Dim root = NewRoot()
         WriteDay(root, #8/1/2024#, {root & "a.mp4", "運動会", "リレー"}, {root & "b.mp4", "花火", "夏の夜"})

@@ -272,9 +272,9 @@ Public Class frmVideoList
 
         '---必要により写真用フォルダを削除する
         Try
-            ' Shown always creates the day's folder, so it is removed here when no entry exists.
-            ' Failures are ignored so that closing still goes ahead.
-            If VideoKensu = 0 Then
+            ' Shown always creates the day's folder, so it is removed here when no entry exists
+            ' and none is saved. Failures are ignored so that closing still goes ahead.
+            If VideoKensu = 0 And Not IO.File.Exists(videoXmlFile) Then
                 IO.Directory.Delete(vInfoFolder, True)
             End If
         Catch ex As Exception
