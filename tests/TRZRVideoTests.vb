@@ -90,6 +90,30 @@ Public Class TRZRVideoTests
     End Sub
 
     <Fact>
+    Public Sub AVideoAddedAfterTheOnlyOneWasDeletedIsShown()
+        Dim root = NewRoot()
+        File.WriteAllText(root & "a.mp4", "v1")
+        File.WriteAllText(root & "b.mp4", "v2")
+        Dim shown As String = ""
+        OnShown(Of frmVideoList)(Sub(f)
+                                     AddVideo(f, root & "a.mp4", "運動会", "")
+                                     Answer = DialogResult.Yes
+                                     Raise(f.Button2_000, "MouseClick", LeftClick())
+                                     AddVideo(f, root & "b.mp4", "花火", "")
+                                     shown = (Not f.GroupBox1_0.IsDisposed) & "/" & f.GroupBox1_0.Visible & "/" & f.GroupBox1_0.Text
+                                     Answer = DialogResult.No           'asked once, not once per handler
+                                     Raise(f.Button2_000, "MouseClick", LeftClick())
+                                     ClickItem(f.tsSave)
+                                 End Sub)
+        Dim v As New frmVideoList(#8/6/2024#)
+        v.Dispose()
+        Assert.Null(Failure)
+        Assert.Equal("True/True/花火", shown)
+        Assert.Equal(2, Messages.Where(Function(m) m.Contains("削除してもいいですか")).Count)
+        Assert.Equal("花火", ReadXml(DayXml(root, #8/6/2024#)).DocumentElement.SelectSingleNode("VideoData/VideoTitle").InnerText)
+    End Sub
+
+    <Fact>
     Public Sub VideoSearchFindsTitleOrCommentWords()     'D2
         Dim root = NewRoot()
         WriteDay(root, #8/1/2024#, {root & "a.mp4", "運動会", "リレー"}, {root & "b.mp4", "花火", "夏の夜"})

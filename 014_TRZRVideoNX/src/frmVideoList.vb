@@ -712,7 +712,8 @@ Public Class frmVideoList
 
         ' If entries remain, the surplus last slot's controls are disposed and every array shrinks
         ' to the new count. If the only entry was deleted, slot 0 is the set of designer controls,
-        ' and these are hidden and disposed instead.
+        ' and these are hidden instead and kept for the next add, whose controlArrayDefineSub
+        ' attaches their handlers again.
         If VideoKensu > 0 Then
             '---控え位置のコントロール開放
             GroupBox1(VideoKensu).Dispose()
@@ -738,13 +739,13 @@ Public Class frmVideoList
             '---唯一一枚の場合は初期位置のコントロールを隠す
             GroupBox1(0).Visible = False
 
-            '---初期位置のコントロールの開放
-            GroupBox1(0).Dispose()
-            Button1(0).Dispose()
-            Button2(0).Dispose()
-            PictureBox1(0).Dispose()
-            Label1(0).Dispose()
-            TextBox1(0).Dispose()
+            '---初期位置のコントロールのイベントを外す
+            RemoveHandler PictureBox1(0).MouseEnter, AddressOf PictureBox1_MouseEnter
+            RemoveHandler PictureBox1(0).MouseLeave, AddressOf PictureBox1_MouseLeave
+            RemoveHandler PictureBox1(0).MouseUp, AddressOf PictureBox1_MouseUp
+            RemoveHandler TextBox1(0).GotFocus, AddressOf TextBox1_GotFocus
+            RemoveHandler Button1(0).MouseClick, AddressOf Button1_MouseClick
+            RemoveHandler Button2(0).MouseClick, AddressOf Button2_MouseClick
 
         End If
 
