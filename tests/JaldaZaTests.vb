@@ -88,6 +88,28 @@ Public Class JaldaZaTests
     End Sub
 
     <Fact>
+    Public Sub NoteViewVideoMenuReleasesTheThumbnailsOfTheMenuBefore()
+        Dim root = NewRoot()
+        SaveSetting("TorbeRa.NP", "NoteView", "noteViewYobi", "0")
+        Dim dir = root & "VideoInfoFolder\20240315\"
+        PhotoKit.Picture(32, 24, Color.Blue, (dir & "t.jpg").Replace("\", "/"))
+        File.WriteAllText(dir & "20240315.xml", "<?xml version='1.0' encoding='shift_jis'?><VideoRoot><VideoData name='clip'><VideoPath>" & root & "clip.mp4" &
+                          "</VideoPath><ImageFileName>t.jpg</ImageFileName><VideoTitle>運動会</VideoTitle><VideoComment></VideoComment></VideoData></VideoRoot>", Text.Encoding.GetEncoding("shift_jis"))
+        Dim first As Image = Nothing
+        AfterShown(Of frmNoteView)(Sub(f)
+                                    Dim icon = CType(Fld(f, "PictureBox5"), PictureBox())(5)          '3/15 のビデオの印を二度指す
+                                    Handler(f, "PictureBox5_MouseMove", icon, New MouseEventArgs(MouseButtons.None, 0, 2, 2, 0))
+                                    first = f.ContextMenuStrip2.Items(0).Image
+                                    Handler(f, "PictureBox5_MouseMove", icon, New MouseEventArgs(MouseButtons.None, 0, 3, 3, 0))
+                                    f.ContextMenuStrip2.Close()
+                                End Sub)
+        Dim v As New frmNoteView("2024/03/15", 0)
+        Assert.Null(Failure)
+        Assert.NotNull(first)
+        Assert.Throws(Of ArgumentException)(Function() first.Width)         '前のメニューの縮小画像は解放済み
+    End Sub
+
+    <Fact>
     Public Sub NoteViewMonthDrawsNothingForADayWithoutWeather()
         NewRoot()
         Dim cell As Rectangle, red = -1

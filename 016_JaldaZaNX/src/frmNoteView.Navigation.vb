@@ -400,6 +400,11 @@ Partial Public Class frmNoteView
             VideoKensu = videoXmlReadFunction()
             If VideoKensu > 0 Then
 
+                For Each oldItem As ToolStripItem In ContextMenuStrip2.Items
+                    Using oldImage As Image = oldItem.Image
+                        oldItem.Image = Nothing
+                    End Using
+                Next
                 ContextMenuStrip2.Items.Clear()
                 For i As Integer = 0 To VideoKensu - 1
                     Try
