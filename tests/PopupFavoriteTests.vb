@@ -75,6 +75,27 @@ Public Class PopupFavoriteTests
     End Sub
 
     <Fact>
+    Public Sub PopupVideoMenuReleasesTheThumbnailsOfTheMenuBefore()
+        Dim root = NewRoot()
+        WriteDay(root, #2024/03/15#, "", "Sports day.")
+        Dim dir = root & "VideoInfoFolder\20240315\"
+        PhotoKit.Picture(32, 24, Color.Blue, (dir & "t.jpg").Replace("\", "/"))
+        File.WriteAllText(dir & "20240315.xml", "<?xml version='1.0' encoding='shift_jis'?><VideoRoot><VideoData name='clip'><VideoPath>" & root & "clip.mp4" &
+                          "</VideoPath><ImageFileName>t.jpg</ImageFileName><VideoTitle>運動会</VideoTitle><VideoComment></VideoComment></VideoData></VideoRoot>", Text.Encoding.GetEncoding("shift_jis"))
+        Dim p = OpenPopup(1, "2024/03/15", 0)
+        Try
+            PhotoKit.Raise(p.PictureBox5, "OnMouseMove", PhotoKit.Mouse(2, 2))       'ビデオの印を二度指す
+            Dim first = p.ContextMenuStrip2.Items(0).Image
+            PhotoKit.Raise(p.PictureBox5, "OnMouseMove", PhotoKit.Mouse(3, 3))
+            p.ContextMenuStrip2.Close()
+            Assert.NotNull(first)
+            Assert.Throws(Of ArgumentException)(Function() first.Width)         '前のメニューの縮小画像は解放済み
+        Finally
+            p.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PopupFromADateListAndFromASearchHitStepsThroughTheList()
         Dim root = NewRoot()
         WriteDay(root, #2024/03/15#, "", "Went to the sea. The sea is blue.")

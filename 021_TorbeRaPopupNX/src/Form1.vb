@@ -1258,6 +1258,11 @@ Partial Public Class Form1
         ' shown.
         If VideoKensu <= 0 Then Exit Sub
 
+        For Each oldItem As ToolStripItem In cmStrip.Items
+            Using oldImage As Image = oldItem.Image
+                oldItem.Image = Nothing
+            End Using
+        Next
         cmStrip.Items.Clear()
         For ii As Integer = 0 To VideoKensu - 1
             Try
