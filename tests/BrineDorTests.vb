@@ -182,6 +182,33 @@ Public Class BrineDorTests
         w.Dispose()
     End Sub
 
+    ' The photo frame's text window as the main window opens it (Form1.PhotoFrameCommands csPfString), with a text layer.
+    Private Function OpenPfDrawString(act As Action(Of frmPfDrawString)) As frmPfDrawString
+        OnShown(Of frmPfDrawString)(act)
+        Dim w As New frmPfDrawString With {.SrcImageLink = PhotoKit.Picture(400, 300, Color.White), .SrcStringImageLink = PhotoKit.Picture(400, 300, Color.Red),
+                                           .PanelSizeLink = New Point(400, 300), .PicBoxSizeLink = New Point(400, 300), .PicBoxLocationLink = New Point(0, 0)}
+        w.ShowDialog()
+        Return w
+    End Function
+
+    <Fact>
+    Public Sub ACancelledPreviewKeepsTheDeletionOfAllStringsToSave()
+        NewRoot()
+        Answer = DialogResult.Yes
+        Dim saveOffered As Boolean
+        Dim w = OpenPfDrawString(Sub(d)
+                                     PhotoKit.ClickItem(d.TsStringDelete)
+                                     d.TextBox1.Text = "桜"
+                                     PhotoKit.Raise(d.PictureBox1, "OnMouseDoubleClick", PhotoKit.Mouse(10, 10))
+                                     d.CancelBtn.PerformClick()
+                                     saveOffered = d.TsSave.Enabled
+                                 End Sub)
+        Assert.Null(Failure)
+        Assert.True(saveOffered)
+        Assert.Contains(Messages, Function(m) m.StartsWith("更新されている可能性があります"))     'asked on close
+        w.Dispose()
+    End Sub
+
     <Fact>
     Public Sub CopyAPhotoToAnotherDay()
         Dim root = NewRoot().Replace("\", "/")

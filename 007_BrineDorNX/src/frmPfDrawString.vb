@@ -390,9 +390,10 @@ Public Class frmPfDrawString
         LocX = -1
         Label6.Text = ""
         LocLbl.Text = "指定されていません"
-        ' After a cancel, Save and Original stay enabled only if at least one string was committed
-        ' since the window opened.
-        TsSave.Enabled = CBool(IIf(OkCtr > 0, True, False))       ' 最初の文字を入れる前はオフ
+        ' After a cancel, Original stays enabled only if at least one string was committed since
+        ' the window opened; Save also stays enabled when the layer differs from the one passed
+        ' in, as after deleting all strings.
+        TsSave.Enabled = CBool(IIf(OkCtr > 0 OrElse CurStringImage IsNot SrcStringImage, True, False))       ' 最初の文字を入れる前はオフ
         TsOriginal.Enabled = CBool(IIf(OkCtr > 0, True, False))
         TsStringDelete.Enabled = CBool(IIf(CurStringImage Is Nothing, False, True))
         OkBtn.Enabled = False
