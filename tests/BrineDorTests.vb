@@ -210,6 +210,22 @@ Public Class BrineDorTests
     End Sub
 
     <Fact>
+    Public Sub TypingOverAPreviewFreesTheReplacedImage()
+        NewRoot()
+        Dim shown As Image = Nothing, freed As Boolean
+        Dim w = OpenPfDrawString(Sub(d)
+                                     d.TextBox1.Text = "桜"
+                                     PhotoKit.Raise(d.PictureBox1, "OnMouseDoubleClick", PhotoKit.Mouse(10, 10))
+                                     shown = d.PictureBox1.Image
+                                     d.TextBox1.AppendText("花")
+                                     freed = Record.Exception(Function() shown.Width) IsNot Nothing
+                                 End Sub)
+        Assert.Null(Failure)
+        Assert.True(freed)
+        w.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub CopyAPhotoToAnotherDay()
         Dim root = NewRoot().Replace("\", "/")
         PhotoKit.Picture(50, 50, Color.Red, root & "IMAGE/20240410/x.jpg")

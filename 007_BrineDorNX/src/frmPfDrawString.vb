@@ -632,6 +632,7 @@ Public Class frmPfDrawString
         fnt.Dispose()
         sb.Dispose()
         ' ３．　２つの画像をオーバーラップする
+        If Canvas1Save IsNot Nothing AndAlso Canvas1Save IsNot CurStringImage Then Canvas1Save.Dispose()   ' 確定した文字列画像は残す
         Canvas1Save = dstBmp
         ' 文字追加する以前の写真
         Dim dstBmp2 As New Bitmap(SrcImage.Width, SrcImage.Height)       ' 作成する画像の大きさを指定してBitmapオブジェクトを作成する
@@ -643,7 +644,9 @@ Public Class frmPfDrawString
         '  ４．リソースを解放する
         g.Dispose()
         g2.Dispose()
+        Dim oldImg As Image = PictureBox1.Image
         PictureBox1.Image = dstBmp2
+        If oldImg IsNot SrcImage Then oldImg.Dispose()              ' 写真そのものは残す
         SsLabel1.Text = "[Esc]取り消す"                      ' ステータスバー表示変更
     End Sub
 
