@@ -62,7 +62,6 @@ Module Module1
                 Dim clsDiaryReadWrite As DiaryReadWrite = New DiaryReadWrite()
                 clsDiaryReadWrite.diaryLoad(wbox, rtfFile, datFile)
             Catch ex As Exception
-                wbox.Text = ".....読み込みできませんでした"
                 ' 読めない日記は上書きしない（呼び出し側が失敗を表示する）
                 Throw
             End Try

@@ -260,7 +260,6 @@ Public Class frmPocket
                         Catch ex As Exception
                             ' A failed load goes on to the per-file Catch below, so the day's
                             ' diary is not saved over and the failure is shown.
-                            wbox.Text = ".....読み込みできませんでした"
                             Throw
                         End Try
                     End If
