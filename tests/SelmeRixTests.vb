@@ -41,6 +41,20 @@ Public Class SelmeRixTests
         tm.Start()
     End Sub
 
+    ' Restores the first backup of the restore window's history, as a click on its row and 開始 do; returns the rows listed.
+    Private Shared Function RestoreFirstRow() As Integer
+        Dim rows As Integer
+        OnReady(Of frmSRestore)(Function(f) f.DataGridView1.RowCount > 0 AndAlso f.StartBtn.Enabled,
+                                Sub(f)
+                                    rows = f.DataGridView1.RowCount
+                                    GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(1, 0)})
+                                    f.StartBtn.PerformClick()
+                                End Sub)
+        Dim restore As New frmSRestore()
+        restore.Dispose()
+        Return rows
+    End Function
+
     <Fact>
     Public Sub BackupThenRestoreBringsBackTheDataRoot()
         Dim root = NewRoot()
@@ -62,15 +76,7 @@ Public Class SelmeRixTests
         File.WriteAllText(root & "202403/20240301.rtf", "changed")
         File.WriteAllText(root & "202403/20240302.rtf", "new day")
 
-        OnReady(Of frmSRestore)(Function(f) f.DataGridView1.RowCount > 0 AndAlso f.StartBtn.Enabled,
-                                Sub(f)
-                                    Assert.Equal(1, f.DataGridView1.RowCount)
-                                    GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(1, 0)})
-                                    f.StartBtn.PerformClick()
-                                End Sub)
-        Dim restore As New frmSRestore()
-        restore.Dispose()
-
+        Assert.Equal(1, RestoreFirstRow())
         Assert.Null(Failure)
         Assert.Contains(Messages, Function(m) m = "復元処理が正常に終了しました。")
         Assert.Equal("original", File.ReadAllText(root & "202403/20240301.rtf"))
@@ -88,14 +94,7 @@ Public Class SelmeRixTests
         SaveSetting("TorbeRa.NP", "Backup", "BkupHistory", "2024/03/01 10:00:00" & vbTab & bk & "/")
         UiDriver.Answer = DialogResult.Yes
 
-        OnReady(Of frmSRestore)(Function(f) f.DataGridView1.RowCount > 0 AndAlso f.StartBtn.Enabled,
-                                Sub(f)
-                                    GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(1, 0)})
-                                    f.StartBtn.PerformClick()
-                                End Sub)
-        Dim restore As New frmSRestore()
-        restore.Dispose()
-
+        RestoreFirstRow()
         Assert.Null(Failure)
         Assert.Equal("backed up", File.ReadAllText(root & "202403/20240301.rtf"))
         Directory.Delete(bk, True)
